@@ -1,0 +1,8 @@
+Imports System.ComponentModel
+
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmPOS
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents grd As FlexCell.Grid
+    Public WithEvents dtpDate As System.Windows.Forms.DateTimePicker
+    Public WithEvents txtInvNo As System.Windows.Forms.TextBox
+    Public WithEvents cboMOP As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblCustomer As System.Windows.Forms.Label
+    Public WithEvents lblTaxAmt As System.Windows.Forms.Label
+    Public WithEvents lblQty As System.Windows.Forms.Label
+    Public WithEvents lblTaxableAmt As System.Windows.Forms.Label
+    Public WithEvents lblNonTaxAmt As System.Windows.Forms.Label
+    Public WithEvents lblItemDiscount As System.Windows.Forms.Label
+    Public WithEvents lblGrossAmt As System.Windows.Forms.Label
+    Public WithEvents cboSalesMan As System.Windows.Forms.ComboBox
+    Public WithEvents txtNarration As System.Windows.Forms.TextBox
+    Friend WithEvents lblNarration As System.Windows.Forms.Label
+    Public WithEvents lblSalesMan As System.Windows.Forms.Label
+    Public WithEvents txtDiscount As System.Windows.Forms.TextBox
+    Public WithEvents lblDiscount As System.Windows.Forms.Label
+    Public WithEvents txtOtherExpense As System.Windows.Forms.TextBox
+    Public WithEvents lblOtherExpense As System.Windows.Forms.Label
+    Friend WithEvents lblFree1 As System.Windows.Forms.Label
+    Friend WithEvents lblNonTaxAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblTaxableAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblItemDiscount1 As System.Windows.Forms.Label
+    Friend WithEvents lblGrossAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblTaxAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblQty1 As System.Windows.Forms.Label
+    Public WithEvents lblNetAmt As System.Windows.Forms.Label
+    Friend WithEvents lblNetAmt1 As System.Windows.Forms.Label
+    Public WithEvents cboParty As System.Windows.Forms.ComboBox
+    Public WithEvents txtRoundOff As System.Windows.Forms.TextBox
+    Public WithEvents lblRoundOff As System.Windows.Forms.Label
+    Public WithEvents txtDisPer As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintPreviewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpToolStripButton As System.Windows.Forms.ToolStripButton
+    Public WithEvents chkAutoPrint As System.Windows.Forms.CheckBox
+    Public WithEvents chkPrintPreview As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents cboPrintScheme As System.Windows.Forms.ComboBox
+    Public WithEvents btnPrintDesign As System.Windows.Forms.Button
+    Public WithEvents lblFree As System.Windows.Forms.Label
+    Public WithEvents lblAmount As System.Windows.Forms.Label
+    Friend WithEvents lblAmount1 As System.Windows.Forms.Label
+    Friend WithEvents grdMenu As System.Windows.Forms.ContextMenuStrip
+End Class
