@@ -13,7 +13,6 @@ Partial Public Class frmCashCounter
     ''' TTax and TNet are column indexes in grdSUM. The other constants index columns of the item
     ''' grid grd.
     ''' </summary>
-    Public Const TTax As Integer = 19
     Public Const TNet As Integer = 20
     Public Const MRP As Integer = 3
     Public Const Qty As Integer = 4

@@ -18,7 +18,6 @@ Partial Public Class frmCashCounter
     ''' TTax and TNet are column indexes in grdSUM. Each saved detail row reads its tax and net
     ''' amounts from these columns.
     ''' </summary>
-    Public Const TTax = 19, TNet = 20, Qty = 4, Free = 5, TaxAmt = 25, NetAmt = 26
 
     ''' <summary>
     ''' Saves the counter settlement. It runs the cash desk dialog if needed, writes the tblSales

@@ -1,7 +1,6 @@
 Imports FlexCell
 Partial Public Class frmCashCounter
     Inherits System.Windows.Forms.Form
-    Public Const TTax As Integer = 19 'Column Index For Billwise TaxAmount
 
     ''' <summary>
     ''' Posts the bill as paired Dr/Cr rows in tblAccounts with consecutive AccountIDs starting at

@@ -63,7 +63,7 @@ Partial Public Class frmEditWindow
                     ' Master screens use the form's default instance, so clicking again brings
                     ' back the same window instead of opening a second one.
                     frmCategory.MdiParent = frmMain
-                    frmCategory.LoadWindow()
+                    frmCategory.LoadWindow(False)
                     frmCategory.Show()
                     frmCategory.Activate()
 
@@ -75,7 +75,7 @@ Partial Public Class frmEditWindow
 
                 Case "Item"
                     frmItem.MdiParent = frmMain
-                    frmItem.LoadWindow()
+                    frmItem.LoadWindow(False)
                     frmItem.Show()
                     frmItem.Activate()
 
@@ -93,14 +93,14 @@ Partial Public Class frmEditWindow
                     frmParty.MdiParent = frmMain
                     ' Customer and Supplier share one form. The argument chooses which kind of
                     ' party it edits.
-                    frmParty.LoadWindow("Customer")
+                    frmParty.LoadWindow("Customer", False)
                     frmParty.Show()
                     frmParty.Activate()
 
 
                 Case "Supplier"
                     frmParty.MdiParent = frmMain
-                    frmParty.LoadWindow("Supplier")
+                    frmParty.LoadWindow("Supplier", False)
                     frmParty.Show()
                     frmParty.Activate()
 
@@ -118,13 +118,13 @@ Partial Public Class frmEditWindow
 
                 Case "Voucher Type"
                     frmVchType.MdiParent = frmMain
-                    frmVchType.LoadWindow()
+                    frmVchType.LoadWindow(False)
                     frmVchType.Show()
                     frmVchType.Activate()
 
                 Case "Cost Center"
                     frmCostCenter.MdiParent = frmMain
-                    frmCostCenter.LoadWindow()
+                    frmCostCenter.LoadWindow(False)
                     frmCostCenter.Show()
                     frmCostCenter.Activate()
 
@@ -207,21 +207,21 @@ Partial Public Class frmEditWindow
                 Case "Receipt"
                     Dim f As New frmAccounts
                     f.MdiParent = frmMain
-                    f.LoadWindow(controlName, vchType)
+                    f.LoadWindow(controlName, vchType, False)
                     f.Show()
                     f.Activate()
 
                 Case "Payment"
                     Dim f As New frmAccounts
                     f.MdiParent = frmMain
-                    f.LoadWindow(controlName, vchType)
+                    f.LoadWindow(controlName, vchType, False)
                     f.Show()
                     f.Activate()
 
                 Case "Journal"
                     Dim f As New frmJournal
                     f.MdiParent = frmMain
-                    f.LoadWindow(controlName, vchType)
+                    f.LoadWindow(controlName, vchType, False)
                     f.Show()
                     f.Activate()
 
@@ -229,21 +229,21 @@ Partial Public Class frmEditWindow
                     Dim f As New frmJournal
                     ' In these cases LoadWindow runs before the MDI parent is set, while the
                     ' other cases set the parent first.
-                    f.LoadWindow(controlName, vchType)
+                    f.LoadWindow(controlName, vchType, False)
                     f.MdiParent = frmMain
                     f.Show()
                     f.Activate()
 
                 Case "CreditNote"
                     Dim f As New frmAccounts
-                    f.LoadWindow(controlName, vchType)
+                    f.LoadWindow(controlName, vchType, False)
                     f.MdiParent = frmMain
                     f.Show()
                     f.Activate()
 
                 Case "DebitNote"
                     Dim f As New frmAccounts
-                    f.LoadWindow(controlName, vchType)
+                    f.LoadWindow(controlName, vchType, False)
                     f.MdiParent = frmMain
                     f.Show()
                     f.Activate()

@@ -26,11 +26,6 @@ Partial Public Class frmNewSTDPrint
     Private WithEvents DONo As Label
     Private WithEvents FNonTaxable As Label
 
-    Private Property tv As TreeView
-    Private Property pl As Panel
-    Private Property dgv As DataGridView
-    Private Property cboFont As ComboBox
-    Private Property cboAlignment As ComboBox
 
     Private Sub frmLaserPrint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try

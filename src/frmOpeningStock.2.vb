@@ -196,7 +196,6 @@ Partial Public Class frmOpeningStock
 #Region "Constant"
 
 
-    Public Const PInc As Integer = 23
 
 #End Region
 

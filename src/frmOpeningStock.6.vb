@@ -3,8 +3,6 @@ Option Explicit On
 Partial Public Class frmOpeningStock
     Inherits System.Windows.Forms.Form
 
-    Public Const ICo = 2, INa = 3
-    Public Const PInc = 23, NBc = 25
 
     ''' <summary>
     ''' Posts the voucher as debit/credit pairs in tblAccounts: goods, then VAT, other expense,

@@ -9,17 +9,10 @@ Partial Public Class frmPOS
     ''' Grid column indexes. Other columns are used by number: 1 BatchId, 2 BatchCode, 3 ItemID, 4
     ''' ItemCode, 5 ItemName, 7 quantity, 9 PRate.
     ''' </summary>
-    Public Const MRP As Int32 = 6
-    Public Const CRat As Int32 = 10
-    Public Const Rat As Int32 = 11
     ''' <summary>
     ''' This is a column index, but its value 12 also serves as the length of the scale and piece
     ''' codes in txtBatchCode_KeyDown. Changing it changes both.
     ''' </summary>
-    Public Const groAmt As Int32 = 12
-    Public Const taxInc As Int32 = 20
-    Public Const BCT As Int32 = 21
-    Public Const TPer As Int32 = 22
 
 
     Public Sub GetWindow()

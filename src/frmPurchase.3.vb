@@ -10,38 +10,14 @@ Partial Public Class frmPurchase
     ''' (1 ItemID, 2 Item Code, 3 Item Name, 4 Serial No, 5 BatchId, 6 Batch Code, 7 Size). Literal
     ''' 9 and 16 mean Free and MRP. Renumbering a constant means updating those literals too.
     ''' </summary>
-    Public Const Qty As Integer = 8
-    Public Const Free As Integer = 9
-    Public Const Unt As Integer = 10
     ''' <summary>
     ''' BatchLoad writes the PRate, CRate and SRate prices to literal columns 11, 12 and 14. These
     ''' must stay equal to PRat, CRat and Rat.
     ''' </summary>
-    Public Const PRat As Integer = 11
-    Public Const CRat As Integer = 12
-    Public Const SRP As Integer = 13
-    Public Const Rat As Integer = 14
-    Public Const MEP As Integer = 15
-    Public Const MRP As Integer = 16
-    Public Const SMP As Integer = 17
-    Public Const GroAmt As Integer = 18
-    Public Const DisPer As Integer = 19
-    Public Const DisAmt As Integer = 20
-    Public Const EXD As Integer = 21
-    Public Const Amt As Integer = 22
-    Public Const txbl As Integer = 23
-    Public Const Ntxbl As Integer = 24
-    Public Const TaxAmt As Integer = 25
-    Public Const NetAmt As Integer = 26
-    Public Const PInc As Integer = 27
     ''' <summary>
     ''' BCT holds the batch type. It is filled when a saved voucher is loaded, but its column stays
     ''' hidden.
     ''' </summary>
-    Public Const BCT As Integer = 28
-    Public Const NBc As Integer = 29
-    Public Const Exp As Integer = 30
-    Public Const TPer As Integer = 31
 
     ''' <summary>
     ''' Clears the form through NewEntry, then fills the header and the item lines from the saved

@@ -5,8 +5,6 @@ Partial Public Class frmPurchase
     ''' ICo and INa are grid column indexes whose widths SaveWindow stores. txbl, TaxAmt and TPer
     ''' are used as debit ledger IDs in VoucherInsert.
     ''' </summary>
-    Public Const ICo As Integer = 2
-    Public Const INa As Integer = 3
 
     ''' <summary>
     ''' Builds the ledger rows for one purchase but does not run them. Each row is an INSERT line

@@ -355,7 +355,7 @@ Public Class frmRegister
         Return value.Replace("'", "''")
     End Function
 
-    Private Sub bw_DoWork(sender As Object, e As ComponentModel.DoWorkEventArgs) Handles bw.DoWork
+    Private Sub bw_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bw.DoWork
         Try
 
             If My.Computer.Network.IsAvailable = False Then

@@ -32,11 +32,6 @@ Partial Public Class frmSTDPrint
     Private WithEvents CardAmt As System.Windows.Forms.Label
     Private WithEvents BankAmt As System.Windows.Forms.Label
     Private WithEvents Balance As System.Windows.Forms.Label
-    Private Property tv As System.Windows.Forms.TreeView
-    Private Property pl As System.Windows.Forms.Panel
-    Private Property dgv As System.Windows.Forms.DataGridView
-    Private Property cboFont As System.Windows.Forms.ComboBox
-    Private Property cboAlignment As System.Windows.Forms.ComboBox
 
     Private Sub frmLaserPrint_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any exception skips the remaining setup steps. The message is shown and the form still

@@ -3,15 +3,6 @@ Partial Public Class frmSales
     Inherits System.Windows.Forms.Form
 
     'FlexCell Grid Columns
-    Public Const BCo As Integer = 2
-    Public Const ICo As Integer = 4
-    Public Const INa As Integer = 5
-    Public Const SNr As Integer = 6
-    Public Const DisPer As Integer = 16
-    Public Const txbl As Integer = 21
-    Public Const Ntxbl As Integer = 22
-    Public Const TaxAmt As Integer = 23
-    Public Const NetAmt As Integer = 24
 
     Private Sub btnPrintDesign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintDesign.Click
 

@@ -3,27 +3,6 @@ Partial Public Class frmSales
     Inherits System.Windows.Forms.Form
 
 #Region "Grid Constatns"
-    Public Const MRP As Integer = 7
-    Public Const Qty As Integer = 8
-    Public Const Free As Integer = 9
-    Public Const Unt As Integer = 10
-    Public Const PRat As Integer = 11
-    Public Const CRat As Integer = 12
-    Public Const Rat As Integer = 13
-    Public Const Sze As Integer = 14
-    Public Const groAmt As Integer = 15
-    Public Const DisAmt As Integer = 17
-    Public Const Des As Integer = 18
-    Public Const EXD As Integer = 19
-    Public Const Amt As Integer = 20
-    Public Const taxInc As Integer = 25
-    Public Const BCT As Integer = 26
-    Public Const Exp As Integer = 27
-    Public Const TPer As Integer = 28
-    Public Const ItTp As Integer = 29
-    Public Const SUnt As Integer = 31
-    Public Const Rto As Integer = 32
-    Public Const bSU As Integer = 33
 #End Region
 
     ''' <summary>

@@ -4,7 +4,6 @@ Imports System.Data.SqlClient
 Partial Public Class frmSales
     Inherits System.Windows.Forms.Form
 
-    Public Const SOH = 30
 
     ''' <summary>
     ''' Call this before showing the form. ParentVoucher decides whether CreditManager checks
