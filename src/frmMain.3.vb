@@ -36,34 +36,34 @@ Partial Public Class frmMain
         Me.Close()
     End Sub
 
-    Private Sub CategoryToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CategoryToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CategoryToolStripMenuItem.Click
         frmCategory.MdiParent = Me
         frmCategory.LoadWindow(False, 0, False, Nothing)
         frmCategory.Show()
         frmCategory.Activate()
     End Sub
 
-    Private Sub ItemMasterToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ItemMasterToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ItemMasterToolStripMenuItem.Click
         frmItem.MdiParent = Me
         frmItem.LoadWindow(False, 0, False, Nothing)
         frmItem.Show()
         frmItem.Activate()
     End Sub
 
-    Private Sub ManufacturerToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ManufacturerToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ManufacturerToolStripMenuItem.Click
         frmManufacturer.MdiParent = Me
         frmManufacturer.LoadWindow(False, 0, False, Nothing)
         frmManufacturer.Show()
         frmManufacturer.Activate()
     End Sub
 
-    Private Sub AccountGroupToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AccountGroupToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AccountGroupToolStripMenuItem.Click
         frmAccountGroup.MdiParent = Me
         frmAccountGroup.Show()
         frmAccountGroup.Activate()
     End Sub
 
-    Private Sub LedgerToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub LedgerToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LedgerToolStripMenuItem.Click
         frmLedger.MdiParent = Me
         frmLedger.Show()
         frmLedger.Activate()
@@ -76,7 +76,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub frmMain_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only closes not caused by Application.Exit ask for confirmation. The Exit menu and
         ' failed startup checks close without asking and without this backup; the Exit menu runs
         ' its own backup first.
@@ -107,7 +107,7 @@ Partial Public Class frmMain
         btnProduction.FlatAppearance.BorderColor = Color.FromArgb(38, 98, 87)
     End Sub
 
-    Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The menu and status strip stay disabled for the whole of this handler. Nothing here
         ' enables them again.
         mnuMain.Enabled = False
@@ -330,7 +330,7 @@ Partial Public Class frmMain
         MenuLoad()
     End Sub
 
-    Private Sub frmMain_Resize(sender As System.Object, e As System.EventArgs)
+    Private Sub frmMain_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
         ' This forces full screen width, screen height minus 30, at the top-left corner, so any
         ' user resize snaps back. On a 1080-pixel screen the form is 1050 high and plMenu 1050 -
         ' 24 - 22 = 1004.
@@ -344,14 +344,14 @@ Partial Public Class frmMain
         btnMenu.Left = Me.Width - plMenu.Width - 12
     End Sub
 
-    Private Sub CustomerToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CustomerToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CustomerToolStripMenuItem.Click
         frmParty.MdiParent = Me
         frmParty.LoadWindow("Customer", False, 0, False, Nothing)
         frmParty.Show()
         frmParty.Activate()
     End Sub
 
-    Private Sub SupplierToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SupplierToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SupplierToolStripMenuItem.Click
         frmParty.MdiParent = Me
 
         frmParty.LoadWindow("Supplier", False, 0, False, Nothing)
@@ -359,43 +359,43 @@ Partial Public Class frmMain
         frmParty.Activate()
     End Sub
 
-    Private Sub EditWindowToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub EditWindowToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EditWindowToolStripMenuItem.Click
         frmEditWindow.MdiParent = Me
         frmEditWindow.Show()
         frmEditWindow.Activate()
     End Sub
 
-    Private Sub StockReportsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub StockReportsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles StockReportsToolStripMenuItem.Click
         frmStockReports.MdiParent = Me
         frmStockReports.Show()
         frmStockReports.Activate()
     End Sub
 
-    Private Sub SalesRepToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SalesRepToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SalesRepToolStripMenuItem.Click
         frmSalesReport.MdiParent = Me
         frmSalesReport.Show()
         frmSalesReport.Activate()
     End Sub
 
-    Private Sub PurchaseReportsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PurchaseReportsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PurchaseReportsToolStripMenuItem.Click
         frmPurchaseReport.MdiParent = Me
         frmPurchaseReport.Show()
         frmPurchaseReport.Activate()
     End Sub
 
-    Private Sub ApplicatonSettingsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ApplicatonSettingsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ApplicatonSettingsToolStripMenuItem.Click
         frmApplicationSettings.MdiParent = Me
         frmApplicationSettings.Show()
         frmApplicationSettings.Activate()
     End Sub
 
-    Private Sub CreateCompanyToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CreateCompanyToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CreateCompanyToolStripMenuItem.Click
         frmCompany.MdiParent = Me
         frmCompany.Show()
         frmCompany.Activate()
     End Sub
 
-    Private Sub TrialBalanceToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub TrialBalanceToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles TrialBalanceToolStripMenuItem.Click
         ' The finance reports create a new window on every click, so several can be open at once.
         ' The other menu items reuse the form's default instance.
         Dim _Child = New frmFinanceReport
@@ -405,7 +405,7 @@ Partial Public Class frmMain
         _Child.Activate()
     End Sub
 
-    Private Sub AccountsReportsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AccountsReportsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AccountsReportsToolStripMenuItem.Click
         frmAccountsReports.MdiParent = Me
         frmAccountsReports.Show()
         frmAccountsReports.Activate()
@@ -423,7 +423,7 @@ Partial Public Class frmMain
         frmUser.Activate()
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         ' Backup runs before Application.Exit because frmMain_FormClosing skips its own backup for
         ' ApplicationExitCall closes.
         If GAutoBackup Then
@@ -433,7 +433,7 @@ Partial Public Class frmMain
         Application.Exit()
     End Sub
 
-    Private Sub BackupToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BackupToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles BackupToolStripMenuItem.Click
 
         Try
             ' Arguments are separated by spaces, so a DataSource, company code or ClientID
@@ -450,7 +450,7 @@ Partial Public Class frmMain
         Application.Restart()
     End Sub
 
-    Private Sub CalculatorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculator.Click
+    Private Sub CalculatorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculator.Click, CalculatorToolStripMenuItem.Click
         Try
             Shell("C:\WINDOWS\system32\calc.exe", AppWinStyle.NormalFocus)
         Catch ex As Exception
@@ -459,25 +459,25 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub AboutUsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AboutUsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AboutUsToolStripMenuItem.Click
         frmAboutBox.MdiParent = Me
         frmAboutBox.Show()
         frmAboutBox.Activate()
     End Sub
 
-    Private Sub UserGroupToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub UserGroupToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles UserGroupToolStripMenuItem.Click
         frmUserGroups.MdiParent = Me
         frmUserGroups.Show()
         frmUserGroups.Activate()
     End Sub
 
-    Private Sub ChangePasswordToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ChangePasswordToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles ChangePasswordToolStripMenuItem1.Click
         frmChangePassword.MdiParent = Me
         frmChangePassword.Show()
         frmChangePassword.Activate()
     End Sub
 
-    Private Sub UserToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub UserToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles UserToolStripMenuItem.Click
         frmUser.MdiParent = Me
         frmUser.Show()
         frmUser.Activate()

@@ -132,7 +132,7 @@ Partial Public Class frmMain
         frmEmployee.Activate()
     End Sub
 
-    Private Sub ToolStripStatusUrl_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusUrl_Click(sender As Object, e As EventArgs) Handles ToolStripStatusUrl.Click
         ' The link opens only when PNAME is exactly this value. Any other value makes the click do
         ' nothing.
         If PNAME = "VENDOR CO" Then
