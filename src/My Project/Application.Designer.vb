@@ -19,7 +19,7 @@ Namespace My
         ' mdlStartUp.StartUp reads ServerName.ini (or asks for it) and restores the first-run
         ' databases before the main form loads.
         Private Sub MyApplication_Startup(sender As Object, e As Global.Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
-            StartUp()
+            mdlStartUp.StartUp()
         End Sub
     End Class
 
