@@ -119,6 +119,12 @@ Public Class frmBarcodeManager
         End Try
     End Sub
 
+    Private Sub btnRemove_Click(sender As Object, e As EventArgs) Handles btnRemove.Click
+        For Each it As ListViewItem In lv.CheckedItems.Cast(Of ListViewItem).ToList
+            lv.Items.Remove(it)
+        Next
+    End Sub
+
     Private Sub btnChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChange.Click
         Dim ItemId As Integer
         Dim BatchType As String

@@ -28,6 +28,7 @@ Partial Class frmBoardRateUpdate
         Me.txtPath = New System.Windows.Forms.TextBox()
         Me.lblPath = New System.Windows.Forms.Label()
         Me.btnSave = New System.Windows.Forms.Button()
+        Me.btnExport = New System.Windows.Forms.Button()
         Me.chkFileExport = New System.Windows.Forms.CheckBox()
         Me.tabMain = New System.Windows.Forms.TabControl()
         Me.tabGeneral = New System.Windows.Forms.TabPage()
@@ -155,6 +156,12 @@ Partial Class frmBoardRateUpdate
         Me.tabGeneral.Controls.Add(Me.grd)
         Me.tabGeneral.Controls.Add(Me.chkFileExport)
         Me.tabGeneral.Controls.Add(Me.btnSave)
+        Me.tabGeneral.Controls.Add(Me.btnExport)
+        Me.btnExport.Location = New System.Drawing.Point(520, 12)
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.Size = New System.Drawing.Size(91, 23)
+        Me.btnExport.Text = "Export"
+        Me.btnExport.UseVisualStyleBackColor = True
         Me.tabGeneral.Controls.Add(Me.btnBrowse)
         Me.tabGeneral.Controls.Add(Me.txtPath)
         Me.tabGeneral.Controls.Add(Me.lblPath)
@@ -522,6 +529,7 @@ Partial Class frmBoardRateUpdate
     Friend WithEvents txtPath As System.Windows.Forms.TextBox
     Friend WithEvents lblPath As System.Windows.Forms.Label
     Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents btnExport As System.Windows.Forms.Button
     Friend WithEvents chkFileExport As System.Windows.Forms.CheckBox
     Friend WithEvents tabMain As System.Windows.Forms.TabControl
     Friend WithEvents tabGeneral As System.Windows.Forms.TabPage

@@ -206,7 +206,7 @@ Public Class frmBoardRateUpdate
         End Try
     End Sub
 
-    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
         Export()
     End Sub
     Public Sub Export()

@@ -28,6 +28,7 @@ Partial Class frmControlPanel
         Me.Label1 = New System.Windows.Forms.Label()
         Me.dgv = New System.Windows.Forms.DataGridView()
         Me.chkSelect = New System.Windows.Forms.CheckBox()
+        Me.Button1 = New System.Windows.Forms.Button()
         CType(Me.dgv, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -84,6 +85,12 @@ Partial Class frmControlPanel
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(885, 512)
+        Me.Button1.Location = New System.Drawing.Point(588, 233)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(125, 25)
+        Me.Button1.Text = "Network"
+        Me.Button1.UseVisualStyleBackColor = True
+        Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.chkSelect)
         Me.Controls.Add(Me.dgv)
         Me.Controls.Add(Me.Label1)
@@ -105,4 +112,5 @@ Partial Class frmControlPanel
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents dgv As System.Windows.Forms.DataGridView
     Friend WithEvents chkSelect As System.Windows.Forms.CheckBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
 End Class

@@ -34,7 +34,7 @@ Public Class frmControlPanel
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If My.Computer.Network.Ping("192.168.43.139") Then
+        If My.Computer.Network.Ping(DataSource.Split("\")(0).Split(",")(0)) Then
 
             MsgBox("connected")
 
@@ -42,7 +42,7 @@ Public Class frmControlPanel
 
     End Sub
 
-    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If ServerModel.ToUpper = "CLIENT" Then
 
             If My.Computer.Network.IsAvailable = False Then

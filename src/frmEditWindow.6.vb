@@ -339,7 +339,7 @@ Partial Public Class frmEditWindow
         End Try
     End Sub
 
-    Private Sub btnSearch_Click(sender As Object, e As EventArgs)
+    Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnShow.Click
         FillGrid()
     End Sub
 
