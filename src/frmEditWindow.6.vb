@@ -133,15 +133,15 @@ Partial Public Class frmEditWindow
                     frmCounter.Show()
                     frmCounter.Activate()
                 Case "Size"
-                    frmSize.MdiParent = Me
+                    frmSize.MdiParent = frmMain
                     frmSize.Show()
                     frmSize.Activate()
                 Case "Unit"
-                    frmUnit.MdiParent = Me
+                    frmUnit.MdiParent = frmMain
                     frmUnit.Show()
                     frmUnit.Activate()
-                Case "GroupItem"
-                    frmGroupItem.MdiParent = Me
+                Case "Group Item"
+                    frmGroupItem.MdiParent = frmMain
                     frmGroupItem.Show()
                     frmGroupItem.Activate()
                 Case "Users"
