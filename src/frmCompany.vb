@@ -124,7 +124,7 @@ Public Class frmCompany
                 If System.IO.Directory.Exists("C:\TSDATA\Temp") = False Then System.IO.Directory.CreateDirectory("C:\TSDATA\Temp")
                 Dim TempFileDestination As String = "C:\TSDATA\Temp\BKUP.BAK"
                 If System.IO.File.Exists(TempFileDestination) Then System.IO.File.Delete(TempFileDestination)
-                System.IO.File.Copy(txtBackupPath.Text, TempFileDestination)
+                System.IO.File.Copy(txtBackupPath.Text, TempFileDestination, True)
 
                 Dim objServCon As New clsServerConnect
                 Dim ldtbl As DataTable = objServCon.GetDataTable("RESTORE FILELISTONLY FROM DISK = '" & TempFileDestination & "'")
