@@ -16,18 +16,21 @@ Partial Public Class frmNewSTDPrint
             ThisPreview.PrintPreviewControl.Zoom = 1
             ThisPreview.Width = 1000
             ThisPreview.Height = 700
-            Dim PrintButton As ToolStripButton = New ToolStripButton()
-            ' The preview dialog's second child control is taken to be its ToolStrip. The first
-            ' image in its ImageList is reused so the replacement button looks like the built-in
-            ' print button.
-            PrintButton.Image = CType(ThisPreview.Controls(1), ToolStrip).ImageList.Images(0)
-            PrintButton.ToolTipText = "Print"
-            PrintButton.DisplayStyle = ToolStripItemDisplayStyle.Image
-            ' Add an event handler when the print button is clicked.
-            AddHandler PrintButton.Click, AddressOf PrintToolStripButton_Click
-            ' remove the old print button and add the new one to the print preview dialog.
-            CType(ThisPreview.Controls(1), ToolStrip).Items.RemoveAt(0)
-            CType(ThisPreview.Controls(1), ToolStrip).Items.Insert(0, PrintButton)
+            ' Mono's preview dialog has no ToolStrip (its print button prints the document as is).
+            If TypeOf ThisPreview.Controls(1) Is ToolStrip Then
+                Dim PrintButton As ToolStripButton = New ToolStripButton()
+                ' The preview dialog's second child control is taken to be its ToolStrip. The first
+                ' image in its ImageList is reused so the replacement button looks like the built-in
+                ' print button.
+                PrintButton.Image = CType(ThisPreview.Controls(1), ToolStrip).ImageList.Images(0)
+                PrintButton.ToolTipText = "Print"
+                PrintButton.DisplayStyle = ToolStripItemDisplayStyle.Image
+                ' Add an event handler when the print button is clicked.
+                AddHandler PrintButton.Click, AddressOf PrintToolStripButton_Click
+                ' remove the old print button and add the new one to the print preview dialog.
+                CType(ThisPreview.Controls(1), ToolStrip).Items.RemoveAt(0)
+                CType(ThisPreview.Controls(1), ToolStrip).Items.Insert(0, PrintButton)
+            End If
 
             Dim pd As New Printing.PrintDocument
             pd = PreparePrintDocument()

@@ -27,6 +27,24 @@ Partial Public Class frmNewSTDPrint
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The document Print and PrintPreview use: A4 within the margins typed on the layout, the page
+    ''' and row counters back at the start of each printing (the preview's own print button prints
+    ''' the same document again), the voucher's values in the labels (VoucherDocument).
+    ''' </summary>
+    Private Function PreparePrintDocument() As PrintDocument
+        Dim L As Integer = Convert.ToInt32(txtMarginL.Text)
+        Dim T As Integer = Convert.ToInt32(txtMarginT.Text)
+        Dim R As Integer = PaperWidth - L - Convert.ToInt32(txtMarginWidth.Text)
+        Dim B As Integer = PaperHeight - T - Convert.ToInt32(txtMarginHeight.Text)
+        Dim pd As PrintDocument = VoucherDocument(frm, Printer, pl, PaperWidth, PaperHeight, New Margins(L, R, T, B))
+        AddHandler pd.BeginPrint, Sub()
+                                      PageNo = 0 : LineCount = 0 : Lines = 0
+                                  End Sub
+        AddHandler pd.PrintPage, AddressOf pd_PrintPage
+        Return pd
+    End Function
+
     Sub LoadWindow(ByVal _frm As Object, Optional ByVal _PrintScheme As String = "STDPrint", Optional ByVal _Printer As String = "")
         frm = _frm
         PrintScheme = _PrintScheme
@@ -482,6 +500,76 @@ Partial Public Class frmNewSTDPrint
         Else
             UD.Enabled = False
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Ticks each tree element as the saved layout shows it (its Visible entry), as frmSTDPrint's
+    ''' TreeLoad does; without a saved layout the ticks stay as designed.
+    ''' </summary>
+    Sub TreeLoad()
+        Dim Q As String = Path & "\" & frm.VchType & "_" & PrintScheme & ".xml"
+        If Not File.Exists(Q) Then Exit Sub
+        Dim Doc As New Xml.XmlDocument
+        Doc.Load(Q)
+        For Each Part As TreeNode In tv.Nodes
+            For Each Node As TreeNode In Part.Nodes
+                Dim V As Xml.XmlNode = Doc.SelectSingleNode("/WindowsPrint/" & Part.Name & If(Part.Name = "Detail", "/Items/", "/") & Node.Name & "/Visible")
+                If V IsNot Nothing Then Node.Checked = Convert.ToBoolean(V.InnerText)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Places the item grid under the header within the margins, as frmSTDPrint's Ctrl_Settings
+    ''' does: the heading row, row 0 for the items (20 per item in fixed mode, else the footer
+    ''' height less 45) and row 1 for the totals.
+    ''' </summary>
+    Private Sub Ctrl_Settings()
+        dgv.Location = New Point(Convert.ToInt32(txtMarginL.Text), Convert.ToInt32(txtMarginT.Text) + Convert.ToInt32(txtHeaderHeight.Text))
+        dgv.Width = Convert.ToInt32(txtMarginWidth.Text)
+        dgv.ColumnHeadersHeight = If(chkHeaderDoubleHeight.Checked, 40, 20)
+        dgv.Rows(0).Height = If(rdoFix.Checked, 20 * UD.Value, Convert.ToInt32(txtFooterHeight.Text) - 45)
+        dgv.Rows(1).Height = 20
+        dgv.Height = dgv.ColumnHeadersHeight + dgv.Rows(0).Height + dgv.Rows(1).Height
+        dgv.ColumnHeadersDefaultCellStyle.Font = New Font(cboItemFont.Text, Val(txtItemSize.Text))
+    End Sub
+
+    Private Sub btnUpdate1_Click(sender As Object, e As EventArgs) Handles btnUpdate1.Click
+        Try
+            dgv.Columns(Index).HeaderText = txtCaption1.Text
+            dgv.Columns(Index).Width = Convert.ToInt32(txtWidth1.Text)
+            If cboAlignment.Text = "Left" Then dgv.Columns(Index).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            If cboAlignment.Text = "Center" Then dgv.Columns(Index).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+            If cboAlignment.Text = "Right" Then dgv.Columns(Index).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
+        Dim dlg As New OpenFileDialog With {.Filter = "JPG Files (*.jpg)|*.jpg|JPEG Files (*.jpeg)|*.jpeg|PNG Files (*.png)|*.png|GIF Files (*.gif)|*.gif"}
+        If dlg.ShowDialog() = DialogResult.OK Then txtPath.Text = dlg.FileName
+    End Sub
+
+    ''' <summary>
+    ''' Copies a chosen picture over the company's Logo.jpg (FLogo.jpg for the footer logo), which
+    ''' LoadWindow reads, and places the selected logo where the boxes say.
+    ''' </summary>
+    Private Sub btnUpdate2_Click(sender As Object, e As EventArgs) Handles btnUpdate2.Click
+        Try
+            If txtPath.Text <> "" Then
+                Dim Q As String = Application.StartupPath & "//Resources//" & GCompanyCode & "//" & If(pbLogo.Name = "FooterLogo", "FLogo", "Logo") & ".jpg"
+                ' The old picture holds its file open until disposed.
+                If pbLogo.BackgroundImage IsNot Nothing Then pbLogo.BackgroundImage.Dispose()
+                File.Copy(txtPath.Text, Q, True)
+                pbLogo.BackgroundImage = Image.FromFile(Q)
+            End If
+            pbLogo.Location = New Point(Convert.ToInt32(txtLX.Text), Convert.ToInt32(txtLY.Text))
+            pbLogo.Width = Convert.ToInt32(txtLWidth.Text)
+            pbLogo.Height = Convert.ToInt32(txtLHeight.Text)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
 End Class

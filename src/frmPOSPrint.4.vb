@@ -40,18 +40,21 @@ Partial Public Class frmPOSPrint
             'SET DESIRED SIZE
             pdp.Width = 1000
             pdp.Height = 700
-            'CREATE TO TOOL BUTTON TO ENCLOSE THE PRINT EVENT/STRUCTURE
-            Dim tb As New ToolStripButton
-            'ADD THE TOOL BUTTON CONTAINING THE PRINTER IMAGE
-            tb.Image = DirectCast(DirectCast(pdp.Controls(1), ToolStrip).ImageList.Images(0), Image)
-            tb.ToolTipText = "Print"
-            tb.DisplayStyle = ToolStripItemDisplayStyle.Image
-            'ADD EVENTHANDLER TO THE BUTTON'X SPAREPART
-            'TO PRINT WHEN THE BUTTON IS CLICKED ON THE PREVIEW WINDOW
-            AddHandler tb.Click, AddressOf PrintPreview_PrintClick
-            'REMOVE THE EXISTING PRINT BUTTON AND RE-INSERT A NEW ONE WITHE EVENT STRUCTURE ENCLOSED
-            DirectCast(pdp.Controls(1), ToolStrip).Items.RemoveAt(0)
-            DirectCast(pdp.Controls(1), ToolStrip).Items.Insert(0, tb)
+            ' Mono's preview dialog has no ToolStrip (its print button prints the document as is).
+            If TypeOf pdp.Controls(1) Is ToolStrip Then
+                'CREATE TO TOOL BUTTON TO ENCLOSE THE PRINT EVENT/STRUCTURE
+                Dim tb As New ToolStripButton
+                'ADD THE TOOL BUTTON CONTAINING THE PRINTER IMAGE
+                tb.Image = DirectCast(DirectCast(pdp.Controls(1), ToolStrip).ImageList.Images(0), Image)
+                tb.ToolTipText = "Print"
+                tb.DisplayStyle = ToolStripItemDisplayStyle.Image
+                'ADD EVENTHANDLER TO THE BUTTON'X SPAREPART
+                'TO PRINT WHEN THE BUTTON IS CLICKED ON THE PREVIEW WINDOW
+                AddHandler tb.Click, AddressOf PrintPreview_PrintClick
+                'REMOVE THE EXISTING PRINT BUTTON AND RE-INSERT A NEW ONE WITHE EVENT STRUCTURE ENCLOSED
+                DirectCast(pdp.Controls(1), ToolStrip).Items.RemoveAt(0)
+                DirectCast(pdp.Controls(1), ToolStrip).Items.Insert(0, tb)
+            End If
             '*************************************************
             'PASS SOME USEFUL ARGUMENTS TO THE PRINT DOCUMENT
             Dim pd As New PrintDocument
@@ -70,6 +73,21 @@ Partial Public Class frmPOSPrint
         ' Builds a fresh document rather than reusing the previewed one.
         Print()
     End Sub
+
+    ''' <summary>
+    ''' The document Print and PrintPreview use: roll paper as wide as the layout and long enough for
+    ''' every row on two lines, the row counters back at the start of each printing (the preview's
+    ''' own print button prints the same document again), the voucher's values in the labels
+    ''' (VoucherDocument).
+    ''' </summary>
+    Private Function PreparePrintDocument() As PrintDocument
+        Dim pd As PrintDocument = VoucherDocument(frm, Printer, pl, Convert.ToInt32(txtPaperWidth.Text), pl.Height + frm.grd.Rows * 50, New Margins(0, 0, 0, 0))
+        AddHandler pd.BeginPrint, Sub()
+                                      LineCount = 0 : Lines = 0
+                                  End Sub
+        AddHandler pd.PrintPage, AddressOf pd_PrintPage
+        Return pd
+    End Function
     '###################################################################################################
 
 

@@ -32,17 +32,20 @@ Partial Public Class frmRollPrint
             dlg.PrintPreviewControl.Zoom = 1
             dlg.Width = 1000
             dlg.Height = 700
-            Dim sb As New ToolStripButton
-            ' The new button reuses the image of the preview toolstrip's first button, so this
-            ' depends on the dialog's control order.
-            sb.Image = CType(dlg.Controls(1), ToolStrip).ImageList.Images(0)
-            sb.ToolTipText = "Print"
-            sb.DisplayStyle = ToolStripItemDisplayStyle.Image
-            AddHandler sb.Click, AddressOf Me.PrintPreview_PrintClick
-            ' Swapping the built-in print button routes printing through Print, so the cash drawer
-            ' option also applies from preview.
-            CType(dlg.Controls(1), ToolStrip).Items.RemoveAt(0)
-            CType(dlg.Controls(1), ToolStrip).Items.Insert(0, sb)
+            ' Mono's preview dialog has no ToolStrip (its print button prints the document as is).
+            If TypeOf dlg.Controls(1) Is ToolStrip Then
+                Dim sb As New ToolStripButton
+                ' The new button reuses the image of the preview toolstrip's first button, so this
+                ' depends on the dialog's control order.
+                sb.Image = CType(dlg.Controls(1), ToolStrip).ImageList.Images(0)
+                sb.ToolTipText = "Print"
+                sb.DisplayStyle = ToolStripItemDisplayStyle.Image
+                AddHandler sb.Click, AddressOf Me.PrintPreview_PrintClick
+                ' Swapping the built-in print button routes printing through Print, so the cash drawer
+                ' option also applies from preview.
+                CType(dlg.Controls(1), ToolStrip).Items.RemoveAt(0)
+                CType(dlg.Controls(1), ToolStrip).Items.Insert(0, sb)
+            End If
 
             Dim pd As New PrintDocument
             pd = PreparePrintDocument()
@@ -56,6 +59,21 @@ Partial Public Class frmRollPrint
     Private Sub PrintPreview_PrintClick(ByVal sender As Object, ByVal e As EventArgs)
         Print()
     End Sub
+
+    ''' <summary>
+    ''' The document Print and PrintPreview use: roll paper as wide as the layout and long enough for
+    ''' every row on two lines, the row counters back at the start of each printing (the preview's
+    ''' own print button prints the same document again), the voucher's values in the labels
+    ''' (VoucherDocument).
+    ''' </summary>
+    Private Function PreparePrintDocument() As PrintDocument
+        Dim pd As PrintDocument = VoucherDocument(frm, Printer, pl, Convert.ToInt32(txtPaperWidth.Text), pl.Height + frm.grd.Rows * 50, New Margins(0, 0, 0, 0))
+        AddHandler pd.BeginPrint, Sub()
+                                      LineCount = 0 : Lines = 0
+                                  End Sub
+        AddHandler pd.PrintPage, AddressOf pd_PrintPage
+        Return pd
+    End Function
     Private Sub Ctrl_Settings()
         Try
 

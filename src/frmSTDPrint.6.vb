@@ -15,14 +15,17 @@ Partial Public Class frmSTDPrint
             oPrintPreviewDlg.Width = 1000
             oPrintPreviewDlg.Height = 700
 
-            'To reset the print preview button
-            Dim pbtn As New ToolStripButton()
-            pbtn.Image = DirectCast(oPrintPreviewDlg.Controls(1), ToolStrip).ImageList.Images(0)
-            pbtn.ToolTipText = "Print"
-            pbtn.DisplayStyle = ToolStripItemDisplayStyle.Image
-            AddHandler pbtn.Click, AddressOf Me.PrintToolStripButton_Click
-            DirectCast(oPrintPreviewDlg.Controls(1), ToolStrip).Items.RemoveAt(0)
-            DirectCast(oPrintPreviewDlg.Controls(1), ToolStrip).Items.Insert(0, pbtn)
+            ' Mono's preview dialog has no ToolStrip (its print button prints the document as is).
+            If TypeOf oPrintPreviewDlg.Controls(1) Is ToolStrip Then
+                'To reset the print preview button
+                Dim pbtn As New ToolStripButton()
+                pbtn.Image = DirectCast(oPrintPreviewDlg.Controls(1), ToolStrip).ImageList.Images(0)
+                pbtn.ToolTipText = "Print"
+                pbtn.DisplayStyle = ToolStripItemDisplayStyle.Image
+                AddHandler pbtn.Click, AddressOf Me.PrintToolStripButton_Click
+                DirectCast(oPrintPreviewDlg.Controls(1), ToolStrip).Items.RemoveAt(0)
+                DirectCast(oPrintPreviewDlg.Controls(1), ToolStrip).Items.Insert(0, pbtn)
+            End If
 
             Dim oPrintDoc As New PrintDocument()
             oPrintDoc = PreparePrintDocument()
@@ -38,6 +41,24 @@ Partial Public Class frmSTDPrint
     Private Sub PrintPreview_PrintClick(sender As Object, e As EventArgs)
         Print()
     End Sub
+
+    ''' <summary>
+    ''' The document Print and PrintPreview use: A4 within the margins typed on the layout, the page
+    ''' and row counters back at the start of each printing (the preview's own print button prints
+    ''' the same document again), the voucher's values in the labels (VoucherDocument).
+    ''' </summary>
+    Private Function PreparePrintDocument() As PrintDocument
+        Dim L As Integer = Convert.ToInt32(txtMarginL.Text)
+        Dim T As Integer = Convert.ToInt32(txtMarginT.Text)
+        Dim R As Integer = PaperWidth - L - Convert.ToInt32(txtMarginWidth.Text)
+        Dim B As Integer = PaperHeight - T - Convert.ToInt32(txtMarginHeight.Text)
+        Dim pd As PrintDocument = VoucherDocument(frm, Printer, pl, PaperWidth, PaperHeight, New Margins(L, R, T, B))
+        AddHandler pd.BeginPrint, Sub()
+                                      PageNo = 0 : LineCount = 0 : Lines = 0
+                                  End Sub
+        AddHandler pd.PrintPage, AddressOf pd_PrintPage
+        Return pd
+    End Function
 
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
         Try
