@@ -405,7 +405,7 @@ Partial Public Class frmOpeningStock
         ' The printer choice is saved under the "TPV"/"PurchaseWindow" setting names.
         SaveSetting("TPV", "PurchaseWindow", "Printer", cboPrinter.Text)
     End Sub
-    Private Sub chkAutoPrint_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkAutoPrint_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutoPrint.CheckedChanged
         SaveSetting("TPV", "PurchaseWindow", "AutoPrint", chkAutoPrint.Checked)
     End Sub
     Public Sub BatchSearchLoad(ByVal BatchCode As String)

@@ -529,4 +529,168 @@ Partial Public Class frmPurchase
         Catch ex As Exception
         End Try
     End Sub
+    ''' <summary>
+    ''' Fills the active row from the item master, shows its stock and moves focus to the quantity
+    ''' cell. In barcode mode a System item gets a new batch code the way frmOpeningStock makes one.
+    ''' </summary>
+    Public Sub ItemLoad(ByVal ItemID As Integer)
+        Try
+            Dim ds As DataSet = obj.ExcuteSelectQuery("SELECT [ItemCode],[ItemName],[Unit],[MRP],[PRate],[CRate],[SRate],[PVAT],[BarCodeType],[BatchCode],[PIncl],[Expiry] FROM [tblItemMaster] WHERE [ItemID]=" & ItemID, False)
+            For Each row As DataRow In ds.Tables(0).Rows
+                Dim r As Integer = grd.ActiveCell.Row
+                grd.Cell(r, 1).Text = ItemID
+                If AdvancedSearch = True Then grd.Cell(r, 2).Text = row("ItemCode").ToString
+                grd.Cell(r, 3).Text = row("ItemName").ToString
+                grd.Cell(r, 16).Text = row("MRP").ToString
+                grd.Cell(r, PRat).Text = row("PRate").ToString
+                grd.Cell(r, CRat).Text = row("CRate").ToString
+                grd.Cell(r, Rat).Text = row("SRate").ToString
+                grd.Cell(r, PInc).Text = row("PIncl").ToString
+                grd.Cell(r, Exp).Text = row("Expiry").ToString
+                grd.Cell(r, Unt).Text = row("Unit").ToString
+                grd.Cell(r, TPer).Text = 0
+                If cboTaxType.Text = "VAT" Then grd.Cell(r, TPer).Text = row("PVAT").ToString
+                If BarCode = True Then
+                    grd.Cell(r, BCT).Text = row("BarCodeType").ToString
+                    If row("BarCodeType").ToString = "System" Then
+                        Dim Count As Integer = 1
+                        For i As Integer = 1 To grd.Rows - 2
+                            If grd.Cell(i, NBc).Text = "True" Then Count = Count + 1
+                        Next
+                        grd.Cell(r, 6).Text = GPrefixBatch + CStr(1000 + obj.GetBatchID("AN", "tblBatch", "System") + Count)
+                        grd.Cell(r, NBc).Text = "True"
+                        Dim dsBatch As DataSet = obj.ExcuteSelectQuery("SELECT [BatchCode] FROM [tblBatch] WHERE [ItemID]=" & ItemID & " ORDER BY [BatchCode]", False)
+                        grd.ComboBox(6).Items.Clear()
+                        For Each drBatch As DataRow In dsBatch.Tables(0).Rows
+                            grd.ComboBox(6).Items.Add(drBatch("BatchCode").ToString)
+                        Next
+                    Else
+                        grd.Cell(r, 6).Text = row("BatchCode").ToString
+                    End If
+                End If
+                ' One empty row always stays at the bottom for the next item.
+                If r = grd.Rows - 1 Then grd.Rows = grd.Rows + 1
+                grd.Cell(r, Qty).SetFocus()
+                lblSOH.Text = Math.Round(obj.QOH("SELECT SUM([QtyIN]- [QtyOut]+[FreeQtyIN]- [FreeQtyOut]) AS Balance FROM [tblStockHistory] WHERE [CostCenterId]=" & CType(cboCostCenter.SelectedItem, mdlMain.ValueDescriptionPair).Value & " AND [ItemId]=" & ItemID), GQtyRound).ToString(FixQFormat)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Works out one row from quantity, purchase rate, discount and tax (taken out of the amount
+    ''' when PInc is True, added on top otherwise), then the totals.
+    ''' </summary>
+    Public Sub Calculation(ByVal Row As Integer)
+        grd.Cell(Row, GroAmt).Text = Math.Round(Val(grd.Cell(Row, Qty).Text) * Val(grd.Cell(Row, PRat).Text), GCurrencyRound).ToString(FixCFormat)
+        ' A discount amount typed by the user is kept rather than worked out from the percentage.
+        If grd.ActiveCell.Col <> DisAmt Then grd.Cell(Row, DisAmt).Text = Math.Round(Val(grd.Cell(Row, GroAmt).Text) * Val(grd.Cell(Row, DisPer).Text) / 100, GCurrencyRound).ToString("0.00")
+        grd.Cell(Row, Amt).Text = Math.Round(Val(grd.Cell(Row, GroAmt).Text) - Val(grd.Cell(Row, DisAmt).Text), GCurrencyRound).ToString(FixCFormat)
+        Dim TaxPer As Double = Val(grd.Cell(Row, TPer).Text)
+        If grd.Cell(Row, PInc).Text = "True" Then
+            grd.Cell(Row, TaxAmt).Text = Math.Round(Val(grd.Cell(Row, Amt).Text) * TaxPer / (100 + TaxPer), GCurrencyRound).ToString(FixCFormat)
+            grd.Cell(Row, txbl).Text = Math.Round(Val(grd.Cell(Row, Amt).Text) - Val(grd.Cell(Row, TaxAmt).Text), GCurrencyRound).ToString(FixCFormat)
+        Else
+            grd.Cell(Row, TaxAmt).Text = Math.Round(Val(grd.Cell(Row, Amt).Text) * TaxPer / 100, GCurrencyRound).ToString(FixCFormat)
+            grd.Cell(Row, txbl).Text = grd.Cell(Row, Amt).Text
+        End If
+        If TaxPer = 0 Then grd.Cell(Row, Ntxbl).Text = grd.Cell(Row, txbl).Text Else grd.Cell(Row, Ntxbl).Text = 0
+        grd.Cell(Row, NetAmt).Text = Math.Round(Val(grd.Cell(Row, txbl).Text) + Val(grd.Cell(Row, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString(FixCFormat)
+        Summation()
+    End Sub
+    ''' <summary>
+    ''' Totals of the item rows (row 0 is the header, the last row the empty entry row). The bill
+    ''' total follows the formula of the discount and expense handlers.
+    ''' </summary>
+    Public Sub Summation()
+        Dim Q, F, G, D, A, T, X, NT, N As Double
+        For i As Integer = 1 To grd.Rows - 2
+            Q += Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(i, Free).Text)
+            F += Val(grd.Cell(i, Free).Text)
+            G += Val(grd.Cell(i, GroAmt).Text)
+            D += Val(grd.Cell(i, DisAmt).Text)
+            A += Val(grd.Cell(i, Amt).Text)
+            T += Val(grd.Cell(i, TaxAmt).Text)
+            ' Zero-rated rows count in the non-taxable total only.
+            If Val(grd.Cell(i, TPer).Text) <> 0 Then X += Val(grd.Cell(i, txbl).Text)
+            NT += Val(grd.Cell(i, Ntxbl).Text)
+            N += Val(grd.Cell(i, NetAmt).Text)
+        Next
+        lblQty.Text = Math.Round(Q, GQtyRound).ToString(FixQFormat)
+        lblFree.Text = Math.Round(F, GQtyRound).ToString(FixQFormat)
+        lblGrossAmt.Text = Math.Round(G, GCurrencyRound).ToString(FixCFormat)
+        lblItemDiscount.Text = D.ToString("0.00")
+        lblAmount.Text = Math.Round(A, GCurrencyRound).ToString(FixCFormat)
+        lblTaxAmt.Text = Math.Round(T, GCurrencyRound).ToString(FixCFormat)
+        lblTaxableAmt.Text = Math.Round(X, GCurrencyRound).ToString(FixCFormat)
+        lblNonTaxAmt.Text = Math.Round(NT, GCurrencyRound).ToString(FixCFormat)
+        lblNetAmt.Text = Math.Round(N, GCurrencyRound).ToString(FixCFormat)
+        lblTotal.Text = Val(lblNetAmt.Text) - Val(txtDiscount.Text) + Val(txtRoundOff.Text)
+        If GIncludeExpense = True Then lblTotal.Text = Val(lblTotal.Text) + Val(txtOtherExpense.Text) + Val(txtFreightCharge.Text)
+        lblTotal.Text = Math.Round(Val(lblTotal.Text), GBillAmountRound).ToString(FixBFormat)
+    End Sub
+    ''' <summary>
+    ''' Clears the voucher for a new entry. SOP and DNP are kept, because LoadData clears through
+    ''' here while a purchase order or receipt note is being taken over.
+    ''' </summary>
+    Public Sub NewEntry()
+        grd.Rows = 1
+        grd.Rows = 2
+        lblSOH.Text = "0.00"
+        txtOtherExpense.Text = "0.00"
+        txtCustomsDuty.Text = "0.00"
+        txtFreightCharge.Text = "0.00"
+        txtCostFactor.Text = "0.00"
+        txtDiscountPer.Text = "0.00"
+        txtDiscount.Text = "0.00"
+        txtInvDisPer.Text = "0.00"
+        txtInvDiscount.Text = "0.00"
+        txtRoundOff.Text = "0.00"
+        Summation()
+        txtNarration.Text = ""
+        txtLPONo.Text = ""
+        ' Both numbers start as the next one of this voucher type, as Bind lists it.
+        txtRefNo.Text = obj.GetVchID("AN", "tblPurchase", VchType).ToString
+        txtInvNo.Text = txtRefNo.Text
+        cboParty.Text = ""
+        lblLedgerBalance.Text = ""
+        strSql = ""
+        Try
+            dtpDate.Value = LoginDate
+        Catch ex As Exception
+        End Try
+    End Sub
+    Private Sub grd_KeyDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd.KeyDown
+        ' F8 deletes the current item row; the header and the entry row stay.
+        If e.KeyCode = Keys.F8 Then
+            If grd.ActiveCell.Row > 0 And grd.ActiveCell.Row < grd.Rows - 1 Then
+                grd.Row(grd.ActiveCell.Row).Delete()
+                Summation()
+            End If
+        End If
+    End Sub
+    Private Sub grd_KeyUp(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd.KeyUp
+        ' Quantity, free, rate and discount changes recompute the row.
+        If grd.ActiveCell.Row > 0 And grd.ActiveCell.Row < grd.Rows - 1 Then
+            Select Case grd.ActiveCell.Col
+                Case Qty, Free, PRat, DisPer, DisAmt
+                    Calculation(grd.ActiveCell.Row)
+            End Select
+        End If
+    End Sub
+    ''' <summary>
+    ''' Looks in dtBatch, the batches SaveBill read for the voucher's batch codes.
+    ''' </summary>
+    Function CheckBatchExist(ByVal BatchCode As String) As Boolean
+        For Each dr As DataRow In dtBatch.Rows
+            If dr("BatchCode").ToString.ToUpper = BatchCode.ToUpper Then CheckBatchExist = True
+        Next
+    End Function
+    ''' <summary>
+    ''' True when dtBatch holds the batch code for another item.
+    ''' </summary>
+    Function CheckDuplicateExist(ByVal BatchCode As String, ByVal ItemID As Integer) As Boolean
+        For Each dr As DataRow In dtBatch.Rows
+            If dr("BatchCode").ToString.ToUpper = BatchCode.ToUpper And Val(dr("ItemID")) <> ItemID Then CheckDuplicateExist = True
+        Next
+    End Function
 End Class

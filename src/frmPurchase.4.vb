@@ -9,6 +9,11 @@ Partial Public Class frmPurchase
     Inherits System.Windows.Forms.Form
 
 #Region "Vouchers Save"
+    Private Sub Save(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
+        If Not Savings = True Then
+            Call SaveBill()
+        End If
+    End Sub
     Public Sub SaveBill()
         Dim strQry As String
         Dim lPartyID As Integer

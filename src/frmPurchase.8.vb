@@ -234,10 +234,10 @@ Partial Public Class frmPurchase
             Calculation(i)
         Next
     End Sub
-    Private Sub cboPrinter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboPrinter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPrinter.SelectedIndexChanged
         SaveSetting("TPV", "PurchaseWindow", "Printer", cboBarcodePrinter.Text)
     End Sub
-    Private Sub chkAutoPrint_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkAutoPrint_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutoPrint.CheckedChanged
         SaveSetting("TPV", "PurchaseWindow", "AutoPrint", chkBarcodePrint.Checked)
     End Sub
     Private Sub cboPurchaseOrder_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPurchaseOrder.SelectedIndexChanged

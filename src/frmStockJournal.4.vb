@@ -354,4 +354,66 @@ Partial Public Class frmStockJournal
         lblNetAmt.Text = Math.Round(Val(lblNetAmt.Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString(FixCFormat)
 
     End Sub
+    ''' <summary>
+    ''' Clears the voucher for a new entry and takes the next voucher number of this type.
+    ''' </summary>
+    Public Sub NewEntry()
+        grd.Rows = 1
+        grd.Rows = 2
+        lblSOH.Text = "0.00"
+        txtOtherExpense.Text = "0.00"
+        txtDiscountPer.Text = "0.00"
+        txtDiscount.Text = "0.00"
+        txtInvDisPer.Text = "0.00"
+        txtInvDiscount.Text = "0.00"
+        txtRoundOff.Text = "0.00"
+        Summation()
+        txtNarration.Text = ""
+        txtInvNo.Text = obj.GetVchID("AN", "tblStockJournal", VchType).ToString
+        cboParty.Text = ""
+        strSql = ""
+        Try
+            dtpDate.Value = LoginDate
+        Catch ex As Exception
+        End Try
+    End Sub
+    Private Sub grd_KeyDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd.KeyDown
+        ' NEW [F3], EDIT [F4], DELETE [F8] ITEM, as the grid's tooltip says.
+        If e.KeyCode = Keys.F3 And grd.ActiveCell.Col = 4 Then
+            Dim frm As New frmItem
+            frm.MdiParent = frmMain
+            frm.LoadWindow(False, 0, True, Me)
+            frm.Show()
+            frm.Activate()
+        End If
+        If grd.ActiveCell.Row > 0 And grd.ActiveCell.Row < grd.Rows - 1 Then
+            If e.KeyCode = Keys.F4 And Val(grd.Cell(grd.ActiveCell.Row, 3).Text) <> 0 Then
+                Dim frm As New frmItem
+                frm.MdiParent = frmMain
+                frm.LoadWindow(True, Val(grd.Cell(grd.ActiveCell.Row, 3).Text), True, Me)
+                frm.Show()
+                frm.Activate()
+            End If
+            If e.KeyCode = Keys.F8 Then
+                grd.Row(grd.ActiveCell.Row).Delete()
+                Summation()
+            End If
+        End If
+    End Sub
+    Private Sub grd_KeyUp(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd.KeyUp
+        If grd.ActiveCell.Row > 0 And grd.ActiveCell.Row < grd.Rows - 1 Then
+            Select Case grd.ActiveCell.Col
+                Case 7, 8, 9, FreeOut, Rat
+                    Calculation(grd.ActiveCell.Row)
+                Case SRP, 16
+                    AutoPerCal(grd.ActiveCell.Row)
+                Case DisPer
+                    CalculateDisPer(grd.ActiveCell.Row)
+                Case DisAmt
+                    ' The percentage follows the typed amount, which Calculation then keeps.
+                    CalculateRevDis(grd.ActiveCell.Row)
+                    Calculation(grd.ActiveCell.Row)
+            End Select
+        End If
+    End Sub
 End Class

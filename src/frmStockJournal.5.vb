@@ -1,6 +1,12 @@
 Partial Public Class frmStockJournal
     Inherits System.Windows.Forms.Form
 
+    Private Sub Save(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
+        If Not Savings = True Then
+            Call SaveVoucher()
+        End If
+    End Sub
+
     Public Sub SaveVoucher()
         Dim strValue As String, VoucherId As Integer, PartyLedgerName As String, PartyId As Integer, RowIndex As Integer, BoolBatchCode As Boolean, blnQty As Boolean, blnPrice As Boolean, blnExpiry As Boolean
         Dim blnInsert As Boolean, Size As String = "<NA>"
