@@ -237,6 +237,8 @@ Partial Public Class frmAccountsDisplay
     End Sub
 
     Private Sub frmAccountsDisplay_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+        ' Draws the report a LoadWindow(name) or LoadAccWindow call stored before Show.
+        LoadWindow()
     End Sub
 
     Public Sub LoadWindow(ByVal _Display As String)

@@ -70,9 +70,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub LabelPrintToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        frmLabelPrint.MdiParent = Me
-        frmLabelPrint.Show()
-        frmLabelPrint.Activate()
+        frmBarcodePrint.MdiParent = Me
+        frmBarcodePrint.Show()
+        frmBarcodePrint.Activate()
     End Sub
 
     Private Sub QueryAnalyserToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles QueryAnalyserToolStripMenuItem.Click
@@ -153,9 +153,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub PayrollToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PayrollToolStripMenuItem.Click
-        frmPayroll.MdiParent = Me
-        frmPayroll.Show()
-        frmPayroll.Activate()
+        frmPayrollStatement.MdiParent = Me
+        frmPayrollStatement.Show()
+        frmPayrollStatement.Activate()
     End Sub
 
     Private Sub ChequeRegisterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChequeRegisterToolStripMenuItem.Click

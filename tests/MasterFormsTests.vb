@@ -18,7 +18,7 @@ Public Class MasterFormsTests
     End Sub
 
     ''' <summary>Runs Click and closes every message box it shows; answers how many there were.</summary>
-    Private Function Messages(Click As Action) As Integer
+    Private Function Messages(Click As System.Action) As Integer
         Dim n As Integer
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()

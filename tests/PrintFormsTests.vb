@@ -1,0 +1,194 @@
+Imports Xunit
+
+' The print layouts, driven from the voucher forms as a user drives them, against the SQL Server
+' stand-in (DEMO company, see TestSetup.vb) and the stand-in receipt printer: CUPS queue POS, whose
+' output lands in /tmp/printer/POS.out and is read back as text with ghostscript. Each test marks
+' its voucher with a token of its own and looks for it in what reached the printer after it started.
+<Collection("Database")>
+Public Class PrintFormsTests
+    Implements IDisposable
+    Const PrinterFile As String = "/tmp/printer/POS.out"
+    ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10)
+    ReadOnly obj As clsdbConnect
+    ' Shuts each modal window the forms open (message box, print preview) after handing it to Seen.
+    ReadOnly Closer As New Timer With {.Interval = 300}
+    Dim Seen As System.Action(Of Form)
+
+    Public Sub New()
+        obj = New clsdbConnect("")
+        UserGroupId = 1
+        FyStartDate = New Date(Today.Year, 1, 1)
+        FyEndDate = New Date(Today.Year, 12, 31)
+        LoginDate = Today
+        AddHandler Closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                        If Not f.Modal Then Continue For
+                                        If Seen IsNot Nothing Then Seen(f)
+                                        f.Close()
+                                    Next
+                                End Sub
+        Closer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Closer.Dispose()
+    End Sub
+
+    ' Prints the document a preview window shows (on the printer again, not the preview), so what
+    ' it shows can be read back.
+    Private Shared Sub PrintPreviewed(f As Form)
+        If Not TypeOf f Is PrintPreviewDialog Then Exit Sub
+        Dim pd As Printing.PrintDocument = CType(f, PrintPreviewDialog).Document
+        pd.PrintController = New Printing.StandardPrintController
+        pd.Print()
+    End Sub
+
+    ' The text of the pages the printer received from byte Start on, once Expected shows in it.
+    Private Shared Function Printed(Start As Long, Expected As String) As String
+        Dim Pages As String = ""
+        Dim Latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
+        For i As Integer = 1 To 100
+            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
+            Pages = ""
+            For Each Job As String In Latin1.GetString(All, Start, All.Length - Start).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries)
+                Dim Ps As String = IO.Path.GetTempFileName()
+                IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
+                Dim gs As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite -o - " & Ps) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Pages &= gs.StandardOutput.ReadToEnd()
+                gs.WaitForExit()
+                IO.File.Delete(Ps)
+            Next
+            If Pages.Contains(Expected) Then Exit For
+            Threading.Thread.Sleep(300)
+        Next
+        Return Pages
+    End Function
+
+    Private Shared Function PrinterEnd() As Long
+        Return New IO.FileInfo(PrinterFile).Length
+    End Function
+
+    ' A receipt of 1234.50 into CASH, numbered Token, saved in the database and opened in frmAccounts
+    ' as the search window opens a saved voucher.
+    Private Function SavedReceipt() As frmAccounts
+        Dim Id As Integer = obj.GetMaxID("[VchId]", "[tblAccountsVoucher]")
+        obj.ExecuteQuery("INSERT INTO [tblAccountsVoucher] ([VchId],[VchNo],[AN],[VchDate],[VchType],[ParentVoucher],[Ledger],[Amount],[Narration]) VALUES (" & Id & ",'" & Token & "',1,'" & Today.ToString("yyyy-MM-dd") & "','Receipt','Receipt','CASH',1234.5,'By " & Token & "')")
+        obj.ExecuteQuery("INSERT INTO [tblAccountsVoucherDetails] ([VchId],[DrLedger],[DrCr],[CrLedger],[InvId],[InvNo],[BillAmt],[Amount],[TaxPer],[TaxAmt],[NetAmt]) VALUES (" & Id & ",'CASH','Dr','SUNDRY " & Token & "',0,'',0,1234.5,0,0,1234.5)")
+        Dim f As New frmAccounts
+        f.LoadWindow("Receipt", "Receipt", True, Id)
+        f.Show()
+        f.cboPrinter.Items.Add("POS")
+        f.cboPrinter.Text = "POS"
+        Return f
+    End Function
+
+    Private Sub DeleteReceipt()
+        obj.ExecuteQuery("DELETE FROM [tblAccountsVoucherDetails] WHERE [VchId] IN (SELECT [VchId] FROM [tblAccountsVoucher] WHERE [VchNo]='" & Token & "')")
+        obj.ExecuteQuery("DELETE FROM [tblAccountsVoucher] WHERE [VchNo]='" & Token & "'")
+    End Sub
+
+    ' Print on a saved receipt (scheme STANDARD): the page has its number, ledger, amount and the
+    ' amount in words.
+    <Fact>
+    Public Sub ReceiptPrintsInTheStandardLayout()
+        Try
+            Dim f As frmAccounts = SavedReceipt()
+            f.cboPrintScheme.Text = "STANDARD"
+            Dim Start As Long = PrinterEnd()
+            f.Print()
+            f.Close()
+            Dim Page As String = Printed(Start, Token)
+            Assert.Contains("SUNDRY " & Token, Page)
+            Assert.Contains("1234.50", Page)
+            Assert.Contains(InWords("1234.50").Trim, Page)
+        Finally
+            DeleteReceipt()
+        End Try
+    End Sub
+
+    ' Print preview on a saved receipt (scheme Thermal Print) shows the receipt on roll paper.
+    <Fact>
+    Public Sub ReceiptPreviewsOnTheRoll()
+        Try
+            Dim f As frmAccounts = SavedReceipt()
+            f.cboPrintScheme.Text = "Thermal Print"
+            Dim Start As Long = PrinterEnd()
+            Seen = AddressOf PrintPreviewed
+            f.PrintPreview()
+            f.Close()
+            Dim Page As String = Printed(Start, Token)
+            Assert.Contains("SUNDRY " & Token, Page)
+            Assert.Contains("1234.50", Page)
+        Finally
+            DeleteReceipt()
+        End Try
+    End Sub
+
+    ' Print on a saved job card: the page has its number, customer, vehicle, item and total.
+    <Fact>
+    Public Sub JobCardPrints()
+        Dim Id As Integer = obj.GetMaxID("[JCId]", "[tblJobCard]")
+        Try
+            obj.ExecuteQuery("INSERT INTO [tblJobCard] ([JCId],[JCNo],[AN],[JCDate],[VchType],[ParentVoucher],[Party],[RegistrationNo],[DeliveryDate],[Qty],[Amount],[BillAmt],[Cancelled],[Processed]) VALUES (" & Id & ",'" & Token & "',1,'" & Today.ToString("yyyy-MM-dd") & "','JobCard','JobCard','Customer " & Token & "','KL-7 " & Token & "','" & Today.ToString("yyyy-MM-dd") & "',2,900,900,'False','False')")
+            obj.ExecuteQuery("INSERT INTO [tblJobCardDetails] ([JCId],[SlNo],[ItemCode],[ItemName],[Qty],[Rate],[Amount],[Unit]) VALUES (" & Id & ",1,'OIL','Engine oil " & Token & "',2,450,900,'NOS')")
+            Dim f As New frmJobCard
+            f.LoadWindow("JobCard", "JobCard", True, Id)
+            f.Show()
+            f.cboPrintScheme.Text = "STANDARD"
+            f.cboPrinter.Items.Add("POS")
+            f.cboPrinter.Text = "POS"
+            Dim Start As Long = PrinterEnd()
+            f.Print()
+            f.Close()
+            Dim Page As String = Printed(Start, Token)
+            Assert.Contains("Customer " & Token, Page)
+            Assert.Contains("KL-7 " & Token, Page)
+            Assert.Contains("Engine oil " & Token, Page)
+            Assert.Contains("Net Amount : 900", Page)
+        Finally
+            obj.ExecuteQuery("DELETE FROM [tblJobCardDetails] WHERE [JCId]=" & Id)
+            obj.ExecuteQuery("DELETE FROM [tblJobCard] WHERE [JCId]=" & Id)
+        End Try
+    End Sub
+
+    ' Each sales layout designer, opened from a sales bill: its preview shows the bill, and after
+    ' the invoice-number caption is changed and the layout saved, the next print of the bill (a new
+    ' window, as the sales window prints) carries the new caption.
+    <Theory>
+    <InlineData(GetType(frmSTDPrint), "STANDARD")>
+    <InlineData(GetType(frmNewSTDPrint), "STDPrint")>
+    <InlineData(GetType(frmPOSPrint), "POSPrint")>
+    <InlineData(GetType(frmRollPrint), "ThermalWSPrint")>
+    Public Sub DesignerPreviewsAndItsSavedLayoutIsPrinted(Designer As Type, Scheme As String)
+        Dim Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}
+        Bill.txtInvNo.Text = "INV" & Token
+        Bill.cboPrinter.Items.Add("POS")
+        Bill.cboPrinter.Text = "POS"
+        Bill.grd.Rows = 3
+        Bill.grd.Cell(1, frmSales.INa).Text = "Widget " & Token
+        Bill.grd.Cell(1, frmSales.Qty).Text = "2"
+        Bill.grd.Cell(1, frmSales.Rat).Text = "10.00"
+        Dim d As Object = Activator.CreateInstance(Designer)
+        Try
+            d.LoadWindow(Bill, Scheme, "")
+            d.Show()
+            Dim Start As Long = PrinterEnd()
+            Seen = AddressOf PrintPreviewed
+            d.PrintPreview()
+            Seen = Nothing
+            Assert.Contains("Widget " & Token, Printed(Start, "INV" & Token))
+            CType(d, Form).Controls.Find("InvoiceNo", True)(0).Text = "Bill" & Token & " :"
+            Dim Save As ToolStripItem = CType(CType(d, Form).Controls.Find("ToolStrip", True)(0), ToolStrip).Items("SaveToolStripButton")
+            Save.PerformClick()
+            d.Close()
+            d = Activator.CreateInstance(Designer)
+            d.LoadWindow(Bill, Scheme, "")
+            Start = PrinterEnd()
+            d.Print()
+            Assert.Contains("Bill" & Token, Printed(Start, "INV" & Token))
+        Finally
+            IO.File.Delete(Application.StartupPath & "\Resources\" & GCompanyCode & "\" & Token & "_" & Scheme & ".xml")
+            obj.ExecuteQuery("DELETE FROM [tblPrintScheme] WHERE [VchType]='" & Token & "'")
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,254 @@
+Imports Xunit
+
+' The account statements and the reports of the Reports menu, opened as a user opens them, against
+' the SQL Server stand-in (the DEMO company). The vouchers they report on are written as the
+' voucher forms write them, on a day of their own (15-Jun-2029, the finance reports take June 2029
+' as their year) and marked with a token of their own; they are removed again.
+<Collection("Database")>
+Public Class ReportsTests
+    Implements IDisposable
+
+    Private ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
+    Private ReadOnly Day As Date = #6/15/2029#
+    Private ReadOnly obj As clsdbConnect
+    Private ReadOnly Opened As New List(Of Form)
+    Private ReadOnly FyBefore() As Date = {FyStartDate, FyEndDate}
+
+    ' What a login to the DEMO company sets (tests/ has no shared login helper yet).
+    Public Sub New()
+        mdlStartUp.SetDataSource(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources", "ServerName.ini"))
+        DataBaseName = "TPVDEMO"
+        obj = New clsdbConnect("")
+        UserGroupId = 1
+        LoginDate = Day
+        FyStartDate = #1/1/2020#
+        FyEndDate = #12/31/2030 11:59:59 PM#
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Opened
+            f.Close()
+        Next
+        For Each t As String In {"[tblAccounts] WHERE [VchNo]", "[tblStockJournal] WHERE [VchNo]", "[tblAccountsVoucher] WHERE [VchNo]", "[tblSales] WHERE [InvNo]", "[tblPurchase] WHERE [VchNo]", "[tblLedger] WHERE [LedgerName]"}
+            Exec("DELETE FROM " & t & "=@p0", Token)
+        Next
+        FyStartDate = FyBefore(0)
+        FyEndDate = FyBefore(1)
+    End Sub
+
+    Private Sub Exec(Sql As String, ParamArray Values() As Object)
+        clsdbConnect.Command(cn, Sql, Values).ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>Posts Amount from Cr to Dr on TrDate as both lines of a credit voucher (Set 1).</summary>
+    Private Sub Post(VchType As String, DrLID As Integer, CrLID As Integer, Amount As Double, Optional TrDate As Date = Nothing)
+        If TrDate = Nothing Then TrDate = Day.AddHours(10)
+        Dim VchId As Integer = obj.GetMaxID("[VchId]", "[tblAccounts]")
+        For Each Side In {({DrLID, CrLID, Amount, 0}), ({CrLID, DrLID, 0, Amount})}
+            Exec("INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[Particulars2],[AmountD],[AmountC],[SalesManID],[Narration],[Set],[CostCenterId],[RefId],[Sync]) " &
+                 "VALUES (@p0,@p1,@p2,0,@p3,@p3,@p4,@p5,@p6,@p7,@p3,@p3,@p3,@p8,@p9,0,'',1,1,@p1,'False')",
+                 obj.GetMaxID("[AccountID]", "[tblAccounts]"), VchId, Token, VchType, TrDate, Side(0), If(Side(2) > 0, "Dr", "Cr"), Side(1), Side(2), Side(3))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A credit sale of 100 and a return of 10 from it, a credit purchase of 60, a receipt of 25
+    ''' and a payment of 40, on Day, for the finance reports of June 2029.
+    ''' </summary>
+    Private Sub PostJune()
+        Post("Sales", 100, 5, 100)
+        Post("SalesReturn", 7, 100, 10)
+        Post("Purchase", 6, 101, 60)
+        Post("Receipt", 3, 100, 25)
+        Post("Payment", 101, 3, 40)
+        FyStartDate = #6/1/2029#
+        FyEndDate = #6/30/2029 11:59:59 PM#
+    End Sub
+
+    ''' <summary>Runs Click, failing on any message box it shows.</summary>
+    Private Sub NoMessage(Click As System.Action)
+        Dim Boxes As Integer
+        Using tm As New Timer With {.Interval = 50}
+            AddHandler tm.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                        If f.GetType.Name = "MessageBoxForm" Then Boxes += 1 : f.Close()
+                                    Next
+                                End Sub
+            tm.Start()
+            Click()
+        End Using
+        Assert.Equal(0, Boxes)
+    End Sub
+
+    ''' <summary>Runs Click and answers the window of type T it opened inside the main window.</summary>
+    Private Function Shown(Of T As Form)(Click As System.Action) As T
+        NoMessage(Click)
+        Dim w As T = Global.Trader.My.MyProject.Forms.frmMain.MdiChildren.OfType(Of T).Last
+        Opened.Add(w)
+        Return w
+    End Function
+
+    ''' <summary>
+    ''' The finance report Display as the Accounts menu opens it, but not inside the main window,
+    ''' which is not shown here (its children would never load).
+    ''' </summary>
+    Private Function Finance(Display As String) As FlexCell.Grid
+        Dim w As New frmAccountsDisplay
+        Opened.Add(w)
+        w.LoadWindow(Display)
+        NoMessage(Sub() w.Show())
+        Return w.grd
+    End Function
+
+    Private Shared Function Amount(g As FlexCell.Grid, Row As Integer, Col As Integer) As Double
+        Return Val(g.Cell(Row, Col).Text)
+    End Function
+
+    ''' <summary>The first row whose text in Col is Text.</summary>
+    Private Shared Function RowOf(g As FlexCell.Grid, Col As Integer, Text As String) As Integer
+        Return Enumerable.Range(1, g.Rows - 1).First(Function(r) g.Cell(r, Col).Text = Text)
+    End Function
+
+    ''' <summary>Sum of column Col over the rows whose text in column KeyCol is Text.</summary>
+    Private Shared Function SumOf(g As FlexCell.Grid, KeyCol As Integer, Text As String, Col As Integer) As Double
+        Return Enumerable.Range(1, g.Rows - 1).Where(Function(r) g.Cell(r, KeyCol).Text = Text).Sum(Function(r) Amount(g, r, Col))
+    End Function
+
+    ' Accounts > Trial Balance: groups in debit 65 (customer) + 60 (purchase) and in credit
+    ' 90 (sales less the return) + 20 (supplier) + 15 (cash paid out over cash in).
+    <Fact>
+    Public Sub TrialBalanceDebitAndCreditTotalsAgree()
+        PostJune()
+        Dim g As FlexCell.Grid = Finance("TrialBalance")
+        Assert.Equal(125.0, Amount(g, g.Rows - 2, 3))
+        Assert.Equal(125.0, Amount(g, g.Rows - 2, 4))
+        Assert.Equal(90.0, Amount(g, RowOf(g, 2, "SALES ACCOUNT"), 4))
+    End Sub
+
+    ' Accounts > Daybook: one line per voucher, each debit and credit in full.
+    <Fact>
+    Public Sub DaybookListsEachVoucherBalanced()
+        PostJune()
+        Dim g As FlexCell.Grid = Finance("Daybook")
+        Assert.Equal(5, Enumerable.Range(1, g.Rows - 1).Count(Function(r) g.Cell(r, 4).Text = Token))
+        Assert.Equal(235.0, SumOf(g, 4, Token, 5))
+        Assert.Equal(235.0, SumOf(g, 4, Token, 6))
+    End Sub
+
+    ' Receipt & Payment, Income & Expenditure, P&L and Balance Sheet: both sides total alike, with
+    ' the balancing line the vouchers call for (gross profit 90 - 60 = 30).
+    <Fact>
+    Public Sub FinalStatementsBalance()
+        PostJune()
+        Dim g As FlexCell.Grid = Finance("ReceiptPayment")
+        Assert.Equal(15.0, Amount(g, RowOf(g, 1, "Balance c/d"), 2))
+        Assert.Equal(40.0, Amount(g, g.Rows - 2, 2))
+        Assert.Equal(40.0, Amount(g, g.Rows - 2, 4))
+        g = Finance("IncomeExpense")
+        Assert.Equal(30.0, Amount(g, RowOf(g, 1, "(Excess of Income over Expenditure)"), 2))
+        Assert.Equal(90.0, Amount(g, g.Rows - 2, 2))
+        Assert.Equal(90.0, Amount(g, g.Rows - 2, 4))
+        g = Finance("ProfitLoss")
+        Assert.Equal(30.0, Amount(g, RowOf(g, 1, "To Gross Profit"), 2))
+        Assert.Equal(Amount(g, g.Rows - 2, 4), Amount(g, g.Rows - 2, 2))
+        g = Finance("BalanceSheet")
+        Assert.Equal(30.0, Amount(g, RowOf(g, 1, "PROFIT"), 2))
+        Assert.Equal(Amount(g, g.Rows - 2, 4), Amount(g, g.Rows - 2, 2))
+    End Sub
+
+    ' Reports > Accounts Reports: a customer billed 70 twenty days ago who paid 20 five days ago
+    ' owes 50 now and 70 past 15 days, in the all-customer and the one-customer ageing alike, and
+    ' the statement shows the same balance.
+    <Fact>
+    Public Sub CustomerAgeingAndStatementOpenFromAccountsReports()
+        Dim Customer As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        Exec("INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[CS],[Active]) VALUES (@p0,@p1,@p1,'CUSTOMER',10,'False','True')", Customer, Token)
+        Post("Sales", Customer, 5, 70, Date.Today.AddDays(-20))
+        Post("Receipt", 3, Customer, 20, Date.Today.AddDays(-5))
+        Dim f As New frmAccountsReports
+        Opened.Add(f)
+        f.Show()
+        f.trvMain.SelectedNode = f.trvMain.Nodes.Find("CustomerWiseAgeing", True)(0)
+        f.cboCustomer.Text = "<ALL>"
+        Dim g As FlexCell.Grid = Shown(Of frmAccountsDisplay)(Sub() f.btnShow.PerformClick()).grd
+        Dim r As Integer = RowOf(g, 1, Token)
+        Assert.Equal({50.0, 70.0, 0, 0, 0}, Enumerable.Range(2, 5).Select(Function(c) Amount(g, r, c)))
+        f.cboCustomer.SelectedIndex = f.cboCustomer.FindStringExact(Token)
+        g = Shown(Of frmAccountsDisplay)(Sub() f.btnShow.PerformClick()).grd
+        Assert.Equal(Token, g.Cell(1, 1).Text)
+        Assert.Equal({50.0, 70.0, 0, 0, 0}, Enumerable.Range(2, 5).Select(Function(c) Amount(g, 1, c)))
+        f.trvMain.SelectedNode = f.trvMain.Nodes.Find("OutstandCustWise", True)(0)
+        f.dtpFrom.Value = Date.Today.AddDays(-30)
+        f.dtpTo.Value = Date.Today
+        g = Shown(Of frmAccountsDisplay)(Sub() f.btnShow.PerformClick()).grd
+        Assert.Equal(50.0, Amount(g, g.Rows - 2, 6))
+    End Sub
+
+    ''' <summary>Opens the report form T, sets its period to Day, lets Pick choose, and answers the report window Show opens.</summary>
+    Private Function Report(Of T As {Form, New})(Optional Pick As System.Action(Of T) = Nothing) As FlexCell.Grid
+        Dim f As New T
+        Opened.Add(f)
+        f.Show()
+        CType(f.Controls("dtpFrom"), DateTimePicker).Value = Day
+        CType(f.Controls("dtpTo"), DateTimePicker).Value = Day
+        If Pick IsNot Nothing Then Pick(f)
+        Return Shown(Of frmReports)(Sub() CType(f.Controls("btnShow"), Button).PerformClick()).grd
+    End Function
+
+    ''' <summary>The report lists the two vouchers numbered Token (column 3) and totals column Caption to Total.</summary>
+    Private Sub ListsBoth(g As FlexCell.Grid, Caption As String, Total As Double)
+        Assert.Equal(2, Enumerable.Range(1, g.Rows - 1).Count(Function(r) g.Cell(r, 3).Text = Token))
+        Assert.Equal(Total, Amount(g, g.Rows - 2, Enumerable.Range(1, g.Cols - 1).First(Function(c) g.Cell(0, c).Text = Caption)))
+    End Sub
+
+    ' Reports > Return Reports: the sales returns of the day, and their total.
+    <Fact>
+    Public Sub ReturnReportListsTheReturnsOfThePeriod()
+        For Each Bill As Double In {10.5, 4.25}
+            Exec("INSERT INTO [tblStockJournal] ([VchId],[VchNo],[AN],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[LedgerID],[Party],[MOP],[BillAmount],[CostCenterId],[Cancelled]) VALUES (@p0,@p1,1,6,'SalesReturn','SalesReturn',@p2,100,'<GENERAL CUSTOMER>','Credit',@p3,1,'False')",
+                 obj.GetMaxID("[VchId]", "[tblStockJournal]"), Token, Day, Bill)
+        Next
+        Dim g As FlexCell.Grid = Report(Of frmReturnReport)(Sub(f) f.cboVchType.SelectedIndex = f.cboVchType.FindStringExact("SalesReturn"))
+        ListsBoth(g, "Bill Amount", 14.75)
+    End Sub
+
+    ' Reports > Voucher Reports: the receipts of the day, and their total.
+    <Fact>
+    Public Sub VoucherReportListsTheVouchersOfThePeriod()
+        For Each Paid As Double In {25, 30}
+            Exec("INSERT INTO [tblAccountsVoucher] ([VchId],[VchNo],[AN],[VchDate],[VchTypeID],[VchType],[ParentVoucher],[LID],[Ledger],[Amount],[SalesMan],[Narration],[CostCenterId]) VALUES (@p0,@p1,1,@p2,13,'Receipt','Receipt',3,'CASH',@p3,'',@p1,1)",
+                 obj.GetMaxID("[VchId]", "[tblAccountsVoucher]"), Token, Day, Paid)
+        Next
+        Dim g As FlexCell.Grid = Report(Of frmVoucherReport)(Sub(f) f.cboVchType.SelectedIndex = f.cboVchType.FindStringExact("Receipt"))
+        ListsBoth(g, "Amount", 55)
+    End Sub
+
+    ''' <summary>A bill of the day from the general customer to party Token.</summary>
+    Private Sub Sale(Bill As Double, Tax As Double, Optional Cancelled As Boolean = False)
+        Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[TaxType],[LedgerID],[Party],[Qty],[TaxableAmt],[TaxAmt],[BillAmt],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,@p2,3,'Sales','Sales','Credit','VAT',100,@p1,1,@p3,@p4,@p5,@p6,1)",
+             obj.GetMaxID("[InvId]", "[tblSales]"), Token, Day.AddHours(11), Bill - Tax, Tax, Bill, Cancelled.ToString)
+    End Sub
+
+    ' Reports > Analysis Reports, party wise: the party's bills of the day, the cancelled one left out.
+    <Fact>
+    Public Sub AnalysisReportSumsThePartysBills()
+        Sale(100, 0)
+        Sale(50, 0)
+        Sale(999, 0, True)
+        Dim g As FlexCell.Grid = Report(Of frmAnalysisReport)(Sub(f) f.trvMain.SelectedNode = f.trvMain.Nodes.Find("PartyWise", True)(0))
+        Dim r As Integer = RowOf(g, 1, Token)
+        Assert.Equal("2", g.Cell(r, 2).Text)
+        Assert.Equal(150.0, Amount(g, r, 4))
+        Assert.Equal(150.0, Amount(g, g.Rows - 2, 4))
+    End Sub
+
+    ' Reports > VAT Reports: VAT collected 5 on the day's sale less 3 paid on its purchase.
+    <Fact>
+    Public Sub VATReportNetsCollectedAgainstPaid()
+        Sale(105, 5)
+        Exec("INSERT INTO [tblPurchase] ([VchId],[VchNo],[AN],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[LedgerID],[Party],[MOP],[TaxType],[TaxableAmt],[TaxAmt],[BillAmount],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,8,'Purchase','Purchase',@p2,101,'<GENERAL SUPPLIER>','Credit','VAT',60,3,63,'False',1)",
+             obj.GetMaxID("[VchId]", "[tblPurchase]"), Token, Day)
+        Dim g As FlexCell.Grid = Report(Of frmVATReport)()
+        Assert.Equal(2.0, Amount(g, RowOf(g, 4, "Net VAT"), 7))
+    End Sub
+End Class

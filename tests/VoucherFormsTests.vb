@@ -1,0 +1,179 @@
+Imports Xunit
+
+' The purchase, stock journal and opening stock vouchers entered and saved through their forms as
+' a user does, against the SQL Server stand-in (the DEMO company in barcode mode). Rows are typed
+' into the grid (a key coming up after each entry), and the toolbar's Save is clicked. The
+' vouchers carry a token of their own as number and batch prefix and are removed again.
+<Collection("Database")>
+Public Class VoucherFormsTests
+    Implements IDisposable
+
+    Private ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
+    Private ReadOnly Day As Date = #3/10/2029#
+    Private ReadOnly obj As clsdbConnect
+    Private ReadOnly Opened As New List(Of Form)
+    Private ReadOnly Before() As Object = {BarCode, GPrefixBatch, FyStartDate, FyEndDate}
+
+    ' What a login to the DEMO company sets, with barcodes on.
+    Public Sub New()
+        mdlStartUp.SetDataSource(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources", "ServerName.ini"))
+        DataBaseName = "TPVDEMO"
+        obj = New clsdbConnect("")
+        UserGroupId = 1 : UserGroup = "ADMIN"
+        LoginDate = Day : FyStartDate = #1/1/2020# : FyEndDate = #12/31/2030 11:59:59 PM#
+        GQtyRound = 2 : GPriceRound = 2 : GCurrencyRound = 2 : GBillAmountRound = 2
+        FixQFormat = "F2" : FixPFormat = "F2" : FixCFormat = "F2" : FixBFormat = "F2"
+        BarCode = True : GPrefixBatch = Token
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
+        For Each t As String In {"[tblStockHistory] WHERE [BatchCode] LIKE @p1", "[tblPurchaseDetails] WHERE [BatchCode] LIKE @p1", "[tblStockJournalDetails] WHERE [BatchCode] LIKE @p1", "[tblBatch] WHERE [BatchCode] LIKE @p1",
+                                 "[tblAccounts] WHERE [VchNo]=@p0", "[tblPurchase] WHERE [VchNo]=@p0", "[tblStockJournal] WHERE [VchNo]=@p0", "[tblLedger] WHERE [LedgerName]=@p0"}
+            clsdbConnect.Command(cn, "DELETE FROM " & t, Token, Token & "%").ExecuteNonQuery()
+        Next
+        BarCode = Before(0) : GPrefixBatch = Before(1) : FyStartDate = Before(2) : FyEndDate = Before(3)
+    End Sub
+
+    ''' <summary>Runs Work and closes every message box it shows; answers how many there were.</summary>
+    Private Shared Function Messages(Work As System.Action) As Integer
+        Dim n As Integer
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType.Name = "MessageBoxForm" Then n += 1 : f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            Work()
+        End Using
+        Return n
+    End Function
+
+    ''' <summary>Shows the voucher form and waits until its background load has filled Lists.</summary>
+    Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
+        Opened.Add(f)
+        f.Show()
+        Dim Until As Date = Now.AddSeconds(30)
+        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return f
+    End Function
+
+    ''' <summary>Types Text into a grid cell: the cell becomes active, takes the text, a key comes up.</summary>
+    Private Shared Sub Typed(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
+        g.Cell(Row, Col).SetFocus()
+        g.Cell(Row, Col).Text = Text
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New KeyEventArgs(Keys.D0)})
+    End Sub
+
+    ''' <summary>A batch of its own (the token) for RICE 5KG, as the item master makes one.</summary>
+    Private Sub RiceBatch()
+        clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName],[Rack]) VALUES (@p0,'MNF',0,@p1,2,18.5,18.5,22,0,'','<NA>','True','1002','RICE 5KG','0')",
+                             obj.GetMaxID("BatchId", "tblBatch"), Token).ExecuteNonQuery()
+    End Sub
+
+    Private Function Stock(Where As String) As Double
+        Return obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE " & Where)
+    End Function
+
+    ' A credit purchase of two items, SUGAR 1KG on a new batch and RICE 5KG on its batch, with 5%
+    ' VAT: 37.50 + 92.50 + 6.50 = 136.50 credited to the supplier; it reopens from the Analysis
+    ' window with its two rows.
+    <Fact>
+    Public Sub PurchaseSavesMovesStockAndPostsToTheSupplier()
+        Dim Supplier As Integer = obj.GetMaxID("LedgerID", "tblLedger")
+        clsdbConnect.Command(cn, "INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Type],[CreditDays],[CS],[Active]) VALUES (@p0,@p1,@p1,'SUPPLIER',11,'Cr',0,'False','True')", Supplier, Token).ExecuteNonQuery()
+        RiceBatch()
+        Dim f As New frmPurchase
+        f.LoadWindow("Purchase", "Purchase")
+        Open(f, f.cboParty, f.cboSalesMan, f.cboCostCenter)
+        f.chkBarcodePrint.Checked = False
+        f.cboMOP.Text = "Credit"
+        f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+        f.txtInvNo.Text = Token
+        f.grd.Cell(1, 2).SetFocus()
+        f.ItemLoad(1)
+        Typed(f.grd, 1, frmPurchase.Qty, "10")
+        f.grd.Cell(2, 2).SetFocus()
+        f.BatchSearchLoad(Token)
+        Typed(f.grd, 2, frmPurchase.Qty, "5")
+        Assert.Equal("136.50", f.lblTotal.Text)
+        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+
+        Dim VchID As Integer = obj.GetID("SELECT [VchId] FROM [tblPurchase] WHERE [VchNo]='" & Token & "'")
+        Dim NewBatch As String = obj.GetValue("SELECT [BatchCode] FROM [tblBatch] WHERE [ItemID]=1 AND [LID]=" & Supplier).ToString
+        Assert.Equal(10.0, Stock("[RefId]=" & VchID & " AND [BatchCode]='" & NewBatch & "'"))
+        Assert.Equal(5.0, Stock("[BatchCode]='" & Token & "'"))
+        Assert.Equal(136.5, obj.GetAmount("SELECT SUM([AmountC])-SUM([AmountD]) FROM [tblAccounts] WHERE [DrLID]=" & Supplier))
+
+        ' The Analysis window lists it; it opens it inside the main window, which is not shown here
+        ' (its children would never load), so it is opened with the same arguments on its own.
+        Dim w As frmEditWindow = Open(New frmEditWindow)
+        w.txtItem.Text = Token
+        w.trvMain.SelectedNode = w.trvMain.Nodes("Transactions").Nodes("Purchase")
+        Assert.Equal(VchID.ToString, w.grd.Cell(1, 1).Text)
+        Dim p As New frmPurchase
+        p.LoadWindow(w.trvMain.SelectedNode.Name, w.trvMain.SelectedNode.Tag.ToString, True, VchID)
+        Open(p)
+        Assert.Equal(Token, p.txtInvNo.Text)
+        Assert.Equal(4, p.grd.Rows)
+        Assert.Equal({"SUGAR 1KG", "10.00", "RICE 5KG", "5.00", Token}, {p.grd.Cell(1, 3).Text, p.grd.Cell(1, frmPurchase.Qty).Text, p.grd.Cell(2, 3).Text, p.grd.Cell(2, frmPurchase.Qty).Text, p.grd.Cell(2, 6).Text})
+    End Sub
+
+    ' A cash sales return of 3 RICE 5KG on its batch at 22.00 with 5% VAT brings 3 in and pays
+    ' 69.30 out of cash; a physical stock voucher then takes 1 out of the same batch.
+    <Fact>
+    Public Sub SalesReturnAndPhysicalStockMoveStock()
+        RiceBatch()
+        For Each v As String() In {New String() {"SalesReturn", "3", "0"}, New String() {"PhysicalStock", "0", "1"}}
+            Dim f As New frmStockJournal
+            f.LoadWindow(v(0), v(0))
+            Open(f, f.cboSalesMan, f.cboCostCenter)
+            f.txtInvNo.Text = Token
+            f.grd.Cell(1, 2).SetFocus()
+            f.grd.Cell(1, 2).Text = Token
+            Typed(f.grd, 1, 7, v(1))
+            Typed(f.grd, 1, 8, v(2))
+            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Next
+        Assert.Equal(3.0, Stock("[BatchCode]='" & Token & "' AND [VchType]='SalesReturn'"))
+        Assert.Equal(2.0, Stock("[BatchCode]='" & Token & "'"))
+        Assert.Equal(69.3, obj.GetAmount("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [VchNo]='" & Token & "' AND [DrLID]=3"), 2)
+    End Sub
+
+    ' Opening stock of 7 MILK 1LTR on a new batch of its own.
+    <Fact>
+    Public Sub OpeningStockSavesIntoStock()
+        Dim f As New frmOpeningStock
+        f.LoadWindow("OpeningStock", "OpeningStock")
+        Open(f, f.cboSalesMan, f.cboCostCenter)
+        f.txtInvNo.Text = Token
+        f.grd.Cell(1, 2).SetFocus()
+        f.ItemLoad(3)
+        Typed(f.grd, 1, frmOpeningStock.Qty, "7")
+        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Dim NewBatch As String = obj.GetValue("SELECT [BatchCode] FROM [tblBatch] WHERE [ItemID]=3 AND [BatchCode] LIKE '" & Token & "%'").ToString
+        Assert.Equal(7.0, Stock("[ItemID]=3 AND [VchType]='OpeningStock' AND [BatchCode]='" & NewBatch & "'"))
+    End Sub
+
+    ' Save with no item rows: each form says so and writes nothing.
+    <Fact>
+    Public Sub EmptyVoucherIsRefused()
+        Dim p As New frmPurchase
+        p.LoadWindow("Purchase", "Purchase")
+        Open(p, p.cboSalesMan, p.cboCostCenter).txtInvNo.Text = Token
+        Dim s As New frmStockJournal
+        s.LoadWindow("SalesReturn", "SalesReturn")
+        Open(s, s.cboSalesMan, s.cboCostCenter).txtInvNo.Text = Token
+        Dim o As New frmOpeningStock
+        o.LoadWindow("OpeningStock", "OpeningStock")
+        Open(o, o.cboSalesMan, o.cboCostCenter).txtInvNo.Text = Token
+        For Each b As ToolStripButton In {p.SaveToolStripButton, s.SaveToolStripButton, o.SaveToolStripButton}
+            Assert.Equal(1, Messages(Sub() b.PerformClick()))
+        Next
+        Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblPurchase] WHERE [VchNo]='" & Token & "'") + obj.GetCount("SELECT COUNT(*) FROM [tblStockJournal] WHERE [VchNo]='" & Token & "'"))
+    End Sub
+End Class
