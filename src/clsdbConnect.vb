@@ -28,7 +28,7 @@ Public Class clsdbConnect
     End Sub
 
     Friend Shared Function ConnectionString(Server As String, Database As String, User As String, Pwd As String) As String
-        Return New SqlConnectionStringBuilder With {.DataSource = Server, .InitialCatalog = Database, .UserID = User, .Password = Pwd, .Encrypt = False}.ConnectionString
+        Return New SqlConnectionStringBuilder With {.DataSource = Server, .InitialCatalog = If(Database, ""), .UserID = User, .Password = Pwd, .Encrypt = False}.ConnectionString
     End Function
 
     ''' <summary>A command on Con, opened if need be, in Trans when Trans is on Con; Values become @p0, @p1...</summary>

@@ -1,7 +1,8 @@
 ' Shared by the tests: they run one at a time (the program keeps its state in module globals),
-' and the "Database" ones after the program's own first-run start (mdlStartUp.StartUp reads
+' and the "Database" ones after the program's own start: mdlStartUp.StartUp reads
 ' Resources\ServerName.ini beside the runner and restores TPVSETUP and TPVDEMO on the SQL Server
-' stand-in that tests/run starts).
+' stand-in that tests/run starts; the main window loads and shows the login window, and admin
+' logs in to DEMO through it.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 <CollectionDefinition("Database")>
@@ -10,8 +11,31 @@ Public Class DatabaseCollection
 End Class
 
 Public Class FirstRun
+    Private ReadOnly Forms As Global.Trader.My.MyProject.MyForms = Global.Trader.My.MyProject.Forms
+
     Public Sub New()
         mdlStartUp.StartUp()
-        DataBaseName = "TPVDEMO"
+        Forms.frmMain.Show()
+        Application.DoEvents()
+        Forms.frmLogin.cboCompany.SelectedIndex = Forms.frmLogin.cboCompany.FindStringExact("DEMO COMPANY")
+        Forms.frmLogin.txtUserName.Text = "admin"
+        Forms.frmLogin.txtPassword.Text = "admin"
+        Forms.frmLogin.btnLogin.PerformClick()
+        Application.DoEvents()
     End Sub
+
+    ''' <summary>Runs Work and closes every message box it shows; answers how many there were.</summary>
+    Public Shared Function Messages(Work As System.Action) As Integer
+        Dim n As Integer
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType.Name = "MessageBoxForm" Then n += 1 : f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            Work()
+        End Using
+        Return n
+    End Function
 End Class
