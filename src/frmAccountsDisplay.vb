@@ -237,12 +237,11 @@ Partial Public Class frmAccountsDisplay
     End Sub
 
     Private Sub frmAccountsDisplay_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
-        ' Draws the report a LoadWindow(name) or LoadAccWindow call stored before Show.
-        LoadWindow()
     End Sub
 
     Public Sub LoadWindow(ByVal _Display As String)
         Display = _Display
+        LoadWindow()
     End Sub
     ''' <summary>
     ''' Only stores the report settings and draws nothing. Call LoadWindow() afterwards to build the

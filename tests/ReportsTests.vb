@@ -12,14 +12,12 @@ Public Class ReportsTests
     Private ReadOnly Day As Date = #6/15/2029#
     Private ReadOnly obj As clsdbConnect
     Private ReadOnly Opened As New List(Of Form)
-    Private ReadOnly FyBefore() As Date = {FyStartDate, FyEndDate}
+    Private ReadOnly FyBefore() As Date = {FyStartDate, FyEndDate, LoginDate}
+    Private ReadOnly Main As frmMain = Global.Trader.My.MyProject.Forms.frmMain
 
-    ' What a login to the DEMO company sets (tests/ has no shared login helper yet).
+    ' After the admin login to DEMO (FirstRun), with the dates of the reports' own days.
     Public Sub New()
-        mdlStartUp.SetDataSource(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources", "ServerName.ini"))
-        DataBaseName = "TPVDEMO"
         obj = New clsdbConnect("")
-        UserGroupId = 1
         LoginDate = Day
         FyStartDate = #1/1/2020#
         FyEndDate = #12/31/2030 11:59:59 PM#
@@ -34,6 +32,7 @@ Public Class ReportsTests
         Next
         FyStartDate = FyBefore(0)
         FyEndDate = FyBefore(1)
+        LoginDate = FyBefore(2)
     End Sub
 
     Private Sub Exec(Sql As String, ParamArray Values() As Object)
@@ -65,39 +64,18 @@ Public Class ReportsTests
         FyEndDate = #6/30/2029 11:59:59 PM#
     End Sub
 
-    ''' <summary>Runs Click, failing on any message box it shows.</summary>
-    Private Sub NoMessage(Click As System.Action)
-        Dim Boxes As Integer
-        Using tm As New Timer With {.Interval = 50}
-            AddHandler tm.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                        If f.GetType.Name = "MessageBoxForm" Then Boxes += 1 : f.Close()
-                                    Next
-                                End Sub
-            tm.Start()
-            Click()
-        End Using
-        Assert.Equal(0, Boxes)
-    End Sub
-
-    ''' <summary>Runs Click and answers the window of type T it opened inside the main window.</summary>
+    ''' <summary>Runs Click, failing on any message box it shows, and answers the window of type T it opened in the main window.</summary>
     Private Function Shown(Of T As Form)(Click As System.Action) As T
-        NoMessage(Click)
-        Dim w As T = Global.Trader.My.MyProject.Forms.frmMain.MdiChildren.OfType(Of T).Last
+        Dim Before As Form() = Main.MdiChildren
+        Assert.Equal(0, FirstRun.Messages(Click))
+        Dim w As T = Main.MdiChildren.OfType(Of T).Except(Before.OfType(Of T)).Single
         Opened.Add(w)
         Return w
     End Function
 
-    ''' <summary>
-    ''' The finance report Display as the Accounts menu opens it, but not inside the main window,
-    ''' which is not shown here (its children would never load).
-    ''' </summary>
-    Private Function Finance(Display As String) As FlexCell.Grid
-        Dim w As New frmAccountsDisplay
-        Opened.Add(w)
-        w.LoadWindow(Display)
-        NoMessage(Sub() w.Show())
-        Return w.grd
+    ''' <summary>The finance report that the main window's menu Item opens.</summary>
+    Private Function Finance(Item As ToolStripMenuItem) As FlexCell.Grid
+        Return Shown(Of frmAccountsDisplay)(AddressOf Item.PerformClick).grd
     End Function
 
     Private Shared Function Amount(g As FlexCell.Grid, Row As Integer, Col As Integer) As Double
@@ -119,7 +97,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub TrialBalanceDebitAndCreditTotalsAgree()
         PostJune()
-        Dim g As FlexCell.Grid = Finance("TrialBalance")
+        Dim g As FlexCell.Grid = Finance(Main.TrialBalanceToolStripMenuItem)
         Assert.Equal(125.0, Amount(g, g.Rows - 2, 3))
         Assert.Equal(125.0, Amount(g, g.Rows - 2, 4))
         Assert.Equal(90.0, Amount(g, RowOf(g, 2, "SALES ACCOUNT"), 4))
@@ -129,7 +107,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub DaybookListsEachVoucherBalanced()
         PostJune()
-        Dim g As FlexCell.Grid = Finance("Daybook")
+        Dim g As FlexCell.Grid = Finance(Main.DaybookToolStripMenuItem)
         Assert.Equal(5, Enumerable.Range(1, g.Rows - 1).Count(Function(r) g.Cell(r, 4).Text = Token))
         Assert.Equal(235.0, SumOf(g, 4, Token, 5))
         Assert.Equal(235.0, SumOf(g, 4, Token, 6))
@@ -140,18 +118,18 @@ Public Class ReportsTests
     <Fact>
     Public Sub FinalStatementsBalance()
         PostJune()
-        Dim g As FlexCell.Grid = Finance("ReceiptPayment")
+        Dim g As FlexCell.Grid = Finance(Main.ReceiptPaymentToolStripMenuItem)
         Assert.Equal(15.0, Amount(g, RowOf(g, 1, "Balance c/d"), 2))
         Assert.Equal(40.0, Amount(g, g.Rows - 2, 2))
         Assert.Equal(40.0, Amount(g, g.Rows - 2, 4))
-        g = Finance("IncomeExpense")
+        g = Finance(Main.IncomeExpenseToolStripMenuItem)
         Assert.Equal(30.0, Amount(g, RowOf(g, 1, "(Excess of Income over Expenditure)"), 2))
         Assert.Equal(90.0, Amount(g, g.Rows - 2, 2))
         Assert.Equal(90.0, Amount(g, g.Rows - 2, 4))
-        g = Finance("ProfitLoss")
+        g = Finance(Main.ProfitLossToolStripMenuItem)
         Assert.Equal(30.0, Amount(g, RowOf(g, 1, "To Gross Profit"), 2))
         Assert.Equal(Amount(g, g.Rows - 2, 4), Amount(g, g.Rows - 2, 2))
-        g = Finance("BalanceSheet")
+        g = Finance(Main.BalanceSheetToolStripMenuItem)
         Assert.Equal(30.0, Amount(g, RowOf(g, 1, "PROFIT"), 2))
         Assert.Equal(Amount(g, g.Rows - 2, 4), Amount(g, g.Rows - 2, 2))
     End Sub
@@ -169,6 +147,7 @@ Public Class ReportsTests
         Opened.Add(f)
         f.Show()
         f.trvMain.SelectedNode = f.trvMain.Nodes.Find("CustomerWiseAgeing", True)(0)
+        ' Under Mono the combo keeps showing the first customer after "<ALL>" is put before it.
         f.cboCustomer.Text = "<ALL>"
         Dim g As FlexCell.Grid = Shown(Of frmAccountsDisplay)(Sub() f.btnShow.PerformClick()).grd
         Dim r As Integer = RowOf(g, 1, Token)
