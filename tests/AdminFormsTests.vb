@@ -25,18 +25,9 @@ Public Class AdminFormsTests
 
     ' CheckPermission with the message box it shows on a refusal closed.
     Private Function Allowed(ModuleName As String, Action As Integer) As Boolean
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each o As Form In Application.OpenForms
-                                   If o.GetType.Name = "MessageBoxForm" Then o.Close() : Exit For
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            Return CheckPermission(ModuleName, Action)
-        Finally
-            t.Stop()
-        End Try
+        Dim Result As Boolean
+        FirstRun.Messages(Sub() Result = CheckPermission(ModuleName, Action))
+        Return Result
     End Function
 
     ' The discount/settings password: a wrong one is refused, the admin's is taken.

@@ -16,21 +16,6 @@ Public Class BillingPopupsTests
         LoginDate = Date.Today
     End Sub
 
-    ''' <summary>Runs Work and closes every message box it shows; answers how many there were.</summary>
-    Private Function Messages(Work As System.Action) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then n += 1 : f.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            Work()
-        End Using
-        Return n
-    End Function
-
     Private Function NewBill() As frmSales
         Dim Bill As New frmSales With {.VchType = "Sales", .ParentVoucher = "Sales"}
         Bill.cboCostCenter.Items.Add(New ValueDescriptionPair(1, "MAIN"))
@@ -50,7 +35,7 @@ Public Class BillingPopupsTests
         MultiBatchRate = True
         Dim Bill As frmSales = NewBill()
         Try
-            Assert.Equal(0, Messages(Sub() Bill.BatchDetailLoad(Token, 1)))
+            Assert.Equal(0, FirstRun.Messages(Sub() Bill.BatchDetailLoad(Token, 1)))
             Dim Picker As frmBatchRate = Application.OpenForms.OfType(Of frmBatchRate).Single
             Assert.Equal(2, Picker.dgv.Rows.Count)
             Picker.Submit(Picker.dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) Val(r.Cells("MRP").Value) = 12).Index)
@@ -127,7 +112,7 @@ Public Class BillingPopupsTests
             f.Show()
             f.txtName.Text = Token.Substring(3, 5).ToLower
             Assert.Equal(1, f.dgv.Rows.Count)
-            Assert.Equal(0, Messages(Sub() f.Submit(0)))
+            Assert.Equal(0, FirstRun.Messages(Sub() f.Submit(0)))
             Dim p As frmParty = Application.OpenForms.OfType(Of frmParty).Single
             Assert.Equal(Token & " TRADERS", p.txtName.Text)
             Assert.Equal("C0" & Token, p.txtCode.Text)

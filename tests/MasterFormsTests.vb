@@ -17,21 +17,6 @@ Public Class MasterFormsTests
         LoginDate = Date.Today
     End Sub
 
-    ''' <summary>Runs Click and closes every message box it shows; answers how many there were.</summary>
-    Private Function Messages(Click As System.Action) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then n += 1 : f.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            Click()
-        End Using
-        Return n
-    End Function
-
     Private Function Count(Sql As String) As Integer
         Return obj.GetCount(Sql)
     End Function
@@ -41,14 +26,14 @@ Public Class MasterFormsTests
     ''' record reopened by Reopen shows Name and saves Name &amp; "X". Rows counts the rows named N.
     ''' </summary>
     Private Sub Job(Save As Action(Of String), Reopen As Func(Of String), Rows As Func(Of String, Integer))
-        Assert.Equal(1, Messages(Sub() Save("")))
-        Assert.Equal(0, Messages(Sub() Save(Name)))
-        Assert.Equal(1, Messages(Sub() Save(Name)))
+        Assert.Equal(1, FirstRun.Messages(Sub() Save("")))
+        Assert.Equal(0, FirstRun.Messages(Sub() Save(Name)))
+        Assert.Equal(1, FirstRun.Messages(Sub() Save(Name)))
         Assert.Equal(1, Rows(Name))
         Dim Shown As String = Nothing
-        Assert.Equal(0, Messages(Sub() Shown = Reopen()))
+        Assert.Equal(0, FirstRun.Messages(Sub() Shown = Reopen()))
         Assert.Equal(Name, Shown)
-        Assert.Equal(0, Messages(Sub() Save(Name & "X")))
+        Assert.Equal(0, FirstRun.Messages(Sub() Save(Name & "X")))
         Assert.Equal(0, Rows(Name))
         Assert.Equal(1, Rows(Name & "X"))
     End Sub
@@ -61,7 +46,7 @@ Public Class MasterFormsTests
         f.Show()
         f.txtMnf.Text = Name & "F"
         Try
-            Assert.Equal(0, Messages(Sub() f.btnSave.PerformClick()))
+            Assert.Equal(0, FirstRun.Messages(Sub() f.btnSave.PerformClick()))
             Assert.True(f.IsDisposed)
             Assert.Contains(Name & "F", Item.cboMnf.Items.Cast(Of Object).Select(Function(o) o.ToString))
             f = New frmManufacturer

@@ -16,21 +16,6 @@ Public Class MdlMainTests
         db = New clsdbConnect("")
     End Sub
 
-    ''' <summary>Runs Work and closes every message box it shows; answers how many there were.</summary>
-    Private Function Messages(Work As Func(Of Boolean), ByRef Result As Boolean) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then n += 1 : f.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            Result = Work()
-        End Using
-        Return n
-    End Function
-
     ' A group has the rights of its rows in tblUserPermissions (an enum module by its name); a
     ' right it lacks is refused with a message; the admin group has every right.
     <Fact>
@@ -41,9 +26,9 @@ Public Class MdlMainTests
         Try
             UserGroupId = Group
             Dim Granted As Boolean
-            Assert.Equal(0, Messages(Function() CheckPermission(Name, TransactionPermission.Add), Granted))
+            Assert.Equal(0, FirstRun.Messages(Sub() Granted = CheckPermission(Name, TransactionPermission.Add)))
             Assert.True(Granted)
-            Assert.Equal(1, Messages(Function() CheckPermission(Name, TransactionPermission.Delete), Granted))
+            Assert.Equal(1, FirstRun.Messages(Sub() Granted = CheckPermission(Name, TransactionPermission.Delete)))
             Assert.False(Granted)
             Assert.True(CheckPermission(PermissionType.PartyLedger, Permission.AddVoucher))
             UserGroupId = 1

@@ -38,26 +38,11 @@ Public Class ToolWindowsTests
         clsdbConnect.Command(cn, Sql, Values).ExecuteNonQuery()
     End Sub
 
-    ''' <summary>Runs Click, failing on any message box it shows.</summary>
-    Private Sub NoMessage(Click As System.Action)
-        Dim Boxes As Integer
-        Using tm As New Timer With {.Interval = 50}
-            AddHandler tm.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                        If f.GetType.Name = "MessageBoxForm" Then Boxes += 1 : f.Close()
-                                    Next
-                                End Sub
-            tm.Start()
-            Click()
-        End Using
-        Assert.Equal(0, Boxes)
-    End Sub
-
     ''' <summary>The window T, shown (and loaded) on its own.</summary>
     Private Function Shown(Of T As {Form, New})() As T
         Dim f As New T
         Opened.Add(f)
-        NoMessage(Sub() f.Show())
+        Assert.Equal(0, FirstRun.Messages(Sub() f.Show()))
         Return f
     End Function
 
@@ -91,7 +76,7 @@ Public Class ToolWindowsTests
                           (m.TestToolStripMenuItem, GetType(Test)), (m.MBRManagerToolStripMenuItem, GetType(frmMBR)),
                           (m.PrintManagerToolStripMenuItem, GetType(frmPrintManager)), (m.MessageToolStripMenuItem, GetType(frmMsg)),
                           (m.ProductInfoToolStripMenuItem, GetType(frmProductInfo))}
-            NoMessage(Sub() Item.Item1.PerformClick())
+            Assert.Equal(0, FirstRun.Messages(Sub() Item.Item1.PerformClick()))
             Dim w As Form = m.MdiChildren.Single(Function(f) f.GetType Is Item.Item2)
             Opened.Add(w)
             Assert.StartsWith(Item.Item1.Text, w.Text)
@@ -114,7 +99,7 @@ Public Class ToolWindowsTests
         Stock(Item, "Sales", 0, 4, 12, 11)
         Dim f As frmStockHistory = Shown(Of frmStockHistory)()
         f.cboItem.SelectedIndex = f.cboItem.FindStringExact(Token)
-        NoMessage(Sub() f.btnShow.PerformClick())
+        Assert.Equal(0, FirstRun.Messages(Sub() f.btnShow.PerformClick()))
         Dim l As List(Of String()) = Lines(f.grd)
         Assert.Equal({"Purchase", "Sales"}, l.Select(Function(x) x(1)))
         Assert.Equal({"10", "0", "0", "4"}, {l(0)(4), l(0)(5), l(1)(4), l(1)(5)})
@@ -129,10 +114,10 @@ Public Class ToolWindowsTests
         Exec("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[AmountD],[VchId],[CostCenterId]) VALUES (@p0,@p1,'OpeningBalance','OpeningBalance',@p2,@p3,'Dr',0,'Opening Balance',50,@p3,1)",
              obj.GetMaxID("[AccountID]", "[tblAccounts]"), Token, FyStartDate, Ledger)
         Dim f As frmMigrationReport = Shown(Of frmMigrationReport)()
-        NoMessage(Sub() f.btnShow.PerformClick())
+        Assert.Equal(0, FirstRun.Messages(Sub() f.btnShow.PerformClick()))
         Assert.Equal({Token, Token, "7", "0", "8", "56"}, Lines(f.grd).Single(Function(l) l(0) = Token))
         f.cboReport.Text = "Ledger Balance"
-        NoMessage(Sub() f.btnShow.PerformClick())
+        Assert.Equal(0, FirstRun.Messages(Sub() f.btnShow.PerformClick()))
         Assert.Equal({Token, "50", "0"}, Lines(f.grd).Single(Function(l) l(0) = Token))
     End Sub
 
@@ -143,7 +128,7 @@ Public Class ToolWindowsTests
         Exec("INSERT INTO [tblPayrollVoucher] ([VchId],[VchNo],[VchDate]) VALUES (@p0,@p1,@p2)", VchId, Token, Date.Today)
         Exec("INSERT INTO [tblPayroll] ([VchId],[SlNo],[EmpID],[EmpName],[Salary],[WorkingDays],[SalaryAdvance],[BalanceSalary]) VALUES (@p0,1,1,@p1,1000,26,100,900)", VchId, Token)
         Dim f As frmPayrollStatement = Shown(Of frmPayrollStatement)()
-        NoMessage(Sub() f.btnShow.PerformClick())
+        Assert.Equal(0, FirstRun.Messages(Sub() f.btnShow.PerformClick()))
         Dim l As String() = Lines(f.grd).Single(Function(x) x(1) = Token)
         Assert.Equal({"1000", "26", "100", "900"}, {l(2), l(3), l(7), l(9)})
     End Sub
@@ -160,12 +145,12 @@ Public Class ToolWindowsTests
         f.btnShow.PerformClick()
         Assert.Equal(2, f.grd.Rows - 1)
         f.grd.Cell(2, 1).SetFocus()
-        NoMessage(Sub() f.btnActivate.PerformClick())
+        Assert.Equal(0, FirstRun.Messages(Sub() f.btnActivate.PerformClick()))
         Assert.Equal("True", f.grd.Cell(2, 3).Text)
         Assert.Equal({10.0}, Offered("[deActMBR] IS NULL"))
         Assert.Equal({10.0}, Offered("([deActMBR] IS NULL OR [deActMBR]='False')"))
         f.grd.Cell(2, 1).SetFocus()
-        NoMessage(Sub() f.btnActivate.PerformClick())
+        Assert.Equal(0, FirstRun.Messages(Sub() f.btnActivate.PerformClick()))
         Assert.Equal({10.0, 12.0}, Offered("[deActMBR] IS NULL"))
     End Sub
 

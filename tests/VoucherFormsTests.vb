@@ -27,28 +27,13 @@ Public Class VoucherFormsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
+        FirstRun.Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
         For Each t As String In {"[tblStockHistory] WHERE [BatchCode] LIKE @p1", "[tblPurchaseDetails] WHERE [BatchCode] LIKE @p1", "[tblStockJournalDetails] WHERE [BatchCode] LIKE @p1", "[tblBatch] WHERE [BatchCode] LIKE @p1",
                                  "[tblAccounts] WHERE [VchNo]=@p0", "[tblPurchase] WHERE [VchNo]=@p0", "[tblStockJournal] WHERE [VchNo]=@p0", "[tblLedger] WHERE [LedgerName]=@p0"}
             clsdbConnect.Command(cn, "DELETE FROM " & t, Token, Token & "%").ExecuteNonQuery()
         Next
         BarCode = Before(0) : GPrefixBatch = Before(1) : FyStartDate = Before(2) : FyEndDate = Before(3)
     End Sub
-
-    ''' <summary>Runs Work and closes every message box it shows; answers how many there were.</summary>
-    Private Shared Function Messages(Work As System.Action) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then n += 1 : f.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            Work()
-        End Using
-        Return n
-    End Function
 
     ''' <summary>Shows the voucher form and waits until its background load has filled Lists.</summary>
     Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
@@ -101,7 +86,7 @@ Public Class VoucherFormsTests
         f.BatchSearchLoad(Token)
         Typed(f.grd, 2, frmPurchase.Qty, "5")
         Assert.Equal("136.50", f.lblTotal.Text)
-        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(0, FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick()))
 
         Dim VchID As Integer = obj.GetID("SELECT [VchId] FROM [tblPurchase] WHERE [VchNo]='" & Token & "'")
         Dim NewBatch As String = obj.GetValue("SELECT [BatchCode] FROM [tblBatch] WHERE [ItemID]=1 AND [LID]=" & Supplier).ToString
@@ -137,7 +122,7 @@ Public Class VoucherFormsTests
             f.grd.Cell(1, 2).Text = Token
             Typed(f.grd, 1, 7, v(1))
             Typed(f.grd, 1, 8, v(2))
-            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Assert.Equal(0, FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick()))
         Next
         Assert.Equal(3.0, Stock("[BatchCode]='" & Token & "' AND [VchType]='SalesReturn'"))
         Assert.Equal(2.0, Stock("[BatchCode]='" & Token & "'"))
@@ -154,7 +139,7 @@ Public Class VoucherFormsTests
         f.grd.Cell(1, 2).SetFocus()
         f.ItemLoad(3)
         Typed(f.grd, 1, frmOpeningStock.Qty, "7")
-        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(0, FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick()))
         Dim NewBatch As String = obj.GetValue("SELECT [BatchCode] FROM [tblBatch] WHERE [ItemID]=3 AND [BatchCode] LIKE '" & Token & "%'").ToString
         Assert.Equal(7.0, Stock("[ItemID]=3 AND [VchType]='OpeningStock' AND [BatchCode]='" & NewBatch & "'"))
     End Sub
@@ -172,7 +157,7 @@ Public Class VoucherFormsTests
         o.LoadWindow("OpeningStock", "OpeningStock")
         Open(o, o.cboSalesMan, o.cboCostCenter).txtInvNo.Text = Token
         For Each b As ToolStripButton In {p.SaveToolStripButton, s.SaveToolStripButton, o.SaveToolStripButton}
-            Assert.Equal(1, Messages(Sub() b.PerformClick()))
+            Assert.Equal(1, FirstRun.Messages(Sub() b.PerformClick()))
         Next
         Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblPurchase] WHERE [VchNo]='" & Token & "'") + obj.GetCount("SELECT COUNT(*) FROM [tblStockJournal] WHERE [VchNo]='" & Token & "'"))
     End Sub
