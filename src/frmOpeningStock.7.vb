@@ -10,8 +10,8 @@ Partial Public Class frmOpeningStock
 
     Public Sub BarcodePrint()
         Dim sTemplatepath As String = Application.StartupPath & "\Resources\BarcodeTemplate.ini"
-        If Not Directory.Exists("C:\TELRIZO\Data") Then
-            Directory.CreateDirectory("C:\TELRIZO\Data")
+        If Not Directory.Exists("C:/TELRIZO/Data") Then
+            Directory.CreateDirectory("C:/TELRIZO/Data")
         End If
         ' The output file is overwritten on each print. If the template file is missing, an empty
         ' file is still sent to the printer.

@@ -687,7 +687,7 @@ Public Class frmProduction
     End Sub
     Public Sub BarcodePrint()
         Dim TemplateTxt As String = Application.StartupPath & "\Resources\BarcodeTemplate.ini"
-        If Not Directory.Exists("C:\TSDATA\Data") Then Directory.CreateDirectory("C:\TSDATA\Data")
+        If Not Directory.Exists("C:/TSDATA/Data") Then Directory.CreateDirectory("C:/TSDATA/Data")
         Dim sw As New StreamWriter("C:\TSDATA\Data\BarcodePrint.txt")
         If File.Exists(TemplateTxt) Then
             Dim strTxt() As String = File.ReadAllLines(TemplateTxt)

@@ -74,8 +74,8 @@ Partial Public Class frmPurchase
 
         Dim strTxt As String
         strTxt = Application.StartupPath & "\Resources\BarcodeTemplate.ini"
-        If Not Directory.Exists("C:\TSDATA\Data") Then
-            Directory.CreateDirectory("C:\TSDATA\Data")
+        If Not Directory.Exists("C:/TSDATA/Data") Then
+            Directory.CreateDirectory("C:/TSDATA/Data")
         End If
         ' The output file is overwritten on each call. If the template is missing, it is still
         ' created empty and sent to the printer.
