@@ -234,11 +234,11 @@ Public Class frmAccountsReports
             
         Next
         FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
-        FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER'", True)
-        ' Inserted after FillItemData so "<ALL>" sits at index 0 and becomes the default choice.
+        FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER'", False)
+        ' Filled with nothing chosen (Mono's Insert keeps the index), so "<ALL>" at 0 is the default.
         cboSupplier.Items.Insert(0, "<ALL>")
         cboSupplier.SelectedIndex = 0
-        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER'", True)
+        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER'", False)
         cboCustomer.Items.Insert(0, "<ALL>")
         cboCustomer.SelectedIndex = 0
         FillItemData(cboLedger, "SELECT [LedgerID],[LedgerName] FROM [tblLedger]", True)

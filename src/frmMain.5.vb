@@ -45,6 +45,8 @@ Partial Public Class frmMain
         ' A new collection is built on each run rather than added to the one that controls may
         ' already be bound to.
         acsItem = New AutoCompleteStringCollection()
+        lstITEM.Clear()
+        dictIM.Clear()
         For Each dRow As DataRow In dtIM.Rows
             acsItem.Add(dRow.Item("ItemName"))
             If dRow.Item("Active").ToString = "True" Then lstITEM.Add(New KeyValuePair(Of String, String)(dRow.Item("ItemID").ToString, dRow.Item("ItemCode").ToString))
