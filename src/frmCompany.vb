@@ -121,7 +121,8 @@ Public Class frmCompany
                 End If
                 NewDBName = "TPV" + txtCompanyCodeSave.Text
 
-                If System.IO.Directory.Exists("C:\TSDATA\Temp") = False Then System.IO.Directory.CreateDirectory("C:\TSDATA\Temp")
+                ' "/": the folder the copy below writes into, also under Mono (see mdlShutDown.AutoBackup).
+                If System.IO.Directory.Exists("C:/TSDATA/Temp") = False Then System.IO.Directory.CreateDirectory("C:/TSDATA/Temp")
                 Dim TempFileDestination As String = "C:\TSDATA\Temp\BKUP.BAK"
                 If System.IO.File.Exists(TempFileDestination) Then System.IO.File.Delete(TempFileDestination)
                 System.IO.File.Copy(txtBackupPath.Text, TempFileDestination, True)

@@ -15,6 +15,7 @@ Public Class frmRegister
     Dim DealerMailId As String = ""
 
     Private Sub frmRegister_Load(sender As Object, e As EventArgs) Handles Me.Load
+        On Error Resume Next ' the hardware (WMI) queries throw where WMI is missing, as under Mono
         If Role = "ONLINE" And ServerModel.ToUpper = "SERVER" Then
             txtAuthentication.Text = ClientID
         Else

@@ -13,7 +13,9 @@ Module mdlShutDown
             ' when the target exists.
             Dim BackFile As String = GCompanyCode & "_" & Now.ToString("dd-MMM-yyyy HH-mm-ss") & ".BAK"
 
-            Dim BackDir As String = GAutoBackupPath & "\" & GCompanyCode & "\" & FoldName
+            ' With "/" the folder made is the one the copy below writes into also under Mono, which
+            ' maps a drive path's "\" for file streams but not for folders.
+            Dim BackDir As String = (GAutoBackupPath & "\" & GCompanyCode & "\" & FoldName).Replace("\", "/")
 
             If Not IO.Directory.Exists("C:\TSDATA\Temp") Then IO.Directory.CreateDirectory("C:\TSDATA\Temp")
 
