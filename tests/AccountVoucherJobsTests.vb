@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' Stock transfer, production, receipt/payment and journal/contra vouchers entered and saved through
 ' their forms as a user does (DEMO company, item codes without barcodes): ledgers and items picked

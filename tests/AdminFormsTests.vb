@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' The admin forms, driven as a user drives them, against the SQL Server stand-in (the DEMO
 ' company, TPVDEMO, after the program's first-run start).

@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' The pop-ups a bill opens while it is keyed, each joined to the sales form as the program joins
 ' them, and the customer search of the Windows menu, against the SQL Server stand-in (the DEMO

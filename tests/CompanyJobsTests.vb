@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports Xunit
 
 ' The company, settings, licence, offer and year-end jobs, driven through the program's own forms
 ' against the SQL Server stand-in. Jobs that empty or move a company's data run on companies of

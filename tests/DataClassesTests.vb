@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' The data classes against the SQL Server stand-in, on the TPVSETUP and TPVDEMO of the first run
 ' (TestSetup.vb). The rows written here carry a voucher type of their own and are removed again.

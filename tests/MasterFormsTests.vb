@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' The master forms of the Masters menu and the edit window, driven as a user drives them against
 ' the SQL Server stand-in (the DEMO company): each creates a record, refuses an empty name and a

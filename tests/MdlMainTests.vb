@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports Xunit
 
 ' The rules of mdlMain the jobs rest on. The database ones run against the SQL Server stand-in
 ' (the DEMO company, TPVDEMO) named by Resources\ServerName.ini; their rows carry names of their

@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' The print layouts, driven from the voucher forms as a user drives them, against the SQL Server
 ' stand-in (DEMO company, see TestSetup.vb) and the stand-in receipt printer: CUPS queue POS, whose

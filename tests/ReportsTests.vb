@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' The account statements and the reports of the Reports menu, opened as a user opens them, against
 ' the SQL Server stand-in (the DEMO company). The vouchers they report on are written as the

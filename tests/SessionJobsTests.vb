@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Xunit
 
 ' The session's jobs the other test files leave out: the first run's server choice, the look-up
 ' cache and the hourly live sync of the main window, the login's locked companies, users, the

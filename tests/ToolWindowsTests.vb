@@ -1,5 +1,4 @@
 Imports System.Text
-Imports Xunit
 
 ' The tool and information windows of the main window's menus, against the SQL Server stand-in
 ' (the DEMO company). Their rows are written as the program writes them, marked with a token of

@@ -1,4 +1,3 @@
-Imports Xunit
 
 ' The purchase, stock journal and opening stock vouchers entered and saved through their forms as
 ' a user does, against the SQL Server stand-in (the DEMO company in barcode mode). Rows are typed
