@@ -1,0 +1,291 @@
+
+' The sales jobs driven through the program's own windows as a user drives them, against the SQL
+' Server stand-in (the DEMO company, item codes without barcodes). Each bill carries a token of its
+' own in its narration and is removed again.
+<Collection("Database")>
+Public Class SalesJobsTests
+    Implements IDisposable
+
+    Private ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
+    Private ReadOnly obj As clsdbConnect
+    Private ReadOnly Opened As New List(Of Form)
+    Private ReadOnly Before() As Object = {BarCode, GNoteProcessing, GOrderProcessing}
+    Private Category As Integer
+
+    Public Sub New()
+        mdlStartUp.SetDataSource(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources", "ServerName.ini"))
+        DataBaseName = "TPVDEMO"
+        obj = New clsdbConnect("")
+        UserGroupId = 1 : UserGroup = "ADMIN"
+        LoginDate = Date.Today
+        BarCode = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
+        For Each Id As Integer In Bills()
+            For Each t As String In {"[tblSalesDetails] WHERE [InvId]=@p0", "[tblSales] WHERE [InvId]=@p0", "[tblStockHistory] WHERE [RefId]=@p0 AND [ParentVoucher] IN ('Sales','POS','DeliveryNote')", "[tblAccounts] WHERE [VchId]=@p0 AND [ParentVoucher] IN ('Sales','POS')"}
+                clsdbConnect.Command(cn, "DELETE FROM " & t, Id).ExecuteNonQuery()
+            Next
+        Next
+        If Category > 0 Then
+            clsdbConnect.Command(cn, "UPDATE [tblItemMaster] SET [CategoryID]=1 WHERE [CategoryID]=@p0", Category).ExecuteNonQuery()
+            clsdbConnect.Command(cn, "DELETE FROM [tblCategories] WHERE [CategoryID]=@p0", Category).ExecuteNonQuery()
+        End If
+        BarCode = Before(0) : GNoteProcessing = Before(1) : GOrderProcessing = Before(2)
+    End Sub
+
+    ''' <summary>The ids of the bills carrying the token, oldest first.</summary>
+    Private Function Bills() As List(Of Integer)
+        Return obj.GetDataTable("SELECT [InvId] FROM [tblSales] WHERE [Narration] LIKE '" & Token & "%' ORDER BY [InvId]", False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToList
+    End Function
+
+    ''' <summary>Runs Work, closing every message box (counted) and the first-bill number prompt;
+    ''' Dialog answers any other window Work opens as a dialog.</summary>
+    Private Shared Function Messages(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
+        Dim n As Integer
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType.Name = "MessageBoxForm" Then
+                                           n += 1 : f.Close()
+                                       ElseIf f.GetType Is GetType(Form) Then
+                                           f.Close() ' Mono's InputBox
+                                       ElseIf f.Modal AndAlso f.Visible AndAlso Dialog IsNot Nothing Then
+                                           Dialog(f)
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Work()
+        End Using
+        Return n
+    End Function
+
+    ''' <summary>Shows the form and waits until its background load has filled Lists.</summary>
+    Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
+        Opened.Add(f)
+        f.Show()
+        Dim Until As Date = Now.AddSeconds(30)
+        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return f
+    End Function
+
+    ''' <summary>Types Text into a grid cell: the cell becomes active, takes the text, a key comes up.</summary>
+    Private Shared Sub Typed(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
+        g.Cell(Row, Col).SetFocus()
+        g.Cell(Row, Col).Text = Text
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New KeyEventArgs(Keys.D0)})
+    End Sub
+
+    ''' <summary>A sales window of VchType as the Transactions menu opens it, lists loaded.</summary>
+    Private Function SalesWindow(VchType As String) As frmSales
+        Dim f As New frmSales
+        f.LoadWindow(VchType, VchType, False, 0)
+        Return Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+    End Function
+
+    ''' <summary>Picks ItemID in the item-code column of the last row and keys Qty.</summary>
+    Private Shared Sub Key(f As frmSales, ItemID As Integer, Qty As String)
+        Dim r As Integer = f.grd.Rows - 1
+        f.grd.Cell(r, frmSales.ICo).SetFocus()
+        f.ItemLoad(ItemID)
+        Typed(f.grd, r, frmSales.Qty, Qty)
+    End Sub
+
+    Private Function Stock(Where As String) As Double
+        Return obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE " & Where)
+    End Function
+
+    ' A cash sales invoice of 2 SUGAR 1KG at 4.50 and 1 RICE 5KG at 22.00 with 5% VAT: the bill of
+    ' 32.55 is saved with its rows, the stock goes out, and cash is debited with it.
+    <Fact>
+    Public Sub CashInvoiceSavesStockAndAccounts()
+        Dim f As frmSales = SalesWindow("Sales")
+        Key(f, 1, "2")
+        Key(f, 2, "1")
+        f.txtNarration.Text = Token
+        Assert.Equal("32.55", f.lblTotal.Text)
+        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Dim Id As Integer = Bills.Single
+        Assert.Equal(32.55, obj.GetAmount("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id))
+        Assert.Equal(2, obj.GetCount("SELECT COUNT(*) FROM [tblSalesDetails] WHERE [InvId]=" & Id))
+        Assert.Equal(-2.0, Stock("[RefId]=" & Id & " AND [VchType]='Sales' AND [ItemID]=1"))
+        Assert.Equal(32.55, obj.GetAmount("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [TrType]='Sales' AND [DrLID]=3"), 2)
+        Assert.Equal(2, f.grd.Rows)
+    End Sub
+
+    ''' <summary>A customer named by the token, made before the window that lists it opens.</summary>
+    Private Function Customer() As Integer
+        Dim Id As Integer = obj.GetMaxID("LedgerID", "tblLedger")
+        clsdbConnect.Command(cn, "INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Type],[OpBalance],[CreditLimit],[CreditDays],[DiscountPer],[CS],[Active],[COP]) VALUES (@p0,@p1,@p1,'CUSTOMER',10,'Dr',0,0,0,0,'False','True','False')", Id, Token).ExecuteNonQuery()
+        Return Id
+    End Function
+
+    ' A sales order is refused without a party; with one it is saved, moving no stock and posting
+    ' no accounts.
+    <Fact>
+    Public Sub SalesOrderNeedsAPartyAndMovesNothing()
+        Dim Party As Integer = Customer()
+        Try
+            Dim f As frmSales = SalesWindow("SalesOrder")
+            Key(f, 1, "4")
+            f.txtNarration.Text = Token
+            Assert.Equal(1, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Assert.Empty(Bills)
+            f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Dim Id As Integer = Bills.Single
+            Assert.Equal(Party, obj.GetID("SELECT [LedgerId] FROM [tblSales] WHERE [InvId]=" & Id))
+            Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblStockHistory] WHERE [RefId]=" & Id & " AND [VchType]='SalesOrder'") + obj.GetCount("SELECT COUNT(*) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [TrType]='SalesOrder'"))
+        Finally
+            clsdbConnect.Command(cn, "DELETE FROM [tblLedger] WHERE [LedgerID]=@p0", Party).ExecuteNonQuery()
+        End Try
+    End Sub
+
+    ' A delivery note of 3 SUGAR 1KG takes the stock out; picked on the customer's invoice it fills
+    ' the lines, and the invoice is posted to the accounts without taking the stock out again,
+    ' and the note is marked processed.
+    <Fact>
+    Public Sub DeliveryNoteTurnsIntoInvoice()
+        Dim Party As Integer = Customer()
+        GNoteProcessing = True
+        Try
+            Dim n As frmSales = SalesWindow("DeliveryNote")
+            Key(n, 1, "3")
+            n.cboParty.SelectedIndex = n.cboParty.FindStringExact(Token)
+            n.txtNarration.Text = Token
+            Assert.Equal(0, Messages(Sub() n.SaveToolStripButton.PerformClick()))
+            Dim Note As Integer = Bills.Single
+            Assert.Equal(-3.0, Stock("[RefId]=" & Note & " AND [VchType]='DeliveryNote'"))
+
+            Dim f As frmSales = SalesWindow("Sales")
+            f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+            Assert.Equal(2, f.cboDeliveryNote.Items.Count)
+            f.cboDeliveryNote.SelectedIndex = 1
+            Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmSales.INa).Text)
+            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Dim Inv As Integer = Bills.Last
+            Assert.Equal("True", obj.GetValue("SELECT [Processed] FROM [tblSales] WHERE [InvId]=" & Note).ToString)
+            Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblStockHistory] WHERE [RefId]=" & Inv & " AND [VchType]='Sales'"))
+            Assert.Equal(14.18, obj.GetAmount("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [VchId]=" & Inv & " AND [TrType]='Sales' AND [DrLID]=3"), 2)
+        Finally
+            clsdbConnect.Command(cn, "DELETE FROM [tblLedger] WHERE [LedgerID]=@p0", Party).ExecuteNonQuery()
+        End Try
+    End Sub
+
+    ''' <summary>Saves a cash bill of Qty SUGAR 1KG in a new sales window; answers the window.</summary>
+    Private Function SavedBill(Qty As String) As frmSales
+        Dim f As frmSales = SalesWindow("Sales")
+        Key(f, 1, Qty)
+        f.txtNarration.Text = Token
+        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Return f
+    End Function
+
+    ' The < button of a sales window goes back to the last bill; it opens in edit mode, and a
+    ' changed quantity saved replaces its rows, stock and amount.
+    <Fact>
+    Public Sub BrowsedBillIsEdited()
+        Dim f As frmSales = SavedBill("2")
+        Dim Id As Integer = Bills.Single
+        f.btnPrev.PerformClick()
+        Assert.Equal(2.0, Val(f.grd.Cell(1, frmSales.Qty).Text))
+        Typed(f.grd, 1, frmSales.Qty, "5")
+        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(Id, Bills.Single)
+        Assert.Equal(-5.0, Stock("[RefId]=" & Id & " AND [VchType]='Sales'"))
+        Assert.Equal(23.62, obj.GetAmount("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id), 2)
+    End Sub
+
+    ' A bill found by its number (typed in the number box, Enter) is cancelled: it stays, marked
+    ' cancelled, and its stock and account rows go.
+    <Fact>
+    Public Sub BillFoundByNumberIsCancelled()
+        Dim f As frmSales = SavedBill("1")
+        Dim Id As Integer = Bills.Single
+        f.txt.Text = obj.GetValue("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Id).ToString
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txt, {New KeyEventArgs(Keys.Enter)})
+        Assert.Equal(Token, f.txtNarration.Text)
+        Assert.Equal(2, Messages(Sub() f.CancelToolStripButton.PerformClick()))
+        Assert.Equal("True", obj.GetValue("SELECT [Cancelled] FROM [tblSales] WHERE [InvId]=" & Id).ToString)
+        Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblStockHistory] WHERE [RefId]=" & Id & " AND [VchType]='Sales'") + obj.GetCount("SELECT COUNT(*) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [TrType]='Sales'"))
+    End Sub
+
+    ' Touch POS: the category button (a touch category named by the token, holding MILK 1LTR) shows
+    ' its items; two touches of MILK make one line of 2, and the bill paid Mixed is split in the
+    ' cash desk into 5.00 cash and the rest by card, which goes to the bank ledger.
+    <Fact>
+    Public Sub TouchPOSBillPaidByCashAndCard()
+        Category = obj.GetMaxID("CategoryID", "tblCategories")
+        clsdbConnect.Command(cn, "INSERT INTO [tblCategories] VALUES (@p0,@p1,0,'<PARENT>',0,'','True','True')", Category, Token).ExecuteNonQuery()
+        clsdbConnect.Command(cn, "UPDATE [tblItemMaster] SET [CategoryID]=@p0 WHERE [ItemID]=3", Category).ExecuteNonQuery()
+        Global.Trader.My.MyProject.Forms.frmMain.LoadLedger() ' as the main window's timer does after login
+        Dim f As New frmPOS
+        f.LoadWindow("POS", "POS", False, 0)
+        Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+        f.flpCategory.Controls.Cast(Of Button).Single(Function(b) b.Text = Token).PerformClick()
+        Dim Milk As Button = f.flpItem.Controls.Cast(Of Button).Single(Function(b) b.Text = "MILK 1LTR")
+        Milk.PerformClick()
+        Milk.PerformClick()
+        Assert.Equal(3, f.grd.Rows)
+        Assert.Equal("12.60", f.lblTotal.Text)
+        f.cboMOP.Text = "Mixed"
+        f.txtNarration.Text = Token
+        Assert.Equal(0, Messages(Sub() f.btnSave.PerformClick(),
+                                 Sub(d)
+                                     Dim Desk As frmCashDesk = d
+                                     Desk.txtCashPay.Text = "5"
+                                     Desk.txtCardPay.Text = "7.60"
+                                     Desk.btnOK.PerformClick()
+                                 End Sub))
+        Dim Id As Integer = Bills.Single
+        Assert.Equal({"Mixed", "5", "7.6"}, {obj.GetValue("SELECT [MOP] FROM [tblSales] WHERE [InvId]=" & Id).ToString, obj.GetAmount("SELECT [Cash] FROM [tblSales] WHERE [InvId]=" & Id).ToString, obj.GetAmount("SELECT [CardAmount] FROM [tblSales] WHERE [InvId]=" & Id).ToString})
+        Assert.Equal(-2.0, Stock("[RefId]=" & Id & " AND [VchType]='POS' AND [ItemID]=3"))
+        Assert.Equal(7.6, obj.GetAmount("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [TrType]='POS' AND [DrLID]=4"), 2)
+    End Sub
+
+    ' A job card (a voucher type of its own, as the voucher type window makes it) for the customer
+    ' with 2 RICE 5KG is saved; picked on the customer's invoice it fills the lines, and saving
+    ' the invoice takes the stock out and marks the job card processed.
+    <Fact>
+    Public Sub JobCardSavedAndInvoiced()
+        Dim Party As Integer = Customer()
+        Dim VchTypeId As Integer = obj.GetMaxID("VchTypeId", "tblVchType")
+        clsdbConnect.Command(cn, "INSERT INTO [tblVchType] VALUES (@p0,'Job Card',@p1,'JobCard',@p0,1,'MAIN','','True')", VchTypeId, Token).ExecuteNonQuery()
+        Dim Before As Boolean = GJobCard
+        GJobCard = True
+        Try
+            Dim j As New frmJobCard
+            j.LoadWindow(Token, "JobCard", False, 0)
+            Open(j, j.cboParty, j.cboServiceAdvisor, j.cboTechnician, j.cboCostCenter)
+            j.cboParty.SelectedIndex = j.cboParty.FindStringExact(Token)
+            j.cboJobTitle.SelectedIndex = 0
+            j.grd.Cell(1, frmJobCard.ICo).SetFocus()
+            j.ItemLoad(2)
+            Typed(j.grd, 1, frmJobCard.Qty, "2")
+            Assert.Equal(0, Messages(Sub() j.SaveToolStripButton.PerformClick()))
+            Dim Card As Integer = obj.GetID("SELECT [JCId] FROM [tblJobCard] WHERE [VchType]='" & Token & "'")
+            Assert.Equal(2.0, obj.GetAmount("SELECT [Qty] FROM [tblJobCardDetails] WHERE [JCId]=" & Card & " AND [ItemId]=2"))
+
+            Dim f As frmSales = SalesWindow("Sales")
+            f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+            f.cboJobCard.SelectedIndex = 1
+            Assert.Equal("RICE 5KG", f.grd.Cell(1, frmSales.INa).Text)
+            f.txtNarration.Text = Token
+            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Dim Inv As Integer = Bills.Single
+            Assert.Equal(-2.0, Stock("[RefId]=" & Inv & " AND [VchType]='Sales' AND [ItemID]=2"))
+            Assert.Equal("True", obj.GetValue("SELECT [Processed] FROM [tblJobCard] WHERE [JCId]=" & Card).ToString)
+        Finally
+            GJobCard = Before
+            Dim Card As Integer = obj.GetID("SELECT [JCId] FROM [tblJobCard] WHERE [VchType]='" & Token & "'")
+            For Each t As String In {"[tblJobCardDetails] WHERE [JCId]=@p2", "[tblJobCard] WHERE [VchType]=@p1", "[tblVchType] WHERE [VchType]=@p1", "[tblLedger] WHERE [LedgerID]=@p0"}
+                clsdbConnect.Command(cn, "DELETE FROM " & t, Party, Token, Card).ExecuteNonQuery()
+            Next
+        End Try
+    End Sub
+End Class
