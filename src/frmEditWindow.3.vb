@@ -193,7 +193,7 @@ Partial Public Class frmEditWindow
                 Case "Counter"
                     If obj.isDuplicate("SELECT count(*) FROM [tblSales] WHERE [CounterId]=" & ID) Then SalesmanExists = True
                     If SalesmanExists = False Then
-                        If obj.ExecuteQuery("DELETE FROM [tblSales] WHERE [CounterId]=" & ID) = 0 Then b = True
+                        If obj.ExecuteQuery("DELETE FROM [tblCounter] WHERE [CounterId]=" & ID) = 0 Then b = True
                         c = True
                     Else
                         MsgBox("You Can't Delete this Item,which associated some vouchers", MsgBoxStyle.Information)

@@ -184,7 +184,7 @@ Partial Public Class frmEditWindow
                     f.Activate()
 
                 Case "Purchase"
-                    Dim f As New frmStockJournal
+                    Dim f As New frmPurchase
                     f.MdiParent = frmMain
                     f.LoadWindow(controlName, vchType)
                     f.Show()
