@@ -1,0 +1,220 @@
+
+' The barcode POS, the offer pick and discount password, the item/batch look-ups and the cash
+' counter, driven through the program's own windows against the SQL Server stand-in (the DEMO
+' company). Rows carry a token of their own and are removed again.
+<Collection("Database")>
+Public Class CounterJobsTests
+    Implements IDisposable
+
+    Private ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
+    Private ReadOnly Code As String = "9" & New Random().Next(1000, 9999).ToString ' a 5-digit batch code
+    Private ReadOnly obj As clsdbConnect
+    Private ReadOnly Opened As New List(Of Form)
+    Private ReadOnly Before() As Object = {BarCode, GOffer, GDiscountPermission, AdvancedSearch, GWSBarcodeLength, GWSPrefixLength, GWSBatchLength, GWeightPrefix}
+
+    Public Sub New()
+        mdlStartUp.SetDataSource(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources", "ServerName.ini"))
+        DataBaseName = "TPVDEMO"
+        obj = New clsdbConnect("")
+        UserGroupId = 1 : UserGroup = "ADMIN"
+        LoginDate = Date.Today
+        Global.Trader.My.MyProject.Forms.frmMain.LoadLedger() ' as the main window's timer does after login
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        FirstRun.Messages(Sub() Opened.Concat(Application.OpenForms.OfType(Of frmBatchPOS)).ToList.ForEach(Sub(f) f.Close()))
+        For Each Id As Integer In obj.GetDataTable("SELECT [InvId] FROM [tblSales] WHERE [Narration] LIKE '" & Token & "%' OR [VchType]='" & Token & "'", False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)))
+            For Each t As String In {"[tblSalesDetails] WHERE [InvId]=@p0", "[tblSales] WHERE [InvId]=@p0", "[tblStockHistory] WHERE [RefId]=@p0", "[tblAccounts] WHERE [VchId]=@p0", "[tblCashCounterDetail] WHERE [InvId]=@p0"}
+                clsdbConnect.Command(cn, "DELETE FROM " & t, Id).ExecuteNonQuery()
+            Next
+        Next
+        For Each t As String In {"[tblBatch] WHERE [BatchCode]=@p0", "[tblItemOfferDetails] WHERE [BatchCode]=@p1", "[tblItemOffer] WHERE [OfferName]=@p1", "[tblVchType] WHERE [VchType]=@p1"}
+            clsdbConnect.Command(cn, "DELETE FROM " & t, Code, Token).ExecuteNonQuery()
+        Next
+        BarCode = Before(0) : GOffer = Before(1) : GDiscountPermission = Before(2) : AdvancedSearch = Before(3)
+        GWSBarcodeLength = Before(4) : GWSPrefixLength = Before(5) : GWSBatchLength = Before(6) : GWeightPrefix = Before(7)
+    End Sub
+
+    ''' <summary>Runs Work, closing message boxes and Mono's InputBox; Dialog answers other modal windows.</summary>
+    Private Shared Function Messages(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
+        Dim n As Integer
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType.Name = "MessageBoxForm" Then
+                                           n += 1 : f.Close()
+                                       ElseIf f.GetType Is GetType(Form) Then
+                                           f.Close()
+                                       ElseIf f.Modal AndAlso f.Visible AndAlso Dialog IsNot Nothing Then
+                                           Dialog(f)
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Work()
+        End Using
+        Return n
+    End Function
+
+    Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
+        Opened.Add(f)
+        f.Show()
+        Await(Function() Lists.All(Function(c) c.Items.Count > 0))
+        Return f
+    End Function
+
+    Private Shared Sub Await(Done As Func(Of Boolean))
+        Dim Until As Date = Now.AddSeconds(30)
+        While Not Done() AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    Private Shared Sub Raise(c As Control, Method As String, e As EventArgs)
+        GetType(Control).GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>A batch Code of SUGAR 1KG (item 1) selling at 10.</summary>
+    Private Sub SugarBatch()
+        clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,1,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Code).ExecuteNonQuery()
+    End Sub
+
+    Private Function Sales(Where As String) As DataRow
+        Return obj.GetDataTable("SELECT * FROM [tblSales] WHERE " & Where, False).Rows.Cast(Of DataRow).Single
+    End Function
+
+    ' Barcode POS (BATCHCODE on): the batch scanned once, and a weighed label of 1.250 of it; with
+    ' the bill held, New opens a second window and the held bill stays; saved in cash, the bill
+    ' holds 2.25, the stock goes out and the bill is printed (Thermal Print, auto print).
+    <Fact>
+    Public Sub BarcodePOSBillWithWeighedLabelIsHeldAndSaved()
+        SugarBatch()
+        BarCode = True
+        GWSBarcodeLength = 12 : GWSPrefixLength = 2 : GWSBatchLength = 5 : GWeightPrefix = "21"
+        Dim f As New frmBatchPOS
+        f.LoadWindow("POS", "POS", False, 0)
+        Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+        For Each Scan As String In {Code, "21" & Code & "01250"}
+            f.txtBatchCode.Text = Scan
+            Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Next
+        Assert.Equal(4, f.grd.Rows)
+        Assert.Equal({"1", "1.25"}, {Val(f.grd.Cell(1, frmBatchPOS.Qty).Text).ToString, Val(f.grd.Cell(2, frmBatchPOS.Qty).Text).ToString})
+        f.btnHold.PerformClick()
+        f.btnNew.PerformClick()
+        Assert.Equal(2, Application.OpenForms.OfType(Of frmBatchPOS).Count)
+        Assert.Equal(4, f.grd.Rows)
+        f.btnHold.PerformClick()
+        f.cboMOP.Text = "Cash"
+        f.txtNarration.Text = Token
+        f.chkAutoPrint.Checked = True : f.cboPrintScheme.Text = "Thermal Print"
+        f.cboPrinter.Items.Add("POS") : f.cboPrinter.Text = "POS"
+        Dim Printed As Long = New IO.FileInfo("/tmp/printer/POS.out").Length
+        Assert.Equal(0, Messages(Sub() f.btnSave.PerformClick()))
+        Await(Function() New IO.FileInfo("/tmp/printer/POS.out").Length > Printed)
+        Assert.True(New IO.FileInfo("/tmp/printer/POS.out").Length > Printed)
+        Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")
+        Assert.Equal({"POS", "2.25", "22.5"}, {Bill("VchType").ToString, Bill("Qty").ToString, Bill("GrossAmt").ToString})
+        Assert.Equal(-2.25, obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [RefId]=" & Bill("InvId").ToString & " AND [BatchCode]='" & Code & "'"))
+        Assert.Equal(2, f.grd.Rows)
+    End Sub
+
+    ' Offers on: 2 SUGAR 1KG on a sales bill earn 1 RICE 5KG free; at save the offer pick lists it,
+    ' OK adds the free line and the bill is saved with it. With the discount password on, a wrong
+    ' password drops the keyed discount, the right one lets it through.
+    <Fact>
+    Public Sub OfferPickAddsTheFreeLineAndDiscountNeedsThePassword()
+        Dim Id As Integer = obj.GetMaxID("[VchId]", "[tblItemOffer]")
+        clsdbConnect.Command(cn, "INSERT INTO [tblItemOffer] ([VchId],[VchNo],[AN],[OfferName],[AppItemId],[AppItemCode],[AppItemName],[OfferStartDate],[OfferEndDate],[OfferType],[Qty],[Free],[UserId],[Active]) VALUES (@p0,@p1,@p0,@p1,1,'1001','SUGAR 1KG',@p2,@p3,'Other Item',2,0,1,'True')", Id, Token, Date.Today.AddDays(-1), Date.Today.AddDays(1)).ExecuteNonQuery()
+        clsdbConnect.Command(cn, "INSERT INTO [tblItemOfferDetails] VALUES (@p0,1,2,'1002','RICE 5KG',1,@p1)", Id, Token).ExecuteNonQuery()
+        BarCode = False : GOffer = True : GDiscountPermission = True
+        Dim f As New frmSales
+        f.LoadWindow("Sales", "Sales", False, 0)
+        Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+        f.grd.Cell(1, frmSales.ICo).SetFocus()
+        f.ItemLoad(1)
+        f.grd.Cell(1, frmSales.Qty).SetFocus()
+        f.grd.Cell(1, frmSales.Qty).Text = "2"
+        Raise(f.grd, "OnKeyUp", New KeyEventArgs(Keys.D2))
+        For Each Pwd As String In {"x" & Token, obj.GetValue("SELECT [Password] FROM [tblUser] WHERE [UserName]='admin'").ToString}
+            Dim k As New KeyPressEventArgs("5"c)
+            Messages(Sub() Raise(f.txtDisPer, "OnKeyPress", k),
+                     Sub(d)
+                         DirectCast(d, frmPassword).txtPassword.Text = Pwd
+                         DirectCast(d, frmPassword).btnOK.PerformClick()
+                     End Sub)
+            Assert.Equal(Pwd.StartsWith("x" & Token), k.Handled)
+        Next
+        f.txtNarration.Text = Token
+        Dim Listed As Integer
+        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick(),
+                                 Sub(d)
+                                     Dim o As frmShowOffer = d
+                                     Listed = o.dgv.Rows.Count
+                                     o.btnOK.PerformClick()
+                                 End Sub))
+        Assert.Equal(1, Listed)
+        Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")
+        Assert.Equal(1.0, obj.GetAmount("SELECT [Free] FROM [tblSalesDetails] WHERE [InvId]=" & Bill("InvId").ToString & " AND [ItemId]=2"))
+        Assert.Equal(9.45, CDbl(Bill("BillAmt")), 2)
+    End Sub
+
+    ' Advanced search: a digit keyed in the item-code column of a sales bill opens the item
+    ' search, and the item picked fills the line; in barcode mode a space in the batch column opens
+    ' the batch search, and the batch picked fills the line with its rate.
+    <Fact>
+    Public Sub ItemAndBatchLookUpsFillTheLine()
+        SugarBatch()
+        AdvancedSearch = True : BarCode = False
+        Dim f As New frmSales
+        f.LoadWindow("Sales", "Sales", False, 0)
+        Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+        f.grd.Cell(1, frmSales.ICo).SetFocus()
+        Raise(f.grd, "OnKeyPress", New KeyPressEventArgs("1"c))
+        Dim s As frmItemSearch = Global.Trader.My.MyProject.Forms.frmItemSearch
+        Opened.Add(s)
+        Await(Function() s.dgv.Rows.Count > 0)
+        s.Submit(s.dgv.Rows.Cast(Of DataGridViewRow).Single(Function(r) Val(r.Cells("ItemId").Value) = 2).Index)
+        Assert.Equal("RICE 5KG", f.grd.Cell(1, frmSales.INa).Text)
+
+        BarCode = True
+        f.grd.Cell(f.grd.Rows - 1, frmSales.BCo).SetFocus()
+        Raise(f.grd, "OnKeyPress", New KeyPressEventArgs(" "c))
+        Dim b As frmBatchSearch = Global.Trader.My.MyProject.Forms.frmBatchSearch
+        Opened.Add(b)
+        b.txtItem.Text = Code
+        Raise(b.txtItem, "OnKeyUp", New KeyEventArgs(Keys.D9))
+        Await(Function() b.dgv.Rows.Count > 0)
+        b.Submit(0)
+        Dim r2 As Integer = f.grd.Rows - 2
+        Assert.Equal({"SUGAR 1KG", Code, "10"}, {f.grd.Cell(r2, frmSales.INa).Text, f.grd.Cell(r2, frmSales.BCo).Text, Val(f.grd.Cell(r2, frmSales.Rat).Text).ToString})
+    End Sub
+
+    ' A bill left with MOP "Counter" is listed at the cash counter (a voucher type of its own);
+    ' ticked and chosen, its lines show, and the settlement saved in cash marks it processed and
+    ' records it.
+    <Fact>
+    Public Sub CashCounterSettlesACounterBill()
+        Dim Id As Integer = obj.GetMaxID("InvId", "tblSales")
+        clsdbConnect.Command(cn, "INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[LedgerId],[Party],[Qty],[GrossAmt],[Amount],[TaxableAmt],[NetAmt],[BillAmt],[Cancelled],[Narration],[Counter],[CostCenterId],[Processed]) VALUES (@p0,@p1,@p0,@p2,4,'POS','POS','Counter',1,'CASH',2,9,9,9,9,9,'False',@p1,'COUNTER 1',1,'False')", Id, Token, Date.Today).ExecuteNonQuery()
+        clsdbConnect.Command(cn, "INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemId],[ItemCode],[ItemName],[Qty],[Rate],[GrossAmt],[Amount],[NetAmt]) VALUES (@p0,1,1,'1001','SUGAR 1KG',2,4.5,9,9,9)", Id).ExecuteNonQuery()
+        Dim VchTypeId As Integer = obj.GetMaxID("VchTypeId", "tblVchType")
+        clsdbConnect.Command(cn, "INSERT INTO [tblVchType] VALUES (@p0,'Cash Counter',@p1,'CashCounter',@p0,1,'MAIN','','True')", VchTypeId, Token).ExecuteNonQuery()
+        Dim f As New frmCashCounter
+        f.LoadWindow(Token, "CashCounter", False, 0)
+        Messages(Sub() Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter))
+        Dim R As Integer = Enumerable.Range(1, f.grdList.Rows - 1).Single(Function(i) f.grdList.Cell(i, 0).Text = Id.ToString)
+        f.grdList.Cell(R, 1).Text = "1"
+        f.btnChooseBill.PerformClick()
+        Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmCashCounter.INa).Text)
+        Assert.Equal(9.0, Val(f.lblTotal.Text))
+        f.cboMOP.Text = "Cash"
+        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal("True", Sales("[InvId]=" & Id)("Processed").ToString)
+        Dim Settled As DataRow = Sales("[VchType]='" & Token & "'")
+        Assert.Equal(9.0, CDbl(Settled("BillAmt")))
+        Assert.Equal(Id, obj.GetID("SELECT [RefId] FROM [tblCashCounterDetail] WHERE [InvId]=" & Settled("InvId").ToString))
+        Assert.Equal(-1, Enumerable.Range(1, f.grdList.Rows - 1).ToList.FindIndex(Function(i) f.grdList.Cell(i, 0).Text = Id.ToString))
+    End Sub
+End Class
