@@ -348,7 +348,7 @@ Public Class frmBarcodePrint
 
         Dim confiPath As String = Application.StartupPath & "\Resources\BarcodeTemplate.ini"
 
-        If Not IO.Directory.Exists("C:\TELRIZO\Data") Then IO.Directory.CreateDirectory("C:\TELRIZO\Data")
+        If Not IO.Directory.Exists("C:/TELRIZO/Data") Then IO.Directory.CreateDirectory("C:/TELRIZO/Data")
 
         ' The output file is recreated on every call, so it holds only this run. When the template
         ' file is missing the file stays empty and is still sent to the printer.
