@@ -22,8 +22,8 @@ Public Class ReportUtilityJobsTests
         LoginDate = Day
         FyStartDate = #1/1/2020#
         FyEndDate = #12/31/2030 11:59:59 PM#
-        ' The main window's timer loads the item list once after the login.
-        If dtIM Is Nothing Then Main.LoadItem()
+        ' The item list as the main window's timer loads it after the login, from the rows there are now.
+        Main.LoadItem()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -136,7 +136,7 @@ Public Class ReportUtilityJobsTests
     Private Shared Function Jobs(Start As Long) As List(Of String)
         Dim Latin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)
         Dim All As Byte() = File.ReadAllBytes(PrinterFile)
-        Return Latin1.GetString(All, CInt(Start), All.Length - CInt(Start)).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries).Skip(1).Select(
+        Return Latin1.GetString(All, CInt(Start), All.Length - CInt(Start)).Split({"%!PS"}, StringSplitOptions.None).Skip(1).Select(
             Function(Job)
                 Dim Ps As String = Path.GetTempFileName()
                 File.WriteAllText(Ps, "%!PS" & Job, Latin1)
