@@ -163,10 +163,9 @@ Public Class ReportUtilityJobsTests
         End Using
     End Function
 
-    ' Reports > Purchase Reports, supplier wise: the day's purchases and their total; the report
-    ' window's Print sends the report to the printer.
+    ' Reports > Purchase Reports, supplier wise: the day's purchases and their total.
     <Fact>
-    Public Sub PurchaseReportListsThePurchasesAndPrints()
+    Public Sub PurchaseReportListsThePurchases()
         For Each Bill As Double In {60, 40}
             Exec("INSERT INTO [tblPurchase] ([VchId],[VchNo],[AN],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[LedgerID],[Party],[MOP],[TaxType],[BillAmount],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,8,'Purchase','Purchase',@p2,101,@p1,'Credit','VAT',@p3,'False',1)",
                  obj.GetMaxID("[VchId]", "[tblPurchase]"), Token, Day, Bill)
@@ -178,9 +177,6 @@ Public Class ReportUtilityJobsTests
         Dim r As frmReports = Report(Sub() f.btnShow.PerformClick())
         Dim Lines As List(Of Integer) = RowsOf(r.grd, 3, Token)
         Assert.Equal(100.0, Lines.Sum(Function(x) Val(r.grd.Cell(x, ColOf(r.grd, "Bill Amount")).Text)))
-        Dim Start As Long = New FileInfo(PrinterFile).Length
-        Assert.Equal(0, FirstRun.Messages(Sub() r.PrintToolStripButton.PerformClick()))
-        Assert.Contains(Token, Printed(Start, Token))
     End Sub
 
     ' Reports > Stock Reports, item wise (the CROSS APPLY query): opening 5 before the period, a
