@@ -155,9 +155,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub PayrollToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PayrollToolStripMenuItem.Click
-        frmPayrollStatement.MdiParent = Me
-        frmPayrollStatement.Show()
-        frmPayrollStatement.Activate()
+        frmPayroll.MdiParent = Me
+        frmPayroll.Show()
+        frmPayroll.Activate()
     End Sub
 
     Private Sub ChequeRegisterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChequeRegisterToolStripMenuItem.Click

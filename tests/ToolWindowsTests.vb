@@ -65,13 +65,13 @@ Public Class ToolWindowsTests
     End Sub
 
     ' Each menu item opens its window inside the main window (Test once the dealer is logged in;
-    ' Payroll opens the payroll statement).
+    ' Payroll opens the payroll voucher).
     <Fact>
     Public Sub EachMenuItemOpensItsWindow()
         Dim m As frmMain = Global.Trader.My.MyProject.Forms.frmMain
         m.TestToolStripMenuItem.Visible = True
         For Each Item In {(m.LogWindowToolStripMenuItem, GetType(frmLogWindow)), (m.StockHistoryToolStripMenuItem, GetType(frmStockHistory)),
-                          (m.MigrationReportToolStripMenuItem, GetType(frmMigrationReport)), (m.PayrollToolStripMenuItem, GetType(frmPayrollStatement)),
+                          (m.MigrationReportToolStripMenuItem, GetType(frmMigrationReport)), (m.PayrollToolStripMenuItem, GetType(frmPayroll)),
                           (m.TestToolStripMenuItem, GetType(Test)), (m.MBRManagerToolStripMenuItem, GetType(frmMBR)),
                           (m.PrintManagerToolStripMenuItem, GetType(frmPrintManager)), (m.MessageToolStripMenuItem, GetType(frmMsg)),
                           (m.ProductInfoToolStripMenuItem, GetType(frmProductInfo))}
