@@ -398,7 +398,7 @@ Partial Public Class frmMain
     Private Sub TrialBalanceToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles TrialBalanceToolStripMenuItem.Click
         ' The finance reports create a new window on every click, so several can be open at once.
         ' The other menu items reuse the form's default instance.
-        Dim _Child = New frmAccountsDisplay
+        Dim _Child = New frmFinanceReport
         _Child.MdiParent = Me
         _Child.LoadWindow("TrialBalance")
         _Child.Show()
@@ -495,7 +495,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub DaybookToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DaybookToolStripMenuItem.Click
-        Dim _Child = New frmAccountsDisplay
+        Dim _Child = New frmFinanceReport
         _Child.MdiParent = Me
         _Child.LoadWindow("Daybook")
         _Child.Show()
@@ -503,7 +503,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ProfitLossToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProfitLossToolStripMenuItem.Click
-        Dim _Child = New frmAccountsDisplay
+        Dim _Child = New frmFinanceReport
         _Child.MdiParent = Me
         _Child.LoadWindow("ProfitLoss")
         _Child.Show()
@@ -511,7 +511,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub BalanceSheetToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BalanceSheetToolStripMenuItem.Click
-        Dim _Child = New frmAccountsDisplay
+        Dim _Child = New frmFinanceReport
         _Child.MdiParent = Me
         _Child.LoadWindow("BalanceSheet")
         _Child.Show()
