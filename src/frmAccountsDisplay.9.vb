@@ -333,9 +333,13 @@ Partial Public Class frmAccountsDisplay
         Dim Q As Double
 
         SQL = "SELECT DISTINCT [ItemID],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [ItemID]"
+        ' PValue is stored positive on outgoing rows too, so stock is valued as the Profit & Loss's
+        ' closing stock is: average purchase rate times quantity in less out, up to DTo.
+        SQL = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [ItemID]"
 
         If BarCode = True Then
             SQL = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [BatchCode],[MRP]"
+            SQL = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [BatchCode],[MRP]"
 
         End If
 
