@@ -12,8 +12,9 @@ Public Class frmMigrationReport
 
     Private Sub btnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShow.Click
         Dim SqlStr As String = "SELECT [tblItemMaster].[ItemName] AS [Item],[tblStockHistory].[BatchCode] AS [Batch],[tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut] AS [Qty],[tblStockHistory].[FreeQtyIN]-[tblStockHistory].[FreeQtyOut] AS [Free],[tblStockHistory].[PRate],[tblStockHistory].[PValue] AS [Value] FROM [tblStockHistory],[tblItemMaster] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] AND [tblStockHistory].[ParentVoucher]='Opening' ORDER BY [tblItemMaster].[ItemName]"
-        ' The year end writes the ledger's id into VchId of its balance row, whether debit or credit.
-        If cboReport.Text = "Ledger Balance" Then SqlStr = "SELECT [tblLedger].[LedgerName] AS [Ledger],[tblAccounts].[AmountD] AS [Debit],[tblAccounts].[AmountC] AS [Credit] FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[VchId]=[tblLedger].[LedgerID] AND [tblAccounts].[TrType]='OpeningBalance' ORDER BY [tblLedger].[LedgerName]"
+        ' The year end writes the ledger's id into VchId of both legs of its balance; the ledger's
+        ' own leg is the one whose DrLID it is (the other is OPENING BALANCE's).
+        If cboReport.Text = "Ledger Balance" Then SqlStr = "SELECT [tblLedger].[LedgerName] AS [Ledger],[tblAccounts].[AmountD] AS [Debit],[tblAccounts].[AmountC] AS [Credit] FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[VchId]=[tblLedger].[LedgerID] AND [tblAccounts].[DrLID]=[tblLedger].[LedgerID] AND [tblAccounts].[TrType]='OpeningBalance' ORDER BY [tblLedger].[LedgerName]"
         grd.DataSource = obj.GetDataTable(SqlStr, False)
         grd.Column(1).Width = 250
     End Sub
