@@ -50,7 +50,7 @@ Public Class frmOrderReport
                                   " FROM [tblPurchase] WHERE [VchDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & "'" & vchtypeFilter & contraFilter & costCenterFilter & processedFilter & " ORDER BY [VchDate],[VchId]"
                     End If
                     rptWindow.grd.Column(1).Visible = False
-                    rptWindow.SetWindow("Order", cboOrderType.Text)
+                    rptWindow.SetWindow("Order", CType(cboOrderType.SelectedItem, VTListItem3).VchType)
                     rptWindow.LoadWindow(StrSql, subTitle, "5", "")
                 Case "SalesMan"
                     If cboSalesMan.Text = "<ALL>" Then
@@ -72,7 +72,7 @@ Public Class frmOrderReport
                         StrSql = "SELECT [VchId],[VchDate] AS [Date],[VchNo],[MOP],[Party] AS [Supplier],[Qty],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[NonTaxableAmt] AS [Non Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount]  FROM [tblPurchase] WHERE [VchDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & "'" & vchtypeFilter & contraFilter & costCenterFilter & processedFilter & " ORDER BY [VchDate],[VchId]"
                     End If
                     rptWindow.grd.Column(1).Visible = False
-                    rptWindow.SetWindow("Order", cboOrderType.Text)
+                    rptWindow.SetWindow("Order", CType(cboOrderType.SelectedItem, VTListItem3).VchType)
                     rptWindow.LoadWindow(StrSql, subTitle, "5", "")
                 Case "Item"
                     If cboItem.Text = "" Then
