@@ -26,7 +26,8 @@ Public Class ReportsTests
         For Each f As Form In Opened
             f.Close()
         Next
-        For Each t As String In {"[tblAccounts] WHERE [VchNo]", "[tblStockJournal] WHERE [VchNo]", "[tblAccountsVoucher] WHERE [VchNo]", "[tblSales] WHERE [InvNo]", "[tblPurchase] WHERE [VchNo]", "[tblLedger] WHERE [LedgerName]"}
+        For Each t As String In {"[tblAccounts] WHERE [VchNo]", "[tblStockJournal] WHERE [VchNo]", "[tblAccountsVoucher] WHERE [VchNo]", "[tblSales] WHERE [InvNo]", "[tblPurchase] WHERE [VchNo]", "[tblLedger] WHERE [LedgerName]",
+                                 "[tblStockHistory] WHERE [BatchCode]", "[tblItemMaster] WHERE [ItemName]", "[tblCostCenter] WHERE [CostCenter]"}
             Exec("DELETE FROM " & t & "=@p0", Token)
         Next
         FyStartDate = FyBefore(0)
@@ -72,9 +73,11 @@ Public Class ReportsTests
         Return w
     End Function
 
-    ''' <summary>The finance report that the main window's menu Item opens.</summary>
-    Private Function Finance(Item As ToolStripMenuItem) As FlexCell.Grid
-        Return Shown(Of frmAccountsDisplay)(AddressOf Item.PerformClick).grd
+    ''' <summary>The finance report that the main window's menu Item opens: its window, as Pick sets it (else the year to the login day, Summary, every cost centre), shows it.</summary>
+    Private Function Finance(Item As ToolStripMenuItem, Optional Pick As System.Action(Of frmFinanceReport) = Nothing) As FlexCell.Grid
+        Dim f As frmFinanceReport = Shown(Of frmFinanceReport)(AddressOf Item.PerformClick)
+        If Pick IsNot Nothing Then Pick(f)
+        Return Shown(Of frmAccountsDisplay)(Sub() f.btnShow.PerformClick()).grd
     End Function
 
     Private Shared Function Amount(g As FlexCell.Grid, Row As Integer, Col As Integer) As Double
@@ -202,9 +205,9 @@ Public Class ReportsTests
     End Sub
 
     ''' <summary>A bill of the day from the general customer to party Token.</summary>
-    Private Sub Sale(Bill As Double, Tax As Double, Optional Cancelled As Boolean = False)
-        Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[TaxType],[LedgerID],[Party],[Qty],[TaxableAmt],[TaxAmt],[BillAmt],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,@p2,3,'Sales','Sales','Credit','VAT',100,@p1,1,@p3,@p4,@p5,@p6,1)",
-             obj.GetMaxID("[InvId]", "[tblSales]"), Token, Day.AddHours(11), Bill - Tax, Tax, Bill, Cancelled.ToString)
+    Private Sub Sale(Bill As Double, Tax As Double, Optional Cancelled As Boolean = False, Optional VchType As String = "Sales")
+        Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[TaxType],[LedgerID],[Party],[Qty],[TaxableAmt],[TaxAmt],[BillAmt],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,@p2,3,@p7,@p7,'Credit','VAT',100,@p1,1,@p3,@p4,@p5,@p6,1)",
+             obj.GetMaxID("[InvId]", "[tblSales]"), Token, Day.AddHours(11), Bill - Tax, Tax, Bill, Cancelled.ToString, VchType)
     End Sub
 
     ' Reports > Analysis Reports, party wise: the party's bills of the day, the cancelled one left out.
@@ -228,5 +231,96 @@ Public Class ReportsTests
              obj.GetMaxID("[VchId]", "[tblPurchase]"), Token, Day)
         Dim g As FlexCell.Grid = Report(Of frmVATReport)()
         Assert.Equal(2.0, Amount(g, RowOf(g, 4, "Net VAT"), 7))
+    End Sub
+
+    ''' <summary>A movement of ItemID in cost centre Centre on Day at rate 8, its PValue quantity x rate (out too) as the vouchers store it.</summary>
+    Private Sub Stock(ItemID As Integer, Parent As String, Centre As Integer, QtyIN As Double, QtyOut As Double)
+        Exec("INSERT INTO [tblStockHistory] ([StockHisId],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[BatchCode],[QtyIN],[QtyOut],[PRate],[CostCenterId],[PValue]) VALUES (@p0,0,@p1,@p1,@p2,1,@p3,@p4,@p5,@p6,8,@p7,@p8)",
+             obj.GetMaxID("[StockHisId]", "[tblStockHistory]"), Parent, Day.AddHours(10), ItemID, Token, QtyIN, QtyOut, Centre, (QtyIN + QtyOut) * 8)
+    End Sub
+
+    ''' <summary>Closing less opening stock on the Profit &amp; Loss, and its net loss (0 without one).</summary>
+    Private Shared Function StockAndLoss(g As FlexCell.Grid) As Double()
+        Dim Loss As Integer = Enumerable.Range(1, g.Rows - 1).FirstOrDefault(Function(r) g.Cell(r, 3).Text = "Net Loss")
+        Return {Math.Round(Amount(g, RowOf(g, 3, "By Closing Stock"), 4) - Amount(g, RowOf(g, 1, "To Opening Stock"), 2), 2), If(Loss = 0, 0, Amount(g, Loss, 4))}
+    End Function
+
+    ' Accounts > Profit & Loss and Balance Sheet through the finance report window, for a new item
+    ' bought 10 at 8 (80) and sold 3 for 36 in MAIN, 4 of it moved on to a cost centre of its own,
+    ' and 25 of other expenses: over the year (June 2029) and both centres the stock grows by
+    ' 7 x 8 = 56 (in less out; the stored values would add 168) and the net loss is
+    ' 80 + 25 - 36 - 56 = 13, the Balance Sheet's PROFIT, whose stock in hand is the closing
+    ' stock. MAIN alone keeps 3 x 8 = 24 (loss 45); up to the 14th nothing has moved yet.
+    <Fact>
+    Public Sub ProfitLossAndBalanceSheetTakeThePeriodAndCostCentresChosen()
+        Dim Item As Integer = obj.GetMaxID("[ItemID]", "[tblItemMaster]")
+        Exec("INSERT INTO [tblItemMaster] ([ItemID],[ItemCode],[ItemName],[Active]) VALUES (@p0,@p1,@p1,'True')", Item, Token)
+        Dim Centre As Integer = obj.GetMaxID("[CostCenterId]", "[tblCostCenter]")
+        Exec("INSERT INTO [tblCostCenter] ([CostCenterId],[CostCenter],[Description],[Active]) VALUES (@p0,@p1,'','True')", Centre, Token)
+        Stock(Item, "Purchase", 1, 10, 0)
+        Stock(Item, "Sales", 1, 0, 3)
+        Stock(Item, "StockTransfer", 1, 0, 4)
+        Stock(Item, "StockTransfer", Centre, 4, 0)
+        Post("Purchase", 6, 101, 80)
+        Post("Sales", 100, 5, 36)
+        Post("Payment", 25, 3, 25)
+        FyStartDate = #6/1/2029#
+        FyEndDate = #6/30/2029 11:59:59 PM#
+        Dim Year As System.Action(Of frmFinanceReport) = Sub(f) f.dtpTo.Value = FyEndDate
+        Dim g As FlexCell.Grid = Finance(Main.ProfitLossToolStripMenuItem, Year)
+        Assert.Equal({56.0, 13}, StockAndLoss(g))
+        Dim b As FlexCell.Grid = Finance(Main.BalanceSheetToolStripMenuItem, Year)
+        Assert.Equal(-13.0, Amount(b, RowOf(b, 1, "PROFIT"), 2))
+        Assert.Equal(Amount(g, RowOf(g, 3, "By Closing Stock"), 4), Amount(b, RowOf(b, 3, "Stock In Hand"), 4))
+        g = Finance(Main.ProfitLossToolStripMenuItem, Sub(f) f.clbCostCenter.SetItemChecked(f.clbCostCenter.FindStringExact(Token), False))
+        Assert.Equal({24.0, 45}, StockAndLoss(g))
+        g = Finance(Main.ProfitLossToolStripMenuItem, Sub(f) f.dtpTo.Value = Day.AddDays(-1))
+        Assert.Equal({0.0, 0}, StockAndLoss(g))
+    End Sub
+
+    ' The finance report window shows no statement for no cost centre.
+    <Fact>
+    Public Sub FinanceReportAsksForACostCentre()
+        Dim f As frmFinanceReport = Shown(Of frmFinanceReport)(AddressOf Main.TrialBalanceToolStripMenuItem.PerformClick)
+        f.chkSelectAll.Checked = False
+        Dim Before As Integer = Main.MdiChildren.Length
+        Assert.Equal(1, FirstRun.Messages(Sub() f.btnShow.PerformClick()))
+        Assert.Equal(Before, Main.MdiChildren.Length)
+    End Sub
+
+    ' Windows > Migration Report, Ledger Balance: a debit balance of 50 that the year end carried in
+    ' as its two legs (the ledger's, and OPENING BALANCE's, both under the ledger's id) shows once,
+    ' as a debit.
+    <Fact>
+    Public Sub MigrationReportShowsEachLedgerBalanceOnce()
+        Dim Ledger As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        Exec("INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Active]) VALUES (@p0,@p1,@p1,'CUSTOMER',10,'True')", Ledger, Token)
+        For Each Leg As Object() In {New Object() {Ledger, "Dr", 1, 50, 0}, New Object() {1, "Cr", Ledger, 0, 50}}
+            Exec("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[AmountD],[AmountC],[VchId],[Set],[CostCenterId]) VALUES (@p0,@p1,'OpeningBalance','OpeningBalance',@p2,@p3,@p4,@p5,'Opening Balance',@p6,@p7,@p8,1,1)",
+                 obj.GetMaxID("[AccountID]", "[tblAccounts]"), Token, FyStartDate, Leg(0), Leg(1), Leg(2), Leg(3), Leg(4), Ledger)
+        Next
+        Dim f As frmMigrationReport = Shown(Of frmMigrationReport)(AddressOf Main.MigrationReportToolStripMenuItem.PerformClick)
+        f.cboReport.Text = "Ledger Balance"
+        Assert.Equal(0, FirstRun.Messages(Sub() f.btnShow.PerformClick()))
+        Dim r As Integer = Enumerable.Range(1, f.grd.Rows - 1).Single(Function(i) f.grd.Cell(i, 1).Text = Token)
+        Assert.Equal({50.0, 0}, {Amount(f.grd, r, 2), Amount(f.grd, r, 3)})
+    End Sub
+
+    ' Reports > Order Reports, party wise: a double-click on the day's sales order opens it in the
+    ' sales window.
+    <Fact>
+    Public Sub OrderReportOpensTheOrderOnDoubleClick()
+        Sale(70, 0, VchType:="SalesOrder")
+        Dim f As frmOrderReport = Shown(Of frmOrderReport)(AddressOf Main.OrderReportsToolStripMenuItem.PerformClick)
+        Do While f.bw.IsBusy
+            Application.DoEvents()
+        Loop
+        f.cboOrderType.SelectedIndex = f.cboOrderType.FindStringExact("Sales Order")
+        ' Under Mono the box keeps showing the first party after "<ALL>" is put before it.
+        f.cboParty.Text = "<ALL>"
+        Dim g As FlexCell.Grid = Shown(Of frmReports)(Sub() f.btnShow.PerformClick()).grd
+        g.Cell(RowOf(g, 3, Token), 3).SetFocus()
+        Dim Order As frmSales = Shown(Of frmSales)(Sub() GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)}))
+        Assert.Equal(Token, Order.txtInvNo.Text)
     End Sub
 End Class
