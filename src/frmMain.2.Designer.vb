@@ -52,4 +52,9 @@ Partial Class frmMain
     Friend WithEvents Label15 As Label
     Friend WithEvents ProductInfoToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents PriceListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AreaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ReportDesignerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ECommerceToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LabelPrintToolStripMenuItem As ToolStripMenuItem
 End Class

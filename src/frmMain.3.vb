@@ -108,6 +108,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub frmMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        ' The side panel is placed again here: the font autoscaling at the end of
+        ' InitializeComponent moves it by the scale factor after Resize has placed it.
+        frmMain_Resize(sender, e)
         ' The menu and status strip stay disabled for the whole of this handler. Nothing here
         ' enables them again.
         mnuMain.Enabled = False

@@ -8,7 +8,7 @@ Imports BarcodeLib.Barcode
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub ECommerceToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ECommerceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ECommerceToolStripMenuItem.Click
         frmECommerce.MdiParent = Me
         frmECommerce.Show()
         frmECommerce.Activate()
@@ -71,7 +71,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub LabelPrintToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LabelPrintToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LabelPrintToolStripMenuItem.Click
         frmBarcodePrint.MdiParent = Me
         frmBarcodePrint.Show()
         frmBarcodePrint.Activate()
@@ -103,7 +103,8 @@ Partial Public Class frmMain
         Try
             If MsgBox("Do you want to close all forms?", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 For Each FRM As Form In Me.MdiChildren
-                    FRM.Close()
+                    ' The login window stays a hidden child after login; closing it ends the program.
+                    If TypeOf FRM IsNot frmLogin Then FRM.Close()
                 Next
 
             End If

@@ -41,6 +41,7 @@ Partial Class frmMain
         Me.CustomerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SupplierToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SalesmanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.AreaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PriceListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.EmployeeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.CostCenterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -86,6 +87,7 @@ Partial Class frmMain
         Me.ReturnReportsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.VoucherReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.StockTransferReportsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ReportDesignerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator
         Me.VATReportsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PointReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -107,6 +109,7 @@ Partial Class frmMain
         Me.CustomerSearchToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SupplierSearchToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.BatchCodeSearchToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
         Me.ChequeRegisterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PayrollToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MigrationReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -118,12 +121,14 @@ Partial Class frmMain
         Me.DataMigrationMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.BarcodeManagerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.BarcodePrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.LabelPrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MBRManagerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PrintManagerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.QueryAnalyserToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OpenCounterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.CloseCounterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.TSLiveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ECommerceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MessageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
         Me.CalculatorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -338,7 +343,7 @@ Partial Class frmMain
         '
         'MastersToolStripMenuItem
         '
-        Me.MastersToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CategoryToolStripMenuItem, Me.ItemMasterToolStripMenuItem, Me.ManufacturerToolStripMenuItem, Me.AccountGroupToolStripMenuItem, Me.LedgerToolStripMenuItem, Me.CustomerToolStripMenuItem, Me.SupplierToolStripMenuItem, Me.SalesmanToolStripMenuItem, Me.PriceListToolStripMenuItem, Me.EmployeeToolStripMenuItem, Me.CostCenterToolStripMenuItem, Me.VoucherTypeToolStripMenuItem, Me.CounterToolStripMenuItem, Me.SizeToolStripMenuItem, Me.PackingToolStripMenuItem, Me.UnitToolStripMenuItem, Me.GroupItemToolStripMenuItem})
+        Me.MastersToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CategoryToolStripMenuItem, Me.ItemMasterToolStripMenuItem, Me.ManufacturerToolStripMenuItem, Me.AccountGroupToolStripMenuItem, Me.LedgerToolStripMenuItem, Me.CustomerToolStripMenuItem, Me.SupplierToolStripMenuItem, Me.SalesmanToolStripMenuItem, Me.AreaToolStripMenuItem, Me.PriceListToolStripMenuItem, Me.EmployeeToolStripMenuItem, Me.CostCenterToolStripMenuItem, Me.VoucherTypeToolStripMenuItem, Me.CounterToolStripMenuItem, Me.SizeToolStripMenuItem, Me.PackingToolStripMenuItem, Me.UnitToolStripMenuItem, Me.GroupItemToolStripMenuItem})
         Me.MastersToolStripMenuItem.Name = "MastersToolStripMenuItem"
         Me.MastersToolStripMenuItem.Size = New System.Drawing.Size(60, 20)
         Me.MastersToolStripMenuItem.Text = "Masters"
@@ -391,6 +396,12 @@ Partial Class frmMain
         Me.SalesmanToolStripMenuItem.Name = "SalesmanToolStripMenuItem"
         Me.SalesmanToolStripMenuItem.Size = New System.Drawing.Size(155, 22)
         Me.SalesmanToolStripMenuItem.Text = "Salesman"
+        '
+        'AreaToolStripMenuItem
+        '
+        Me.AreaToolStripMenuItem.Name = "AreaToolStripMenuItem"
+        Me.AreaToolStripMenuItem.Size = New System.Drawing.Size(155, 22)
+        Me.AreaToolStripMenuItem.Text = "Area"
         '
         'PriceListToolStripMenuItem
         '
@@ -621,7 +632,7 @@ Partial Class frmMain
         '
         'ReportsToolStripMenuItem
         '
-        Me.ReportsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalesRepToolStripMenuItem, Me.StockReportsToolStripMenuItem, Me.PurchaseReportsToolStripMenuItem, Me.AccountsReportsToolStripMenuItem, Me.OrderReportsToolStripMenuItem, Me.ReturnReportsToolStripMenuItem, Me.VoucherReportToolStripMenuItem, Me.StockTransferReportsToolStripMenuItem, Me.AnalysisReportsToolStripMenuItem, Me.ToolStripSeparator8, Me.VATReportsToolStripMenuItem, Me.PointReportToolStripMenuItem})
+        Me.ReportsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalesRepToolStripMenuItem, Me.StockReportsToolStripMenuItem, Me.PurchaseReportsToolStripMenuItem, Me.AccountsReportsToolStripMenuItem, Me.OrderReportsToolStripMenuItem, Me.ReturnReportsToolStripMenuItem, Me.VoucherReportToolStripMenuItem, Me.StockTransferReportsToolStripMenuItem, Me.AnalysisReportsToolStripMenuItem, Me.ReportDesignerToolStripMenuItem, Me.ToolStripSeparator8, Me.VATReportsToolStripMenuItem, Me.PointReportToolStripMenuItem})
         Me.ReportsToolStripMenuItem.Name = "ReportsToolStripMenuItem"
         Me.ReportsToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
         Me.ReportsToolStripMenuItem.Text = "Reports"
@@ -673,6 +684,12 @@ Partial Class frmMain
         Me.StockTransferReportsToolStripMenuItem.Name = "StockTransferReportsToolStripMenuItem"
         Me.StockTransferReportsToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
         Me.StockTransferReportsToolStripMenuItem.Text = "Stock Transfer Reports"
+        '
+        'ReportDesignerToolStripMenuItem
+        '
+        Me.ReportDesignerToolStripMenuItem.Name = "ReportDesignerToolStripMenuItem"
+        Me.ReportDesignerToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
+        Me.ReportDesignerToolStripMenuItem.Text = "Report Designer"
         '
         'ToolStripSeparator8
         '
@@ -747,7 +764,7 @@ Partial Class frmMain
         '
         'AnalysisToolStripMenuItem
         '
-        Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditWindowToolStripMenuItem, Me.StockHistoryToolStripMenuItem, Me.LogWindowToolStripMenuItem, Me.WeighingMachineToolStripMenuItem, Me.ItemSearchToolStripMenuItem, Me.CustomerSearchToolStripMenuItem, Me.SupplierSearchToolStripMenuItem, Me.BatchCodeSearchToolStripMenuItem, Me.ChequeRegisterToolStripMenuItem, Me.PayrollToolStripMenuItem, Me.MigrationReportToolStripMenuItem, Me.ToolStripSeparator9, Me.CloseAllFormsToolStripMenuItem, Me.TestToolStripMenuItem})
+        Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditWindowToolStripMenuItem, Me.StockHistoryToolStripMenuItem, Me.LogWindowToolStripMenuItem, Me.WeighingMachineToolStripMenuItem, Me.ItemSearchToolStripMenuItem, Me.CustomerSearchToolStripMenuItem, Me.SupplierSearchToolStripMenuItem, Me.BatchCodeSearchToolStripMenuItem, Me.ToolStripMenuItem2, Me.ChequeRegisterToolStripMenuItem, Me.PayrollToolStripMenuItem, Me.MigrationReportToolStripMenuItem, Me.ToolStripSeparator9, Me.CloseAllFormsToolStripMenuItem, Me.TestToolStripMenuItem})
         Me.AnalysisToolStripMenuItem.Name = "AnalysisToolStripMenuItem"
         Me.AnalysisToolStripMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.AnalysisToolStripMenuItem.Text = "Windows"
@@ -803,6 +820,12 @@ Partial Class frmMain
         Me.BatchCodeSearchToolStripMenuItem.Size = New System.Drawing.Size(204, 22)
         Me.BatchCodeSearchToolStripMenuItem.Text = "Batch Code Search"
         '
+        'ToolStripMenuItem2
+        '
+        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(204, 22)
+        Me.ToolStripMenuItem2.Text = "Search Window"
+        '
         'ChequeRegisterToolStripMenuItem
         '
         Me.ChequeRegisterToolStripMenuItem.Name = "ChequeRegisterToolStripMenuItem"
@@ -843,7 +866,7 @@ Partial Class frmMain
         '
         'ToolsToolStripMenuItem
         '
-        Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BackupToolStripMenuItem, Me.DataMigrationMenuItem, Me.BarcodeManagerToolStripMenuItem, Me.BarcodePrintToolStripMenuItem, Me.MBRManagerToolStripMenuItem, Me.PrintManagerToolStripMenuItem, Me.QueryAnalyserToolStripMenuItem, Me.OpenCounterToolStripMenuItem, Me.CloseCounterToolStripMenuItem, Me.TSLiveToolStripMenuItem, Me.MessageToolStripMenuItem, Me.ToolStripSeparator5, Me.CalculatorToolStripMenuItem})
+        Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BackupToolStripMenuItem, Me.DataMigrationMenuItem, Me.BarcodeManagerToolStripMenuItem, Me.BarcodePrintToolStripMenuItem, Me.LabelPrintToolStripMenuItem, Me.MBRManagerToolStripMenuItem, Me.PrintManagerToolStripMenuItem, Me.QueryAnalyserToolStripMenuItem, Me.OpenCounterToolStripMenuItem, Me.CloseCounterToolStripMenuItem, Me.TSLiveToolStripMenuItem, Me.ECommerceToolStripMenuItem, Me.MessageToolStripMenuItem, Me.ToolStripSeparator5, Me.CalculatorToolStripMenuItem})
         Me.ToolsToolStripMenuItem.Name = "ToolsToolStripMenuItem"
         Me.ToolsToolStripMenuItem.Size = New System.Drawing.Size(58, 20)
         Me.ToolsToolStripMenuItem.Text = "Utilities"
@@ -871,6 +894,12 @@ Partial Class frmMain
         Me.BarcodePrintToolStripMenuItem.Name = "BarcodePrintToolStripMenuItem"
         Me.BarcodePrintToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
         Me.BarcodePrintToolStripMenuItem.Text = "Barcode Print"
+        '
+        'LabelPrintToolStripMenuItem
+        '
+        Me.LabelPrintToolStripMenuItem.Name = "LabelPrintToolStripMenuItem"
+        Me.LabelPrintToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.LabelPrintToolStripMenuItem.Text = "Label Print"
         '
         'MBRManagerToolStripMenuItem
         '
@@ -908,6 +937,12 @@ Partial Class frmMain
         Me.TSLiveToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
         Me.TSLiveToolStripMenuItem.Text = "TS Live"
         Me.TSLiveToolStripMenuItem.Visible = False
+        '
+        'ECommerceToolStripMenuItem
+        '
+        Me.ECommerceToolStripMenuItem.Name = "ECommerceToolStripMenuItem"
+        Me.ECommerceToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.ECommerceToolStripMenuItem.Text = "E-Commerce"
         '
         'MessageToolStripMenuItem
         '

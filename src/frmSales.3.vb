@@ -722,7 +722,7 @@ Partial Public Class frmSales
         '
         Me.cboPrintScheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPrintScheme.FormattingEnabled = True
-        Me.cboPrintScheme.Items.AddRange(New Object() {"POS Print", "STANDARD", "RETAIL", "Thermal Print", "Line Print"})
+        Me.cboPrintScheme.Items.AddRange(New Object() {"POS Print", "STANDARD", "RETAIL", "Thermal Print", "Line Print", "STD Print"})
         Me.cboPrintScheme.Location = New System.Drawing.Point(98, 38)
         Me.cboPrintScheme.Name = "cboPrintScheme"
         Me.cboPrintScheme.Size = New System.Drawing.Size(146, 21)
