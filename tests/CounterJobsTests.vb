@@ -23,12 +23,12 @@ Public Class CounterJobsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         FirstRun.Messages(Sub() Opened.Concat(Application.OpenForms.OfType(Of frmBatchPOS)).ToList.ForEach(Sub(f) f.Close()))
-        For Each Id As Integer In obj.GetDataTable("SELECT [InvId] FROM [tblSales] WHERE [Narration] LIKE '" & Token & "%' OR [VchType]='" & Token & "'", False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)))
+        For Each Id As Integer In obj.GetDataTable("SELECT [InvId] FROM [tblSales] WHERE [Narration] LIKE '" & Token & "%'", False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)))
             For Each t As String In {"[tblSalesDetails] WHERE [InvId]=@p0", "[tblSales] WHERE [InvId]=@p0", "[tblStockHistory] WHERE [RefId]=@p0", "[tblAccounts] WHERE [VchId]=@p0", "[tblCashCounterDetail] WHERE [InvId]=@p0"}
                 clsdbConnect.Command(cn, "DELETE FROM " & t, Id).ExecuteNonQuery()
             Next
         Next
-        For Each t As String In {"[tblBatch] WHERE [BatchCode]=@p0", "[tblItemOfferDetails] WHERE [BatchCode]=@p1", "[tblItemOffer] WHERE [OfferName]=@p1", "[tblVchType] WHERE [VchType]=@p1"}
+        For Each t As String In {"[tblBatch] WHERE [BatchCode]=@p0", "[tblItemOfferDetails] WHERE [BatchCode]=@p1", "[tblItemOffer] WHERE [OfferName]=@p1"}
             clsdbConnect.Command(cn, "DELETE FROM " & t, Code, Token).ExecuteNonQuery()
         Next
         BarCode = Before(0) : GOffer = Before(1) : GDiscountPermission = Before(2) : AdvancedSearch = Before(3)
@@ -191,30 +191,37 @@ Public Class CounterJobsTests
         Assert.Equal({"SUGAR 1KG", Code, "10"}, {f.grd.Cell(r2, frmSales.INa).Text, f.grd.Cell(r2, frmSales.BCo).Text, Val(f.grd.Cell(r2, frmSales.Rat).Text).ToString})
     End Sub
 
-    ' A bill left with MOP "Counter" is listed at the cash counter (a voucher type of its own);
-    ' ticked and chosen, its lines show, and the settlement saved in cash marks it processed and
-    ' records it.
-    <Fact>
-    Public Sub CashCounterSettlesACounterBill()
+    ''' <summary>A bill left at another till with MOP "Counter": 2 SUGAR 1KG, 9.00; answers its id.</summary>
+    Private Function CounterBill() As Integer
         Dim Id As Integer = obj.GetMaxID("InvId", "tblSales")
         clsdbConnect.Command(cn, "INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[LedgerId],[Party],[Qty],[GrossAmt],[Amount],[TaxableAmt],[NetAmt],[BillAmt],[Cancelled],[Narration],[Counter],[CostCenterId],[Processed]) VALUES (@p0,@p1,@p0,@p2,4,'POS','POS','Counter',1,'CASH',2,9,9,9,9,9,'False',@p1,'COUNTER 1',1,'False')", Id, Token, Date.Today).ExecuteNonQuery()
         clsdbConnect.Command(cn, "INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemId],[ItemCode],[ItemName],[Qty],[Rate],[GrossAmt],[Amount],[NetAmt]) VALUES (@p0,1,1,'1001','SUGAR 1KG',2,4.5,9,9,9)", Id).ExecuteNonQuery()
-        Dim VchTypeId As Integer = obj.GetMaxID("VchTypeId", "tblVchType")
-        clsdbConnect.Command(cn, "INSERT INTO [tblVchType] VALUES (@p0,'Cash Counter',@p1,'CashCounter',@p0,1,'MAIN','','True')", VchTypeId, Token).ExecuteNonQuery()
-        Dim f As New frmCashCounter
-        f.LoadWindow(Token, "CashCounter", False, 0)
+        Return Id
+    End Function
+
+    ' Transactions > Cash Counter (the company template's voucher type) lists the two bills left
+    ' with MOP "Counter"; one ticked and chosen shows its lines, and the settlement saved in cash
+    ' marks it processed and records it, while the other stays listed.
+    <Fact>
+    Public Sub CashCounterSettlesACounterBill()
+        Dim Ids() As Integer = {CounterBill(), CounterBill()}
+        Dim Main As frmMain = Global.Trader.My.MyProject.Forms.frmMain
+        Dim Was As Form() = Main.MdiChildren
+        Messages(Sub() Main.TransactionsToolStripMenuItem.DropDownItems("CashCounter").PerformClick())
+        Dim f As frmCashCounter = Main.MdiChildren.OfType(Of frmCashCounter).Except(Was.OfType(Of frmCashCounter)).Single
         Messages(Sub() Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter))
-        Dim R As Integer = Enumerable.Range(1, f.grdList.Rows - 1).Single(Function(i) f.grdList.Cell(i, 0).Text = Id.ToString)
-        f.grdList.Cell(R, 1).Text = "1"
+        Dim Listed = Function() Enumerable.Range(1, f.grdList.Rows - 1).Where(Function(i) Ids.Contains(CInt(Val(f.grdList.Cell(i, 0).Text)))).ToList
+        Assert.Equal(2, Listed().Count)
+        f.grdList.Cell(Listed().First, 1).Text = "1"
         f.btnChooseBill.PerformClick()
         Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmCashCounter.INa).Text)
         Assert.Equal(9.0, Val(f.lblTotal.Text))
         f.cboMOP.Text = "Cash"
+        f.txtNarration.Text = Token
         Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
-        Assert.Equal("True", Sales("[InvId]=" & Id)("Processed").ToString)
-        Dim Settled As DataRow = Sales("[VchType]='" & Token & "'")
-        Assert.Equal(9.0, CDbl(Settled("BillAmt")))
-        Assert.Equal(Id, obj.GetID("SELECT [RefId] FROM [tblCashCounterDetail] WHERE [InvId]=" & Settled("InvId").ToString))
-        Assert.Equal(-1, Enumerable.Range(1, f.grdList.Rows - 1).ToList.FindIndex(Function(i) f.grdList.Cell(i, 0).Text = Id.ToString))
+        Assert.Equal("True", Sales("[InvId]=" & Ids(0))("Processed").ToString)
+        Dim Settled As DataRow = Sales("[InvId]=" & obj.GetID("SELECT [InvId] FROM [tblCashCounterDetail] WHERE [RefId]=" & Ids(0)))
+        Assert.Equal({"CashCounter", "9"}, {Settled("VchType").ToString, Settled("BillAmt").ToString})
+        Assert.Equal(1, Listed().Count)
     End Sub
 End Class

@@ -248,27 +248,32 @@ Public Class SalesJobsTests
         Assert.Equal(7.6, obj.GetAmount("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [TrType]='POS' AND [DrLID]=4"), 2)
     End Sub
 
-    ' A job card (a voucher type of its own, as the voucher type window makes it) for the customer
-    ' with 2 RICE 5KG is saved; picked on the customer's invoice it fills the lines, and saving
-    ' the invoice takes the stock out and marks the job card processed.
+    ''' <summary>The window that the Transactions item of VchType opens in the main window.</summary>
+    Private Function Transaction(Of T As Form)(VchType As String) As T
+        Dim Main As frmMain = Global.Trader.My.MyProject.Forms.frmMain
+        Dim Was As Form() = Main.MdiChildren
+        Main.TransactionsToolStripMenuItem.DropDownItems(VchType).PerformClick()
+        Return Main.MdiChildren.OfType(Of T).Except(Was.OfType(Of T)).Single
+    End Function
+
+    ' Transactions > Job Card (the company template's voucher type, whose loading also turns on the
+    ' sales window's job-card list): a job card for the customer with 2 RICE 5KG is saved; picked on
+    ' the customer's invoice it fills the lines, and saving the invoice takes the stock out and
+    ' marks the job card processed.
     <Fact>
     Public Sub JobCardSavedAndInvoiced()
         Dim Party As Integer = Customer()
-        Dim VchTypeId As Integer = obj.GetMaxID("VchTypeId", "tblVchType")
-        clsdbConnect.Command(cn, "INSERT INTO [tblVchType] VALUES (@p0,'Job Card',@p1,'JobCard',@p0,1,'MAIN','','True')", VchTypeId, Token).ExecuteNonQuery()
-        Dim Before As Boolean = GJobCard
-        GJobCard = True
         Try
-            Dim j As New frmJobCard
-            j.LoadWindow(Token, "JobCard", False, 0)
+            Dim j As frmJobCard = Transaction(Of frmJobCard)("JobCard")
             Open(j, j.cboParty, j.cboServiceAdvisor, j.cboTechnician, j.cboCostCenter)
             j.cboParty.SelectedIndex = j.cboParty.FindStringExact(Token)
             j.cboJobTitle.SelectedIndex = 0
             j.grd.Cell(1, frmJobCard.ICo).SetFocus()
             j.ItemLoad(2)
             Typed(j.grd, 1, frmJobCard.Qty, "2")
+            j.txtNarration.Text = Token
             Assert.Equal(0, Messages(Sub() j.SaveToolStripButton.PerformClick()))
-            Dim Card As Integer = obj.GetID("SELECT [JCId] FROM [tblJobCard] WHERE [VchType]='" & Token & "'")
+            Dim Card As Integer = obj.GetID("SELECT [JCId] FROM [tblJobCard] WHERE [Narration]='" & Token & "'")
             Assert.Equal(2.0, obj.GetAmount("SELECT [Qty] FROM [tblJobCardDetails] WHERE [JCId]=" & Card & " AND [ItemId]=2"))
 
             Dim f As frmSales = SalesWindow("Sales")
@@ -281,11 +286,83 @@ Public Class SalesJobsTests
             Assert.Equal(-2.0, Stock("[RefId]=" & Inv & " AND [VchType]='Sales' AND [ItemID]=2"))
             Assert.Equal("True", obj.GetValue("SELECT [Processed] FROM [tblJobCard] WHERE [JCId]=" & Card).ToString)
         Finally
-            GJobCard = Before
-            Dim Card As Integer = obj.GetID("SELECT [JCId] FROM [tblJobCard] WHERE [VchType]='" & Token & "'")
-            For Each t As String In {"[tblJobCardDetails] WHERE [JCId]=@p2", "[tblJobCard] WHERE [VchType]=@p1", "[tblVchType] WHERE [VchType]=@p1", "[tblLedger] WHERE [LedgerID]=@p0"}
+            Dim Card As Integer = obj.GetID("SELECT [JCId] FROM [tblJobCard] WHERE [Narration]='" & Token & "'")
+            For Each t As String In {"[tblJobCardDetails] WHERE [JCId]=@p2", "[tblJobCard] WHERE [Narration]=@p1", "[tblLedger] WHERE [LedgerID]=@p0"}
                 clsdbConnect.Command(cn, "DELETE FROM " & t, Party, Token, Card).ExecuteNonQuery()
             Next
         End Try
     End Sub
+
+    ' Sales > Print Design with the scheme "STD Print" opens the layout designer for the bill: with
+    ' the company logo and the narration ticked, Browse picks a picture and Update places it, and
+    ' the bill prints with that layout (its narration, and the red picture on the page).
+    <Fact>
+    Public Sub STDPrintDesignerPlacesAPictureAndPrintsTheBill()
+        Dim Was As String = GetSettings("Sales_CURRENT PRINTSCHEME")
+        Dim Logo As String = Application.StartupPath & "/Resources/" & GCompanyCode & "/Logo.jpg"
+        Dim Picture As String = IO.Path.Combine(IO.Path.GetTempPath, Token & ".jpg")
+        Using b As New Bitmap(40, 40), g As Graphics = Graphics.FromImage(b)
+            g.Clear(Color.Red)
+            b.Save(Picture, Imaging.ImageFormat.Jpeg)
+        End Using
+        Try
+            Dim f As frmSales = SavedBill("3")
+            f.btnPrev.PerformClick()
+            f.cboPrinter.Items.Add("POS") : f.cboPrinter.Text = "POS"
+            f.cboPrintScheme.SelectedIndex = f.cboPrintScheme.FindStringExact("STD Print")
+            f.tabFooter.SelectedTab = f.tabSettings
+            f.btnPrintDesign.PerformClick()
+            Dim d As frmNewSTDPrint = Global.Trader.My.MyProject.Forms.frmNewSTDPrint
+            Opened.Add(d)
+            Assert.True(d.Visible)
+            Dim Find As Func(Of String, Control) = Function(Name) d.Controls.Find(Name, True)(0)
+            Dim Tree As TreeView = Find("tv")
+            Tree.Nodes("Footer").Nodes("Narration").Checked = True
+            Tree.Nodes("Header").Nodes("CompanyLogo").Checked = True
+            Messages(Sub() CType(Find("btnBrowse"), Button).PerformClick(),
+                     Sub(Dialog)
+                         Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Picture
+                         CType(Dialog.AcceptButton, Button).PerformClick()
+                     End Sub)
+            Find("txtLX").Text = "300"
+            Find("txtLY").Text = "40"
+            Assert.Equal(0, Messages(Sub() CType(Find("btnUpdate2"), Button).PerformClick()))
+            Assert.Equal(New Point(300, 40), Find("CompanyLogo").Location)
+            Assert.True(IO.File.Exists(Logo))
+
+            Dim Start As Long = New IO.FileInfo("/tmp/printer/POS.out").Length
+            Assert.Equal(0, Messages(Sub() d.PrintToolStripButton.PerformClick()))
+            ' The printer's jobs from Start on, one at a time, until the one holding the bill's narration.
+            Dim Ps As String = IO.Path.GetTempFileName(), Png As String = IO.Path.GetTempFileName()
+            Dim Latin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)
+            Dim Found As Boolean
+            For i As Integer = 1 To 100
+                Dim All As Byte() = IO.File.ReadAllBytes("/tmp/printer/POS.out")
+                For Each Job As String In Latin1.GetString(All, CInt(Start), All.Length - CInt(Start)).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries)
+                    IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
+                    Found = Run("gs", "-q -sDEVICE=txtwrite -o - " & Ps).Contains(Token)
+                    If Found Then Exit For
+                Next
+                If Found Then Exit For
+                Threading.Thread.Sleep(300)
+            Next
+            Assert.True(Found)
+            Run("gs", "-q -sDEVICE=png16m -r30 -o " & Png & " " & Ps)
+            Using Page As New Bitmap(Png)
+                Assert.Contains(True, From x In Enumerable.Range(0, Page.Width) From y In Enumerable.Range(0, Page.Height) Let c = Page.GetPixel(x, y) Select c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
+            End Using
+        Finally
+            SetSettings("Sales_CURRENT PRINTSCHEME", Was)
+            IO.File.Delete(Logo)
+            IO.File.Delete(Picture)
+        End Try
+    End Sub
+
+    Private Shared Function Run(Program As String, Args As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo(Program, Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim Out As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return Out
+        End Using
+    End Function
 End Class
