@@ -54,6 +54,10 @@ Public Class StartTests
     <Fact>
     Public Sub CloseAllFormsClosesTheWindowsAndTheProgramStays()
         Dim m As frmMain = Forms.frmMain
+        ' Fresh default windows: one shown modally before (as the Analysis window's Open shows
+        ' Category) can't be made a child again under Mono.
+        Forms.frmCategory = Nothing
+        Forms.frmLedger = Nothing
         Dim Was As Form() = m.MdiChildren
         m.CategoryToolStripMenuItem.PerformClick()
         m.LedgerToolStripMenuItem.PerformClick()
