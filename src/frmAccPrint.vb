@@ -168,6 +168,7 @@ Public Class frmAccPrint
             dlg.PrintPreviewControl.Zoom = 1
             dlg.ShowDialog()
             dlg.Document.Dispose()
+            dlg.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

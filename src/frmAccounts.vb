@@ -1082,6 +1082,7 @@ Public Class frmAccounts
             printDlg.Document = pd
             printDlg.ShowDialog()
             pd.Dispose()
+            printDlg.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -525,9 +525,10 @@ Public Class frmApplicationSettings
         tabMain.Focus()
     End Sub
     Private Sub btnClearTransactions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearTransactions.Click
-        Dim Pwd As New frmPassword
-        Pwd.LoadWindow(Me, "admin")
-        Pwd.ShowDialog()
+        Using Pwd As New frmPassword
+            Pwd.LoadWindow(Me, "admin")
+            Pwd.ShowDialog()
+        End Using
         ' Authenticate is a public field on this form and is read only after the modal password
         ' dialog closes.
         If Authenticate = False Then Exit Sub
@@ -537,9 +538,10 @@ Public Class frmApplicationSettings
         MsgBox("Transactions deleted Successfully", MsgBoxStyle.Information)
     End Sub
     Private Sub btnClearMasters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearMasters.Click
-        Dim Pwd As New frmPassword
-        Pwd.LoadWindow(Me, "admin")
-        Pwd.ShowDialog()
+        Using Pwd As New frmPassword
+            Pwd.LoadWindow(Me, "admin")
+            Pwd.ShowDialog()
+        End Using
         If Authenticate = False Then Exit Sub
         If MsgBox("This Operation will Clear All the Data.Please Backup your Data before perform this Operation", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical) = MsgBoxResult.No Then Exit Sub
         ' Each delete keeps the rows named in its WHERE clause. These are ids at or below the
@@ -636,9 +638,10 @@ Public Class frmApplicationSettings
 
     End Sub
     Private Sub btnSalesExcl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalesExcl.Click
-        Dim Pwd As New frmPassword
-        Pwd.LoadWindow(Me, "admin")
-        Pwd.ShowDialog()
+        Using Pwd As New frmPassword
+            Pwd.LoadWindow(Me, "admin")
+            Pwd.ShowDialog()
+        End Using
         If Authenticate = False Then Exit Sub
         Try
             Dim dt As DataTable = obj.GetDataTable("SELECT [ItemID],[ItemCode],[ItemName] FROM [tblItemMaster]", False)
@@ -654,9 +657,10 @@ Public Class frmApplicationSettings
         End Try
     End Sub
     Private Sub btnSalesIncl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalesIncl.Click
-        Dim Pwd As New frmPassword
-        Pwd.LoadWindow(Me, "admin")
-        Pwd.ShowDialog()
+        Using Pwd As New frmPassword
+            Pwd.LoadWindow(Me, "admin")
+            Pwd.ShowDialog()
+        End Using
         If Authenticate = False Then Exit Sub
         Try
             Dim dt As DataTable = obj.GetDataTable("SELECT [ItemID],[ItemCode],[ItemName] FROM [tblItemMaster]", False)
@@ -672,9 +676,10 @@ Public Class frmApplicationSettings
 
     End Sub
     Private Sub btnReindex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReindex.Click
-        Dim Pwd As New frmPassword
-        Pwd.LoadWindow(Me, "admin")
-        Pwd.ShowDialog()
+        Using Pwd As New frmPassword
+            Pwd.LoadWindow(Me, "admin")
+            Pwd.ShowDialog()
+        End Using
         If Authenticate = False Then Exit Sub
         Try
             Dim dt As DataTable
@@ -752,18 +757,20 @@ Public Class frmApplicationSettings
         End Try
     End Sub
     Private Sub btnClearTransWithBatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearTransWithBatch.Click
-        Dim Pwd As New frmPassword
-        Pwd.LoadWindow(Me, "admin")
-        Pwd.ShowDialog()
+        Using Pwd As New frmPassword
+            Pwd.LoadWindow(Me, "admin")
+            Pwd.ShowDialog()
+        End Using
         If Authenticate = False Then Exit Sub
         If MsgBox("This Operation will delete All the Transactions,Please Backup your Data before perform this Operation", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical) = MsgBoxResult.No Then Exit Sub
         ClearTrans(True)  'boolean set as True so that Batch rate is also cleared
         MsgBox("Transactions deleted Successfully", MsgBoxStyle.Information)
     End Sub
     Private Sub btnClearSales_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearSales.Click
-        Dim Pwd As New frmPassword
-        Pwd.LoadWindow(Me, "admin")
-        Pwd.ShowDialog()
+        Using Pwd As New frmPassword
+            Pwd.LoadWindow(Me, "admin")
+            Pwd.ShowDialog()
+        End Using
         If Authenticate = False Then Exit Sub
         If MsgBox("This Operation will delete All the Sales", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical) = MsgBoxResult.No Then Exit Sub
         obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE ([ParentVoucher]='Sales' OR [ParentVoucher]='POS')")

@@ -608,6 +608,7 @@ Public Class frmBarcodePrint
             pr.Document = p
             pr.ShowDialog()
             p.Dispose()
+            pr.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -20,7 +20,7 @@ Partial Public Class frmBatchPOS
     End Sub
 
     Private Sub btnADD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnADD.Click
-        Dim FP As New frmParty : FP.LoadWindow("Customer", False, 0, True, cboParty) : FP.ShowDialog()
+        Dim FP As New frmParty : FP.LoadWindow("Customer", False, 0, True, cboParty) : FP.ShowDialog() : FP.Dispose()
     End Sub
 
     Private Sub cboPriceList_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboPriceList.SelectedIndexChanged

@@ -348,9 +348,10 @@ Partial Public Class frmBatchPOS
 #Region "Party Selection"
     Private Sub cboParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
-            Dim opt As New frmParty
-            opt.LoadWindow("Customer", False, 0, True, cboParty)
-            opt.ShowDialog()
+            Using opt As New frmParty
+                opt.LoadWindow("Customer", False, 0, True, cboParty)
+                opt.ShowDialog()
+            End Using
         End If
         If e.KeyCode = Keys.F4 Then
             cboParty.DroppedDown = False
@@ -363,9 +364,10 @@ Partial Public Class frmBatchPOS
 
             End Try
             If PartyId <> 0 Then
-                Dim opt As New frmParty
-                opt.LoadWindow("Customer", True, PartyId, True, cboParty)
-                opt.ShowDialog()
+                Using opt As New frmParty
+                    opt.LoadWindow("Customer", True, PartyId, True, cboParty)
+                    opt.ShowDialog()
+                End Using
             End If
         End If
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then

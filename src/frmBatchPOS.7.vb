@@ -212,9 +212,10 @@ Partial Public Class frmBatchPOS
         ' dropped unless Authenticate is True after the dialog closes. Once it is True, the dialog
         ' is no longer shown.
         If GDiscountPermission And Not Authenticate Then
-            Dim obj As New frmPassword
-            obj.LoadWindow(Me, "manager")
-            obj.ShowDialog()
+            Using obj As New frmPassword
+                obj.LoadWindow(Me, "manager")
+                obj.ShowDialog()
+            End Using
             If Not (Authenticate) Then e.Handled = True
         End If
     End Sub
@@ -235,9 +236,10 @@ Partial Public Class frmBatchPOS
     Private Sub txtDiscount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscount.KeyPress
         If Not (IsNumeric(txtDiscount.Text & e.KeyChar) Or Asc(e.KeyChar) = 8) Then e.Handled = True
         If GDiscountPermission And Not Authenticate Then
-            Dim obj As New frmPassword
-            obj.LoadWindow(Me, "manager")
-            obj.ShowDialog()
+            Using obj As New frmPassword
+                obj.LoadWindow(Me, "manager")
+                obj.ShowDialog()
+            End Using
             If Not (Authenticate) Then e.Handled = True
         End If
     End Sub

@@ -30,9 +30,10 @@ Partial Public Class frmCashCounter
             ' balance and UPI amounts. If isCashDesk is still False after the dialog closes,
             ' nothing is saved.
             If cboMOP.Text = "Mixed" Then
-                Dim objMOP As New frmCashDesk
-                objMOP.LoadWindow(Val(lblTotal.Text), EditMode, "Card", Me, Val(lblCash.Text), Val(lblCardAmount.Text), Val(lblBalance.Text), Val(lblUPIAmount.Text))
-                objMOP.ShowDialog()
+                Using objMOP As New frmCashDesk
+                    objMOP.LoadWindow(Val(lblTotal.Text), EditMode, "Card", Me, Val(lblCash.Text), Val(lblCardAmount.Text), Val(lblBalance.Text), Val(lblUPIAmount.Text))
+                    objMOP.ShowDialog()
+                End Using
                 If isCashDesk = False Then
                     Savings = False
                     Exit Sub
@@ -41,9 +42,10 @@ Partial Public Class frmCashCounter
             ' For plain Cash the dialog opens only when GCashDesk is set. Card and UPI are passed
             ' as 0.
             If GCashDesk = True And cboMOP.Text = "Cash" Then
-                Dim objMOP As New frmCashDesk
-                objMOP.LoadWindow(Val(lblTotal.Text), EditMode, "Cash", Me, Val(lblCash.Text), 0, Val(lblBalance.Text), 0)
-                objMOP.ShowDialog()
+                Using objMOP As New frmCashDesk
+                    objMOP.LoadWindow(Val(lblTotal.Text), EditMode, "Cash", Me, Val(lblCash.Text), 0, Val(lblBalance.Text), 0)
+                    objMOP.ShowDialog()
+                End Using
                 If isCashDesk = False Then
                     Savings = False
                     Exit Sub

@@ -337,9 +337,10 @@ Public Class frmCompany
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim frmPwd As New frmPassword
-        frmPwd.LoadWindow(Me, "admin")
-        frmPwd.ShowDialog()
+        Using frmPwd As New frmPassword
+            frmPwd.LoadWindow(Me, "admin")
+            frmPwd.ShowDialog()
+        End Using
         If Not Authenticate Then Exit Sub
 
         Dim Flag As Boolean

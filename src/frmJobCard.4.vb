@@ -171,9 +171,10 @@ Partial Public Class frmJobCard
 
     Private Sub txtParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F3 Then
-            Dim frmP As New frmParty
-            frmP.LoadWindow("Customer", False, 0, True, Me)
-            frmP.ShowDialog()
+            Using frmP As New frmParty
+                frmP.LoadWindow("Customer", False, 0, True, Me)
+                frmP.ShowDialog()
+            End Using
         End If
         If e.KeyCode = Keys.F4 Then
             Dim nPartyID As Integer = 0
@@ -184,9 +185,10 @@ Partial Public Class frmJobCard
 
             End Try
             If nPartyID <> 0 Then
-                Dim frmP As New frmParty
-                frmP.LoadWindow("Customer", True, nPartyID, True, Me)
-                frmP.ShowDialog()
+                Using frmP As New frmParty
+                    frmP.LoadWindow("Customer", True, nPartyID, True, Me)
+                    frmP.ShowDialog()
+                End Using
             End If
         End If
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then

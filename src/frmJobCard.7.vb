@@ -24,9 +24,10 @@ Partial Public Class frmJobCard
 
     Private Sub cboParty_KeyDown(sender As Object, e As KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
-            Dim frm As New frmParty
-            frm.LoadWindow("Customer", False, 0, True, cboParty)
-            frm.ShowDialog()
+            Using frm As New frmParty
+                frm.LoadWindow("Customer", False, 0, True, cboParty)
+                frm.ShowDialog()
+            End Using
         End If
         If e.KeyCode = Keys.F4 Then
             cboParty.DroppedDown = False
@@ -40,9 +41,10 @@ Partial Public Class frmJobCard
 
             End Try
             If Party <> 0 Then
-                Dim frm As New frmParty
-                frm.LoadWindow("Customer", True, Party, True, cboParty)
-                frm.ShowDialog()
+                Using frm As New frmParty
+                    frm.LoadWindow("Customer", True, Party, True, cboParty)
+                    frm.ShowDialog()
+                End Using
             End If
         End If
 

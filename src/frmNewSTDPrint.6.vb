@@ -39,6 +39,7 @@ Partial Public Class frmNewSTDPrint
             ' The document is disposed only after the modal dialog has closed, since the preview
             ' renders from it while it is open.
             pd.Dispose()
+            ThisPreview.Dispose()
         Catch ex As Exception
             ' Any failure while building or showing the preview is reported instead of closing the
             ' form.

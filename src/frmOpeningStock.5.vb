@@ -80,10 +80,11 @@ Partial Public Class frmOpeningStock
     Private Sub cboParty_KeyDown(sender As Object, e As KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
             'Call for ledger creation window now
-            Dim fP As New frmParty()
-            ' F3 opens the supplier window over this form and passes cboParty to it.
-            fP.LoadWindow("Supplier", False, 0, True, cboParty)
-            fP.ShowDialog()
+            Using fP As New frmParty()
+                ' F3 opens the supplier window over this form and passes cboParty to it.
+                fP.LoadWindow("Supplier", False, 0, True, cboParty)
+                fP.ShowDialog()
+            End Using
         End If
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Then
             ' Return or Tab moves to column 2 of the last grid row, where a new item is entered.

@@ -158,9 +158,10 @@ Partial Public Class frmPOS
 
     Private Sub cboParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
-            Dim objParty As New frmParty
-            objParty.LoadWindow("Customer", False, 0, True, cboParty)
-            objParty.ShowDialog()
+            Using objParty As New frmParty
+                objParty.LoadWindow("Customer", False, 0, True, cboParty)
+                objParty.ShowDialog()
+            End Using
         End If
         ' Return or Tab moves to the blank last row, at column 2 for barcode entry or column 4
         ' otherwise.

@@ -169,9 +169,10 @@ Partial Public Class frmPOS
 
                         'get Cash,CardAmount to seperate amount and balance
                         If cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
-                            Dim dlg As New frmCashDesk
-                            dlg.LoadWindow(Val(lblTotal.Text), EditMode, cboMOP.Text, Me, Val(lblCash.Text), Val(lblCardAmount.Text), Val(lblBalance.Text), Val(lblUPIAmount.Text))
-                            dlg.ShowDialog()
+                            Using dlg As New frmCashDesk
+                                dlg.LoadWindow(Val(lblTotal.Text), EditMode, cboMOP.Text, Me, Val(lblCash.Text), Val(lblCardAmount.Text), Val(lblBalance.Text), Val(lblUPIAmount.Text))
+                                dlg.ShowDialog()
+                            End Using
                             ' isCashDesk is read after the modal dialog closes; False cancels
                             ' before any statement is queued.
                             If isCashDesk = False Then
@@ -182,9 +183,10 @@ Partial Public Class frmPOS
 
                         'Cash Desk
                         If GCashDesk = True And cboMOP.Text = "Cash" Then
-                            Dim dlg As New frmCashDesk
-                            dlg.LoadWindow(Val(lblTotal.Text), EditMode, "Cash", Me, Val(lblCash.Text), 0, Val(lblBalance.Text), 0)
-                            dlg.ShowDialog()
+                            Using dlg As New frmCashDesk
+                                dlg.LoadWindow(Val(lblTotal.Text), EditMode, "Cash", Me, Val(lblCash.Text), 0, Val(lblBalance.Text), 0)
+                                dlg.ShowDialog()
+                            End Using
                             If isCashDesk = False Then
                                 Savings = False
                                 Exit Sub

@@ -63,6 +63,7 @@ Partial Public Class frmPOSPrint
             pdp.ShowDialog()
             ' ShowDialog blocks until the preview closes, so disposing here is after use.
             pd.Dispose()
+            pdp.Dispose()
             '*************************************************
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -63,9 +63,10 @@ Partial Public Class frmPurchase
     End Sub
     Private Sub cboParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
-            Dim frm As New frmParty
-            frm.LoadWindow("Supplier", False, 0, True, cboParty)
-            frm.ShowDialog()
+            Using frm As New frmParty
+                frm.LoadWindow("Supplier", False, 0, True, cboParty)
+                frm.ShowDialog()
+            End Using
         End If
         If e.KeyCode = Keys.F4 Then
             cboParty.DroppedDown = False
@@ -77,9 +78,10 @@ Partial Public Class frmPurchase
             Catch ex As Exception
             End Try
             If LedgerId <> 0 Then
-                Dim objfrm As New frmParty
-                objfrm.LoadWindow("Supplier", True, LedgerId, True, cboParty)
-                objfrm.ShowDialog()
+                Using objfrm As New frmParty
+                    objfrm.LoadWindow("Supplier", True, LedgerId, True, cboParty)
+                    objfrm.ShowDialog()
+                End Using
             End If
         End If
         ' Enter or Tab jumps to column 2 of the grid's last row.

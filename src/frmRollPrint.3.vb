@@ -52,6 +52,7 @@ Partial Public Class frmRollPrint
             dlg.Document = pd
             dlg.ShowDialog()
             pd.Dispose()
+            dlg.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -33,6 +33,7 @@ Partial Public Class frmSTDPrint
 
             oPrintPreviewDlg.ShowDialog()
             oPrintDoc.Dispose()
+            oPrintPreviewDlg.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -408,9 +408,10 @@ Partial Public Class frmSales
     Private Sub cboParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboParty.KeyDown
 
         If e.KeyCode = Keys.F3 Then
-            Dim frmD As New frmParty
-            frmD.LoadWindow("Customer", False, 0, True, cboParty)
-            frmD.ShowDialog()
+            Using frmD As New frmParty
+                frmD.LoadWindow("Customer", False, 0, True, cboParty)
+                frmD.ShowDialog()
+            End Using
         End If
         If e.KeyCode = Keys.F4 Then
             ' The list is closed before the edit dialog opens.
@@ -424,9 +425,10 @@ Partial Public Class frmSales
             Catch ex As Exception
             End Try
             If Not ID = 0 Then
-                Dim FrmSearch As New frmParty
-                FrmSearch.LoadWindow("Customer", True, ID, True, cboParty)
-                FrmSearch.ShowDialog()
+                Using FrmSearch As New frmParty
+                    FrmSearch.LoadWindow("Customer", True, ID, True, cboParty)
+                    FrmSearch.ShowDialog()
+                End Using
             End If
         End If
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then

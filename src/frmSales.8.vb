@@ -269,6 +269,7 @@ Partial Public Class frmSales
                     frmCash = New frmCashDesk
                     frmCash.LoadWindow(Val(lblTotal.Text), EditMode, cboMOP.Text, Me, Val(lblCash.Text), Val(lblCardAmount.Text), Val(lblBalance.Text), Val(lblUPIAmount.Text))
                     frmCash.ShowDialog()
+                    frmCash.Dispose()
                     If Not isCashDesk Then
                         Savings = False
                         Exit Sub
@@ -278,6 +279,7 @@ Partial Public Class frmSales
                     frmCash = New frmCashDesk
                     frmCash.LoadWindow(Val(lblTotal.Text), EditMode, "Cash", Me, Val(lblCash.Text), 0, Val(lblBalance.Text), 0)
                     frmCash.ShowDialog()
+                    frmCash.Dispose()
                     If Not isCashDesk Then
                         Savings = False
                         Exit Sub
@@ -288,6 +290,7 @@ Partial Public Class frmSales
                         frmCreditDeskObj = New frmCreditDesk
                         frmCreditDeskObj.LoadWindow(Me, Val(lblTotal.Text), Val(lblPrevBalance.Text), Val(txtQuickReceipt.Text))
                         frmCreditDeskObj.ShowDialog()
+                        frmCreditDeskObj.Dispose()
                     End If
                 End If
                 If GCashDesk = True And cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then

@@ -281,9 +281,10 @@ Partial Public Class frmSales
         ' frmPassword receives this form and sets Authenticate. Until it does, every keystroke
         ' prompts again and is dropped. After that, no more prompts appear.
         If GDiscountPermission And Authenticate = False Then
-            Dim f As New frmPassword
-            f.LoadWindow(Me, "manager")
-            f.ShowDialog()
+            Using f As New frmPassword
+                f.LoadWindow(Me, "manager")
+                f.ShowDialog()
+            End Using
             If Authenticate = False Then e.Handled = True
         End If
     End Sub
@@ -300,9 +301,10 @@ Partial Public Class frmSales
     Private Sub txtDiscount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiscount.KeyPress
         If IsNumeric(txtDiscount.Text & e.KeyChar) = False And Asc(e.KeyChar) <> 8 Then e.Handled = True
         If GDiscountPermission And Authenticate = False Then
-            Dim f As New frmPassword
-            f.LoadWindow(Me, "manager")
-            f.ShowDialog()
+            Using f As New frmPassword
+                f.LoadWindow(Me, "manager")
+                f.ShowDialog()
+            End Using
             If Authenticate = False Then e.Handled = True
         End If
     End Sub

@@ -24,13 +24,15 @@ Partial Public Class frmStockJournal
     Private Sub cboParty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboParty.KeyDown
         If e.KeyCode = Keys.F3 Then
             If ParentVoucher = "SalesReturn" Then
-                Dim win As New frmParty
-                win.LoadWindow("Customer", False, 0, True, cboParty)
-                win.ShowDialog()
+                Using win As New frmParty
+                    win.LoadWindow("Customer", False, 0, True, cboParty)
+                    win.ShowDialog()
+                End Using
             Else
-                Dim win As New frmParty
-                win.LoadWindow("Supplier", False, 0, True, cboParty)
-                win.ShowDialog()
+                Using win As New frmParty
+                    win.LoadWindow("Supplier", False, 0, True, cboParty)
+                    win.ShowDialog()
+                End Using
             End If
         End If
         If e.KeyCode = Keys.F4 Then
@@ -46,13 +48,14 @@ Partial Public Class frmStockJournal
 
             End Try
             If ACS_ACM <> 0 Then
-                Dim win As New frmParty
-                If VchType = "SalesReturn" Then
-                    Call win.LoadWindow("Customer", True, ACS_ACM, True, cboParty)
-                Else
-                    Call win.LoadWindow("Supplier", True, ACS_ACM, True, cboParty)
-                End If
-                win.ShowDialog()
+                Using win As New frmParty
+                    If VchType = "SalesReturn" Then
+                        Call win.LoadWindow("Customer", True, ACS_ACM, True, cboParty)
+                    Else
+                        Call win.LoadWindow("Supplier", True, ACS_ACM, True, cboParty)
+                    End If
+                    win.ShowDialog()
+                End Using
             End If
         End If
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then
