@@ -178,6 +178,7 @@ Partial Public Class frmPOS
         ' SaveBill runs only while Savings is False. Any click made while it is True does nothing.
         If Savings = False Then
             SaveBill()
+            Savings = False
         End If
     End Sub
 
