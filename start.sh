@@ -11,5 +11,7 @@ cd $out
 (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null || { dotnet ../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 14330 >> sqlserver.log 2>&1 & }
 until (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null; do sleep 0.2; done
 export MONO_IOMAP=all
+# frmSecondDisplay lists the user's Pictures folder, which a Windows profile always has.
+mkdir -p "${XDG_PICTURES_DIR:-$HOME/Pictures}"
 if [ -n "${DISPLAY:-}" ]; then exec mono Trader.exe; fi
 exec xvfb-run -a -s "-screen 0 1280x1024x24" mono Trader.exe
