@@ -121,4 +121,154 @@ Public Class BillingPopupsTests
             obj.ExecuteQuery("DELETE FROM [tblLedger] WHERE [LedgerID]=" & Id & " OR [LedgerID]=" & Id + 1)
         End Try
     End Sub
+
+    ''' <summary>Runs Work, closing message boxes (counted) and the first-bill number prompt; Dialog
+    ''' answers the other modal windows it opens.</summary>
+    Private Shared Function Answered(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
+        Dim n As Integer
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType.Name = "MessageBoxForm" Then
+                                           n += 1 : f.Close()
+                                       ElseIf f.GetType Is GetType(Form) Then
+                                           f.Close() ' Mono's InputBox
+                                       ElseIf f.Modal AndAlso f.Visible AndAlso Dialog IsNot Nothing Then
+                                           Dialog(f)
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Work()
+        End Using
+        Return n
+    End Function
+
+    ''' <summary>A bill window opened as the Transactions menu opens it, its lists loaded.</summary>
+    Private Shared Function Opened(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
+        f.Show()
+        Dim Until As Date = Now.AddSeconds(30)
+        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return f
+    End Function
+
+    ''' <summary>A customer named by the token, as the party lists of the bills load it.</summary>
+    Private Function Customer() As Integer
+        Dim Id As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        clsdbConnect.Command(cn, "INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Type],[OpBalance],[CreditLimit],[CreditDays],[DiscountPer],[CS],[Active],[COP]) VALUES (@p0,@p1,@p1,'CUSTOMER',10,'Dr',0,0,0,0,'False','True','False')", Id, Token).ExecuteNonQuery()
+        Global.Trader.My.MyProject.Forms.frmMain.LoadLedger() ' as the main window's timer does after login
+        Return Id
+    End Function
+
+    ''' <summary>Closes the windows and removes the token's bills and customer.</summary>
+    Private Sub CleanUp(Party As Integer, ParamArray Windows() As Form)
+        FirstRun.Messages(Sub() Windows.ToList.ForEach(Sub(f) f.Close()))
+        For Each Id As Integer In Bills()
+            For Each t As String In {"[tblSalesDetails] WHERE [InvId]=@p0", "[tblSales] WHERE [InvId]=@p0", "[tblStockHistory] WHERE [RefId]=@p0 AND [ParentVoucher] IN ('Sales','POS')", "[tblAccounts] WHERE [VchId]=@p0 AND [ParentVoucher] IN ('Sales','POS')"}
+                clsdbConnect.Command(cn, "DELETE FROM " & t, Id).ExecuteNonQuery()
+            Next
+        Next
+        clsdbConnect.Command(cn, "DELETE FROM [tblLedger] WHERE [LedgerID]=@p0", Party).ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>The ids of the bills carrying the token, oldest first.</summary>
+    Private Function Bills() As List(Of Integer)
+        Return obj.GetDataTable("SELECT [InvId] FROM [tblSales] WHERE [Narration]='" & Token & "' ORDER BY [InvId]", False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToList
+    End Function
+
+    ' With the cash desk on: a cash sale (cash desk), a credit sale (credit desk) and a cash POS bill
+    ' (cash desk). Each pop-up is disposed once the bill has read it, and a forced collection then
+    ' leaves the program running (the finalizer of an undisposed desk lays out the bill on the
+    ' finalizer thread under Mono, which ended the program).
+    <Fact>
+    Public Sub DesksAreDisposedAfterTheBillsAndACollectionLeavesThemRunning()
+        Dim Party As Integer = Customer()
+        Dim Before As Boolean = GCashDesk
+        Dim Desks As New List(Of Form)
+        Dim Pay As Action(Of Form) = Sub(d)
+                                         If Desks.Contains(d) Then Exit Sub
+                                         Desks.Add(d)
+                                         If TypeOf d Is frmCashDesk Then CType(d, frmCashDesk).txtCashPay.Text = CType(d, frmCashDesk).lblAmount.Text
+                                         d.Controls.Find("btnOK", True).Cast(Of Button).Single.PerformClick()
+                                     End Sub
+        Dim s As New frmSales, p As New frmPOS
+        GCashDesk = True
+        Try
+            s.MdiParent = Global.Trader.My.MyProject.Forms.frmMain
+            s.LoadWindow("Sales", "Sales", False, 0)
+            Opened(s, s.cboSalesMan, s.cboCostCenter, s.cboCounter, s.cboParty)
+            For Each MOP As String In {"Cash", "Credit"}
+                s.grd.Cell(s.grd.Rows - 1, frmSales.ICo).SetFocus()
+                s.ItemLoad(1)
+                s.grd.Cell(1, frmSales.Qty).SetFocus()
+                s.grd.Cell(1, frmSales.Qty).Text = "1"
+                GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.grd, {New KeyEventArgs(Keys.D1)})
+                s.cboMOP.Text = MOP
+                If MOP = "Credit" Then s.cboParty.SelectedIndex = s.cboParty.FindStringExact(Token)
+                s.txtNarration.Text = Token
+                Assert.Equal(0, Answered(Sub() s.SaveToolStripButton.PerformClick(), Pay))
+            Next
+            p.MdiParent = Global.Trader.My.MyProject.Forms.frmMain
+            p.LoadWindow("POS", "POS", False, 0)
+            Opened(p, p.cboSalesMan, p.cboCostCenter, p.cboCounter)
+            p.ItemLoad(3)
+            p.cboMOP.Text = "Cash"
+            p.txtNarration.Text = Token
+            Assert.Equal(0, Answered(Sub() p.btnSave.PerformClick(), Pay))
+            Assert.Equal(3, Bills.Count)
+            Assert.Equal({"frmCashDesk", "frmCreditDesk", "frmCashDesk"}, Desks.Select(Function(d) d.GetType.Name))
+            Assert.All(Desks, Sub(d) Assert.True(d.IsDisposed))
+            Desks.Clear()
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+            Application.DoEvents()
+            Assert.True(s.Visible And p.Visible)
+        Finally
+            GCashDesk = Before
+            CleanUp(Party, s, p)
+        End Try
+    End Sub
+
+    ' A POS bill on credit with no customer is refused; once the customer is chosen, SAVE saves it
+    ' on that customer (the refusal left the window's save guard set, so SAVE did nothing).
+    <Fact>
+    Public Sub POSCreditBillRefusedWithoutACustomerSavesOnceOneIsChosen()
+        Dim Party As Integer = Customer()
+        Dim p As New frmPOS With {.MdiParent = Global.Trader.My.MyProject.Forms.frmMain}
+        Try
+            p.LoadWindow("POS", "POS", False, 0)
+            Opened(p, p.cboSalesMan, p.cboCostCenter, p.cboCounter, p.cboParty)
+            p.ItemLoad(3)
+            p.cboMOP.Text = "Credit"
+            p.txtNarration.Text = Token
+            Assert.Equal(1, Answered(Sub() p.btnSave.PerformClick()))
+            Assert.Empty(Bills)
+            p.cboParty.SelectedIndex = p.cboParty.FindStringExact(Token)
+            Assert.Equal(0, Answered(Sub() p.btnSave.PerformClick()))
+            Assert.Equal(Party, CInt(obj.GetValue("SELECT [LedgerId] FROM [tblSales] WHERE [InvId]=" & Bills.Single)))
+        Finally
+            CleanUp(Party, p)
+        End Try
+    End Sub
+
+    ' Transactions > POS with barcodes and the second display on: the POS window and the second
+    ' display both open (the display lists the user's Pictures folder, which tests/run makes when
+    ' missing, as start.sh does).
+    <Fact>
+    Public Sub POSWithSecondDisplayOpensBothWindows()
+        Dim Before() As Boolean = {BarCode, GSecondDisplay}
+        Dim Main As frmMain = Global.Trader.My.MyProject.Forms.frmMain
+        BarCode = True : GSecondDisplay = True
+        Try
+            Main.TransactionsToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Name = "POS").PerformClick()
+            Assert.True(Application.OpenForms.OfType(Of frmBatchPOS).Single.Visible)
+            Assert.True(Application.OpenForms.OfType(Of frmSecondDisplay).Single.Visible)
+        Finally
+            BarCode = Before(0) : GSecondDisplay = Before(1)
+            FirstRun.Messages(Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) TypeOf f Is frmBatchPOS Or TypeOf f Is frmSecondDisplay).ToList.ForEach(Sub(f) f.Close()))
+        End Try
+    End Sub
 End Class
