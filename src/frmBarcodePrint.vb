@@ -590,18 +590,20 @@ Public Class frmBarcodePrint
             pr.PrintPreviewControl.Zoom = 1.0
             pr.Width = 1000
             pr.Height = 700
-            Dim PrintButn As New ToolStripButton
-            PrintButn.Image = CType(pr.Controls.Item(1), ToolStrip).ImageList.Images(0)
-            PrintButn.ToolTipText = "Print"
-            PrintButn.DisplayStyle = ToolStripItemDisplayStyle.Image
-            ' The preview's own print button is replaced by one that calls btnLabelPrint_Click.
-            ' That handler builds a fresh document through PreparePrintDocument and prints it.
-            ' Item(1) is taken to be the dialog's toolstrip, with the print button as its first
-            ' item.
-            AddHandler PrintButn.Click, AddressOf btnLabelPrint_Click
+            ' Mono's preview dialog has no ToolStrip (its print button prints the document as is).
+            If TypeOf pr.Controls.Item(1) Is ToolStrip Then
+                Dim PrintButn As New ToolStripButton
+                PrintButn.Image = CType(pr.Controls.Item(1), ToolStrip).ImageList.Images(0)
+                PrintButn.ToolTipText = "Print"
+                PrintButn.DisplayStyle = ToolStripItemDisplayStyle.Image
+                ' The preview's own print button is replaced by one that calls btnLabelPrint_Click.
+                ' That handler builds a fresh document through PreparePrintDocument and prints it.
+                ' Item(1) is the dialog's toolstrip, with the print button as its first item.
+                AddHandler PrintButn.Click, AddressOf btnLabelPrint_Click
 
-            CType(pr.Controls.Item(1), ToolStrip).Items.RemoveAt(0)
-            CType(pr.Controls.Item(1), ToolStrip).Items.Insert(0, PrintButn)
+                CType(pr.Controls.Item(1), ToolStrip).Items.RemoveAt(0)
+                CType(pr.Controls.Item(1), ToolStrip).Items.Insert(0, PrintButn)
+            End If
 
             Dim p As New PrintDocument
             p = PreparePrintDocument()

@@ -172,8 +172,8 @@ Public Class frmLinePrint
     End Sub
     Sub Print()
         Try
-            If Not IO.Directory.Exists("C:\TSDATA\Temp") Then
-                IO.Directory.CreateDirectory("C:\TSDATA\Temp")
+            If Not IO.Directory.Exists("C:/TSDATA/Temp") Then
+                IO.Directory.CreateDirectory("C:/TSDATA/Temp")
             End If
             Dim LP As New clsLinePrinter()
             ' These codes go straight to the printer before the body file. They are sent once per

@@ -100,4 +100,14 @@ Public Class DataClassesTests
         Assert.Equal(0, Rows("SELECT [InvId] FROM [tblSales] WHERE [VchType]='" & VchType & "'"))
     End Sub
 
+    ' Utilities > Query Analyser sends the text as typed: text SQL Server can't read is refused with
+    ' its syntax error, so ExecuteQuery answers 0 (a failure) for it.
+    <Fact>
+    Public Sub UnreadableTextIsRefused()
+        Dim obj As New clsdbConnect("")
+        Dim ex As SqlClient.SqlException = Assert.Throws(Of SqlClient.SqlException)(Sub() clsdbConnect.Command(cn, "SELEC * FRM tblBatch").ExecuteNonQuery())
+        Assert.Equal("Incorrect syntax near 'SELEC'.", ex.Errors(0).Message)
+        Assert.Equal(0, obj.ExecuteQuery("SELEC * FRM tblBatch"))
+    End Sub
+
 End Class

@@ -12,6 +12,8 @@ Public Class PrintFormsTests
     ' Shuts each modal window the forms open (message box, print preview) after handing it to Seen.
     ReadOnly Closer As New Timer With {.Interval = 300}
     Dim Seen As System.Action(Of Form)
+    ReadOnly Opened As New List(Of Form)
+    ReadOnly Main As frmMain = Global.Trader.My.MyProject.Forms.frmMain
 
     Public Sub New()
         obj = New clsdbConnect("")
@@ -31,6 +33,7 @@ Public Class PrintFormsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Closer.Dispose()
+        FirstRun.Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
     End Sub
 
     ' Prints the document a preview window shows (on the printer again, not the preview), so what
@@ -188,6 +191,96 @@ Public Class PrintFormsTests
         Finally
             IO.File.Delete(Application.StartupPath & "\Resources\" & GCompanyCode & "\" & Token & "_" & Scheme & ".xml")
             obj.ExecuteQuery("DELETE FROM [tblPrintScheme] WHERE [VchType]='" & Token & "'")
+        End Try
+    End Sub
+
+    Private Sub Exec(Sql As String, ParamArray Values() As Object)
+        clsdbConnect.Command(cn, Sql, Values).ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>The window f shown in the main window as its menu shows it, once Ready holds (its lists filled).</summary>
+    Private Function Open(Of T As Form)(f As T, Ready As Func(Of Boolean)) As T
+        Opened.Add(f)
+        f.MdiParent = Main
+        Assert.Equal(0, FirstRun.Messages(Sub() f.Show()))
+        Dim Until As Date = Now.AddSeconds(30)
+        Do While Not Ready() AndAlso Now < Until
+            Application.DoEvents()
+        Loop
+        Return f
+    End Function
+
+    ' The bytes the printer received from Start on, as text, once Expected shows in them.
+    Private Shared Function Received(Start As Long, Expected As String) As String
+        Dim Got As String = ""
+        For i As Integer = 1 To 100
+            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
+            Got = System.Text.Encoding.GetEncoding(28591).GetString(All, CInt(Start), All.Length - CInt(Start))
+            If Got.Contains(Expected) Then Exit For
+            Threading.Thread.Sleep(300)
+        Next
+        Return Got
+    End Function
+
+    ' A sales bill printed in the scheme Line Print on a machine that has no C:\TSDATA\Temp yet (where
+    ' Line Print writes the bill before sending it): the bill's lines reach the receipt printer.
+    <Fact>
+    Public Sub SaleLinePrintReachesThePrinter()
+        If IO.Directory.Exists("C:/TSDATA/Temp") Then IO.Directory.Delete("C:/TSDATA/Temp", True)
+        Using Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}
+            Bill.cboPrinter.Items.Add("POS")
+            Bill.cboPrinter.Text = "POS"
+            Bill.cboPrintScheme.Text = "Line Print"
+            Bill.grd.Rows = 3
+            Bill.grd.Cell(1, frmSales.INa).Text = Token
+            Dim Start As Long = PrinterEnd()
+            Bill.Print()
+            Dim Got As String = Received(Start, Token)
+            Assert.Contains(" 01 " & Token, Got)
+            Assert.Contains("*** THANK YOU VISIT AGAIN ***", Got)
+        End Using
+    End Sub
+
+    ' Utilities > Barcode Print, Label tab: Preview shows the label page, one label for each of the
+    ' two copies asked for.
+    <Fact>
+    Public Sub LabelPreviewShowsEachCopy()
+        Dim Item As Integer = obj.GetMaxID("[ItemID]", "[tblItemMaster]")
+        Dim Was As Boolean = GLabelPrinting
+        Try
+            Exec("INSERT INTO [tblItemMaster] ([ItemID],[ItemCode],[ItemName],[CategoryID],[Unit],[PLUNo],[Description],[MRP],[SRate],[Cart],[Active]) VALUES (@p0,@p1,@p1,1,'KG','77','',15,12,'True','True')", Item, Token)
+            Exec("INSERT INTO [tblBatch] ([BatchId],[BatchType],[BatchCode],[ItemID],[ItemCode],[ItemName],[PRate],[CRate],[SRate],[MRP],[Active]) VALUES (@p0,'MNF',@p1,@p2,@p3,@p3,8,8,12,15,'True')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Token & "B", Item, Token)
+            Main.LoadItem() ' as the main window's timer does after the login
+            GLabelPrinting = True
+            Dim f As New frmBarcodePrint
+            Open(f, Function() Not f.bw.IsBusy)
+            f.cboItemCode.SelectedIndex = f.cboItemCode.FindStringExact(Token)
+            f.cboBatchCode.SelectedIndex = f.cboBatchCode.FindStringExact(Token & "B")
+            Assert.Equal(Token & "B", f.grd.Cell(1, 1).Text)
+            f.cboPrinter.Text = "POS"
+            f.grd.Cell(1, 5).Text = "2"
+            f.tabMain.SelectedTab = f.tabLabel
+            Dim Pages As Printing.PreviewPageInfo() = Nothing
+            Seen = Sub(d)
+                       If Not TypeOf d Is PrintPreviewDialog Then Exit Sub
+                       ' The pages as the preview draws them.
+                       Dim Preview As New Printing.PreviewPrintController
+                       CType(d, PrintPreviewDialog).Document.PrintController = Preview
+                       CType(d, PrintPreviewDialog).Document.Print()
+                       Pages = Preview.GetPreviewPageInfo()
+                   End Sub
+            Assert.Equal(0, FirstRun.Messages(AddressOf f.btnLabelPreview.PerformClick))
+            Using Page As New Bitmap(Pages.Single.Image)
+                ' The page is two labels high: each half holds a label, the same as the other.
+                Dim Ink As Func(Of Integer, Integer) = Function(Half) Enumerable.Range(Half * Page.Height \ 2, Page.Height \ 2).Sum(Function(y) Enumerable.Range(0, Page.Width).Count(Function(x) Page.GetPixel(x, y).GetBrightness < 0.5))
+                Assert.InRange(Ink(1), Ink(0) * 0.9, Ink(0) * 1.1)
+                Assert.True(Ink(0) > 200, Ink(0) & " dark pixels on the first label")
+            End Using
+        Finally
+            GLabelPrinting = Was
+            IMRowsRemove(Item)
+            Exec("DELETE FROM [tblBatch] WHERE [BatchCode]=@p0", Token & "B")
+            Exec("DELETE FROM [tblItemMaster] WHERE [ItemID]=@p0", Item)
         End Try
     End Sub
 End Class

@@ -74,11 +74,13 @@ Module TSql
         Return New String(a)
     End Function
 
-    ''' <summary>Statements of a batch: they follow each other with only line breaks or spaces between.</summary>
+    ''' <summary>Statements of a batch: they follow each other with only line breaks or spaces between. Text
+    ''' before the first one (or with none) is refused as SQL Server refuses it.</summary>
     Function Split(sql As String) As List(Of String)
         Dim l As New List(Of String), start As Integer = 0, first As String = Nothing
         For Each m As Match In Regex.Matches(Flat(sql), "(\b(UNION|ALL)\s+)?\b(SELECT|INSERT|UPDATE|DELETE|ALTER|CREATE|DROP|RESTORE|BACKUP)\b", RegexOptions.IgnoreCase)
             Dim k As String = m.Groups(3).Value.ToUpperInvariant()
+            If first Is Nothing AndAlso sql.Substring(0, m.Index).Trim() <> "" Then Exit For
             If first IsNot Nothing AndAlso Not (m.Groups(1).Success OrElse
                 (k = "SELECT" AndAlso first = "INSERT" AndAlso Not Regex.IsMatch(Flat(sql.Substring(start, m.Index - start)), "\bVALUES\b", RegexOptions.IgnoreCase))) Then
                 l.Add(sql.Substring(start, m.Index - start))
@@ -87,6 +89,7 @@ Module TSql
             If first Is Nothing Then first = k : start = m.Index
         Next
         If first IsNot Nothing Then l.Add(sql.Substring(start))
+        If first Is Nothing AndAlso sql.Trim() <> "" Then Throw New SqlError("Incorrect syntax near '" & Regex.Match(sql, "\w+|\S").Value & "'.", 102)
         Return l
     End Function
 
