@@ -7,7 +7,8 @@
 Public Class PrintFormsTests
     Implements IDisposable
     Const PrinterFile As String = "/tmp/printer/POS.out"
-    ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10)
+    ' In capitals: the printed pages join "ff" and "fi" into one letter.
+    ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
     ReadOnly obj As clsdbConnect
     ' Shuts each modal window the forms open (message box, print preview) after handing it to Seen.
     ReadOnly Closer As New Timer With {.Interval = 300}
@@ -222,6 +223,10 @@ Public Class PrintFormsTests
         Return Got
     End Function
 
+    Private Shared Function Count(Text As String, Part As String) As Integer
+        Return System.Text.RegularExpressions.Regex.Matches(Text, System.Text.RegularExpressions.Regex.Escape(Part)).Count
+    End Function
+
     ' A sales bill printed in the scheme Line Print on a machine that has no C:\TSDATA\Temp yet (where
     ' Line Print writes the bill before sending it): the bill's lines reach the receipt printer.
     <Fact>
@@ -281,6 +286,125 @@ Public Class PrintFormsTests
             IMRowsRemove(Item)
             Exec("DELETE FROM [tblBatch] WHERE [BatchCode]=@p0", Token & "B")
             Exec("DELETE FROM [tblItemMaster] WHERE [ItemID]=@p0", Item)
+        End Try
+    End Sub
+
+    ' Windows > Analysis Window, the Sales list of 120 bills, toolbar Print: two pages, each with the
+    ' column captions, whose lines hold each bill's number and amount.
+    <Fact>
+    Public Sub AnalysisListPrintsEveryRowOnTwoPages()
+        Dim Inv As Integer = obj.GetMaxID("[InvId]", "[tblSales]")
+        Try
+            For i As Integer = 0 To 119
+                Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[InvDate],[VchType],[ParentVoucher],[Party],[Narration],[BillAmt],[Cancelled]) VALUES (@p0,@p1,@p2,'Sales','Sales','CASH',@p3,@p4,'False')", Inv + i, "Q" & i.ToString("000"), Today.AddHours(10), Token, 1000 + i)
+                Exec("INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemID],[ItemCode],[ItemName],[SerialNo],[Qty],[Rate]) VALUES (@p0,1,2,'1002','RICE 5KG','',1,22)", Inv + i)
+            Next
+            Assert.Equal(0, FirstRun.Messages(AddressOf Main.btnAnalysis.PerformClick))
+            Dim w As frmEditWindow = Main.MdiChildren.OfType(Of frmEditWindow).Last
+            Opened.Add(w)
+            w.trvMain.SelectedNode = w.trvMain.Nodes("Transactions").Nodes("Sales")
+            w.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Messages(AddressOf w.btnShow.PerformClick))
+            Dim Start As Long = PrinterEnd()
+            w.PrintToolStripButton.PerformClick()
+            Dim Pages As String = Printed(Start, "Q000")
+            Assert.All(Enumerable.Range(0, 120), Sub(i) Assert.Matches("(?m)^ *Q" & i.ToString("000") & "\b.* " & (1000 + i) & "\r?$", Pages))
+            Assert.Equal(2, Count(Pages, "Bill Amount"))
+        Finally
+            Exec("DELETE FROM [tblSalesDetails] WHERE [InvId]>=@p0 AND [InvId]<@p1", Inv, Inv + 120)
+            Exec("DELETE FROM [tblSales] WHERE [Narration]=@p0", Token)
+        End Try
+    End Sub
+
+    ' Transactions > Journal, two lines entered, the toolbar's grid Print: the page holds the column
+    ' captions and both lines whole.
+    <Fact>
+    Public Sub JournalGridPrintHoldsBothLines()
+        Dim f As New frmJournal
+        f.LoadWindow("Journal", "Journal", False)
+        Open(f, Function() f.cboCostCenter.Items.Count > 0)
+        f.grd.Rows = 4
+        For Each r As Integer In {1, 2}
+            f.grd.Cell(r, frmJournal.DLr).Text = "OTHER EXPENSES"
+            f.grd.Cell(r, frmJournal.CLr).Text = "CASH"
+            f.grd.Cell(r, frmJournal.Amt).Text = (r * 1111.11).ToString("0.00")
+            f.grd.Cell(r, frmJournal.ShN).Text = Token & r
+        Next
+        Dim Start As Long = PrinterEnd()
+        f.PrintToolStripButton.PerformClick()
+        Dim Page As String = Printed(Start, Token & "2")
+        For Each Caption As String In {"Debit Ledger", "Credit Ledger", "Amount", "Short Note"}
+            Assert.Contains(Caption, Page)
+        Next
+        Assert.Matches("OTHER EXPENSES +CASH +1111.11 *" & Token & "1", Page)
+        Assert.Matches("OTHER EXPENSES +CASH +2222.22 *" & Token & "2", Page)
+    End Sub
+
+    ' Reports > Sales Reports, customer wise, in the report window, toolbar Print: the page holds the
+    ' company's name, the report's caption, the column captions and the bills' amounts.
+    <Fact>
+    Public Sub SalesReportPrintHoldsTitleCaptionAndAmounts()
+        Try
+            For Each Bill As Double In {4321.5, 8765.25}
+                Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[TaxType],[LedgerID],[Party],[Qty],[NetAmt],[BillAmt],[Cash],[CardAmount],[UPIAmount],[Cancelled],[CostCenterId],[CounterId],[Sync],[Processed]) " &
+                     "VALUES (@p0,@p1,1,@p2,3,'Sales','Sales','Cash','VAT',100,@p1,1,@p3,@p3,@p3,0,0,'False',1,1,'False','False')", obj.GetMaxID("[InvId]", "[tblSales]"), Token, Today.AddHours(11), Bill)
+            Next
+            Dim f As New frmSalesReport
+            Open(f, Function() Not f.bw.IsBusy)
+            f.cboVchType.SelectedIndex = f.cboVchType.FindStringExact("Sales")
+            Dim Was As Form() = Main.MdiChildren
+            Assert.Equal(0, FirstRun.Messages(AddressOf f.btnShow.PerformClick))
+            Dim r As frmReports = Main.MdiChildren.OfType(Of frmReports).Except(Was.OfType(Of frmReports)).Single
+            Opened.Add(r)
+            Dim Amount As Integer = Enumerable.Range(1, r.grd.Cols - 1).First(Function(c) r.grd.Cell(0, c).Text = "Bill Amount")
+            Dim Lines As List(Of Integer) = Enumerable.Range(1, r.grd.Rows - 1).Where(Function(x) r.grd.Cell(x, 3).Text = Token).ToList
+            Assert.Equal(2, Lines.Count)
+            Dim Start As Long = PrinterEnd()
+            r.PrintToolStripButton.PerformClick()
+            Dim Page As String = Printed(Start, Token)
+            Assert.Contains(GCompanyName, Page)
+            Assert.Contains(r.Text, Page)
+            Assert.Contains("Bill Amount", Page)
+            Assert.All(Lines, Sub(x) Assert.Contains(r.grd.Cell(x, Amount).Text, Page))
+        Finally
+            Exec("DELETE FROM [tblSales] WHERE [InvNo]=@p0", Token)
+        End Try
+    End Sub
+
+    ' Transactions > POS with barcodes: a scanned item's line shows in dark letters on the grid, though
+    ' the window itself writes in white.
+    <Fact>
+    Public Sub BarcodePOSLineIsReadable()
+        Dim Code As String = "9" & New Random().Next(1000, 9999).ToString
+        Dim Was As Boolean = BarCode
+        Exec("INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,1,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Code)
+        Try
+            BarCode = True
+            Dim f As New frmBatchPOS
+            f.LoadWindow("POS", "POS", False, 0)
+            Opened.Add(f)
+            f.Show()
+            Dim Until As Date = Now.AddSeconds(30)
+            Do While f.cboCounter.Items.Count = 0 AndAlso Now < Until
+                Application.DoEvents()
+            Loop
+            f.txtBatchCode.Text = Code
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtBatchCode, {New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmBatchPOS.INa).Text)
+            f.grd.Cell(2, frmBatchPOS.INa).SetFocus()
+            Using Shot As New Bitmap(f.grd.Width, f.grd.Height)
+                f.grd.DrawToBitmap(Shot, New Rectangle(Point.Empty, Shot.Size))
+                Dim Top As Integer = f.grd.Row(0).Height, Dark As Integer
+                For y As Integer = Top To Top + f.grd.Row(1).Height - 1
+                    For x As Integer = f.grd.Column(0).Width To Shot.Width - 1
+                        If Shot.GetPixel(x, y).GetBrightness < 0.4 Then Dark += 1
+                    Next
+                Next
+                Assert.True(Dark > 30, Dark & " dark pixels on the line")
+            End Using
+        Finally
+            BarCode = Was
+            Exec("DELETE FROM [tblBatch] WHERE [BatchCode]=@p0", Code)
         End Try
     End Sub
 End Class

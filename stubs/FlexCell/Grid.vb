@@ -53,6 +53,7 @@ Namespace FlexCell
 
         Public Sub New()
             BackColor = Color.White
+            ForeColor = Color.Black
             DoubleBuffered = True
             Controls.AddRange({vs, hs})
             HookEditor(txt)

@@ -21,14 +21,22 @@ Namespace FlexCell
         End Sub
 
         Private Function MakeDocument() As PrintDocument
-            Dim d As New PrintDocument, nextRow, page As Integer
+            Dim d As New PrintDocument, nextRow, page As Integer, toPrinter As Boolean
             If PageSetup.PaperSize IsNot Nothing Then d.DefaultPageSettings.PaperSize = PageSetup.PaperSize
             d.DefaultPageSettings.Margins = New Margins(PageSetup.LeftMargin, PageSetup.RightMargin, 50, 50)
             AddHandler d.BeginPrint, Sub()
                                          nextRow = 1
                                          page = 0
+                                         toPrinter = Not d.PrintController.IsPreview
                                      End Sub
-            AddHandler d.PrintPage, Sub(s, e) e.HasMorePages = PrintPage(e.Graphics, e.MarginBounds, nextRow, page)
+            ' Mono's printer Graphics places a string's layout box in points but lines and fills in
+            ' hundredths of an inch (the preview's bitmap has no such gap): on a printer the page is
+            ' drawn in points, scaled to hundredths. Every page gets the same Graphics there, so the
+            ' scale is set afresh, not added to.
+            AddHandler d.PrintPage, Sub(s, e)
+                                        If toPrinter Then e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.ResetTransform() : e.Graphics.ScaleTransform(0.72F, 0.72F)
+                                        e.HasMorePages = PrintPage(e.Graphics, e.MarginBounds, nextRow, page)
+                                    End Sub
             Return d
         End Function
 
@@ -41,7 +49,7 @@ Namespace FlexCell
             For Each t In ReportTitles
                 If Not (t.PrintOnAllPages OrElse page = 1) Then Continue For
                 y += t.Space
-                Dim h = t.Font.GetHeight(g) + 2
+                Dim h = t.Font.GetHeight(100) + 2 ' in hundredths of an inch, whatever the Graphics' unit
                 Using br As New SolidBrush(t.ForeColor), sf As New StringFormat With {.Alignment = If(t.Alignment = HorizontalAlignment.Center, StringAlignment.Center, If(t.Alignment = HorizontalAlignment.Right, StringAlignment.Far, StringAlignment.Near))}
                     g.DrawString(t.Text, t.Font, br, New RectangleF(bounds.Left, y, bounds.Width, h), sf)
                 End Using
