@@ -7,11 +7,14 @@
 Public Class PrintFormsTests
     Implements IDisposable
     Const PrinterFile As String = "/tmp/printer/POS.out"
-    ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10)
+    ' In capitals: the printed pages join "ff" and "fi" into one letter.
+    ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
     ReadOnly obj As clsdbConnect
     ' Shuts each modal window the forms open (message box, print preview) after handing it to Seen.
     ReadOnly Closer As New Timer With {.Interval = 300}
     Dim Seen As System.Action(Of Form)
+    ReadOnly Opened As New List(Of Form)
+    ReadOnly Main As frmMain = Global.Trader.My.MyProject.Forms.frmMain
 
     Public Sub New()
         obj = New clsdbConnect("")
@@ -31,6 +34,7 @@ Public Class PrintFormsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Closer.Dispose()
+        FirstRun.Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
     End Sub
 
     ' Prints the document a preview window shows (on the printer again, not the preview), so what
@@ -188,6 +192,219 @@ Public Class PrintFormsTests
         Finally
             IO.File.Delete(Application.StartupPath & "\Resources\" & GCompanyCode & "\" & Token & "_" & Scheme & ".xml")
             obj.ExecuteQuery("DELETE FROM [tblPrintScheme] WHERE [VchType]='" & Token & "'")
+        End Try
+    End Sub
+
+    Private Sub Exec(Sql As String, ParamArray Values() As Object)
+        clsdbConnect.Command(cn, Sql, Values).ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>The window f shown in the main window as its menu shows it, once Ready holds (its lists filled).</summary>
+    Private Function Open(Of T As Form)(f As T, Ready As Func(Of Boolean)) As T
+        Opened.Add(f)
+        f.MdiParent = Main
+        Assert.Equal(0, FirstRun.Messages(Sub() f.Show()))
+        Dim Until As Date = Now.AddSeconds(30)
+        Do While Not Ready() AndAlso Now < Until
+            Application.DoEvents()
+        Loop
+        Return f
+    End Function
+
+    ' The bytes the printer received from Start on, as text, once Expected shows in them.
+    Private Shared Function Received(Start As Long, Expected As String) As String
+        Dim Got As String = ""
+        For i As Integer = 1 To 100
+            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
+            Got = System.Text.Encoding.GetEncoding(28591).GetString(All, CInt(Start), All.Length - CInt(Start))
+            If Got.Contains(Expected) Then Exit For
+            Threading.Thread.Sleep(300)
+        Next
+        Return Got
+    End Function
+
+    Private Shared Function Count(Text As String, Part As String) As Integer
+        Return System.Text.RegularExpressions.Regex.Matches(Text, System.Text.RegularExpressions.Regex.Escape(Part)).Count
+    End Function
+
+    ' A sales bill printed in the scheme Line Print on a machine that has no C:\TSDATA\Temp yet (where
+    ' Line Print writes the bill before sending it): the bill's lines reach the receipt printer.
+    <Fact>
+    Public Sub SaleLinePrintReachesThePrinter()
+        If IO.Directory.Exists("C:/TSDATA/Temp") Then IO.Directory.Delete("C:/TSDATA/Temp", True)
+        Using Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}
+            Bill.cboPrinter.Items.Add("POS")
+            Bill.cboPrinter.Text = "POS"
+            Bill.cboPrintScheme.Text = "Line Print"
+            Bill.grd.Rows = 3
+            Bill.grd.Cell(1, frmSales.INa).Text = Token
+            Dim Start As Long = PrinterEnd()
+            Bill.Print()
+            Dim Got As String = Received(Start, Token)
+            Assert.Contains(" 01 " & Token, Got)
+            Assert.Contains("*** THANK YOU VISIT AGAIN ***", Got)
+        End Using
+    End Sub
+
+    ' Utilities > Barcode Print, Label tab: Preview shows the label page, one label for each of the
+    ' two copies asked for.
+    <Fact>
+    Public Sub LabelPreviewShowsEachCopy()
+        Dim Item As Integer = obj.GetMaxID("[ItemID]", "[tblItemMaster]")
+        Dim Was As Boolean = GLabelPrinting
+        Try
+            Exec("INSERT INTO [tblItemMaster] ([ItemID],[ItemCode],[ItemName],[CategoryID],[Unit],[PLUNo],[Description],[MRP],[SRate],[Cart],[Active]) VALUES (@p0,@p1,@p1,1,'KG','77','',15,12,'True','True')", Item, Token)
+            Exec("INSERT INTO [tblBatch] ([BatchId],[BatchType],[BatchCode],[ItemID],[ItemCode],[ItemName],[PRate],[CRate],[SRate],[MRP],[Active]) VALUES (@p0,'MNF',@p1,@p2,@p3,@p3,8,8,12,15,'True')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Token & "B", Item, Token)
+            Main.LoadItem() ' as the main window's timer does after the login
+            GLabelPrinting = True
+            Dim f As New frmBarcodePrint
+            Open(f, Function() Not f.bw.IsBusy)
+            f.cboItemCode.SelectedIndex = f.cboItemCode.FindStringExact(Token)
+            f.cboBatchCode.SelectedIndex = f.cboBatchCode.FindStringExact(Token & "B")
+            Assert.Equal(Token & "B", f.grd.Cell(1, 1).Text)
+            f.cboPrinter.Text = "POS"
+            f.grd.Cell(1, 5).Text = "2"
+            f.tabMain.SelectedTab = f.tabLabel
+            Dim Pages As Printing.PreviewPageInfo() = Nothing
+            Seen = Sub(d)
+                       If Not TypeOf d Is PrintPreviewDialog Then Exit Sub
+                       ' The pages as the preview draws them.
+                       Dim Preview As New Printing.PreviewPrintController
+                       CType(d, PrintPreviewDialog).Document.PrintController = Preview
+                       CType(d, PrintPreviewDialog).Document.Print()
+                       Pages = Preview.GetPreviewPageInfo()
+                   End Sub
+            Assert.Equal(0, FirstRun.Messages(AddressOf f.btnLabelPreview.PerformClick))
+            Using Page As New Bitmap(Pages.Single.Image)
+                ' The page is two labels high: each half holds a label, the same as the other.
+                Dim Ink As Func(Of Integer, Integer) = Function(Half) Enumerable.Range(Half * Page.Height \ 2, Page.Height \ 2).Sum(Function(y) Enumerable.Range(0, Page.Width).Count(Function(x) Page.GetPixel(x, y).GetBrightness < 0.5))
+                Assert.InRange(Ink(1), Ink(0) * 0.9, Ink(0) * 1.1)
+                Assert.True(Ink(0) > 200, Ink(0) & " dark pixels on the first label")
+            End Using
+        Finally
+            GLabelPrinting = Was
+            IMRowsRemove(Item)
+            Exec("DELETE FROM [tblBatch] WHERE [BatchCode]=@p0", Token & "B")
+            Exec("DELETE FROM [tblItemMaster] WHERE [ItemID]=@p0", Item)
+        End Try
+    End Sub
+
+    ' Windows > Analysis Window, the Sales list of 120 bills, toolbar Print: two pages, each with the
+    ' column captions, whose lines hold each bill's number and amount.
+    <Fact>
+    Public Sub AnalysisListPrintsEveryRowOnTwoPages()
+        Dim Inv As Integer = obj.GetMaxID("[InvId]", "[tblSales]")
+        Try
+            For i As Integer = 0 To 119
+                Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[InvDate],[VchType],[ParentVoucher],[Party],[Narration],[BillAmt],[Cancelled]) VALUES (@p0,@p1,@p2,'Sales','Sales','CASH',@p3,@p4,'False')", Inv + i, "Q" & i.ToString("000"), Today.AddHours(10), Token, 1000 + i)
+                Exec("INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemID],[ItemCode],[ItemName],[SerialNo],[Qty],[Rate]) VALUES (@p0,1,2,'1002','RICE 5KG','',1,22)", Inv + i)
+            Next
+            Assert.Equal(0, FirstRun.Messages(AddressOf Main.btnAnalysis.PerformClick))
+            Dim w As frmEditWindow = Main.MdiChildren.OfType(Of frmEditWindow).Last
+            Opened.Add(w)
+            w.trvMain.SelectedNode = w.trvMain.Nodes("Transactions").Nodes("Sales")
+            w.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Messages(AddressOf w.btnShow.PerformClick))
+            Dim Start As Long = PrinterEnd()
+            w.PrintToolStripButton.PerformClick()
+            Dim Pages As String = Printed(Start, "Q000")
+            Assert.All(Enumerable.Range(0, 120), Sub(i) Assert.Matches("(?m)^ *Q" & i.ToString("000") & "\b.* " & (1000 + i) & "\r?$", Pages))
+            Assert.Equal(2, Count(Pages, "Bill Amount"))
+        Finally
+            Exec("DELETE FROM [tblSalesDetails] WHERE [InvId]>=@p0 AND [InvId]<@p1", Inv, Inv + 120)
+            Exec("DELETE FROM [tblSales] WHERE [Narration]=@p0", Token)
+        End Try
+    End Sub
+
+    ' Transactions > Journal, two lines entered, the toolbar's grid Print: the page holds the column
+    ' captions and both lines whole.
+    <Fact>
+    Public Sub JournalGridPrintHoldsBothLines()
+        Dim f As New frmJournal
+        f.LoadWindow("Journal", "Journal", False)
+        Open(f, Function() f.cboCostCenter.Items.Count > 0)
+        f.grd.Rows = 4
+        For Each r As Integer In {1, 2}
+            f.grd.Cell(r, frmJournal.DLr).Text = "OTHER EXPENSES"
+            f.grd.Cell(r, frmJournal.CLr).Text = "CASH"
+            f.grd.Cell(r, frmJournal.Amt).Text = (r * 1111.11).ToString("0.00")
+            f.grd.Cell(r, frmJournal.ShN).Text = Token & r
+        Next
+        Dim Start As Long = PrinterEnd()
+        f.PrintToolStripButton.PerformClick()
+        Dim Page As String = Printed(Start, Token & "2")
+        For Each Caption As String In {"Debit Ledger", "Credit Ledger", "Amount", "Short Note"}
+            Assert.Contains(Caption, Page)
+        Next
+        Assert.Matches("OTHER EXPENSES +CASH +1111.11 *" & Token & "1", Page)
+        Assert.Matches("OTHER EXPENSES +CASH +2222.22 *" & Token & "2", Page)
+    End Sub
+
+    ' Reports > Sales Reports, customer wise, in the report window, toolbar Print: the page holds the
+    ' company's name, the report's caption, the column captions and the bills' amounts.
+    <Fact>
+    Public Sub SalesReportPrintHoldsTitleCaptionAndAmounts()
+        Try
+            For Each Bill As Double In {4321.5, 8765.25}
+                Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[TaxType],[LedgerID],[Party],[Qty],[NetAmt],[BillAmt],[Cash],[CardAmount],[UPIAmount],[Cancelled],[CostCenterId],[CounterId],[Sync],[Processed]) " &
+                     "VALUES (@p0,@p1,1,@p2,3,'Sales','Sales','Cash','VAT',100,@p1,1,@p3,@p3,@p3,0,0,'False',1,1,'False','False')", obj.GetMaxID("[InvId]", "[tblSales]"), Token, Today.AddHours(11), Bill)
+            Next
+            Dim f As New frmSalesReport
+            Open(f, Function() Not f.bw.IsBusy)
+            f.cboVchType.SelectedIndex = f.cboVchType.FindStringExact("Sales")
+            Dim Was As Form() = Main.MdiChildren
+            Assert.Equal(0, FirstRun.Messages(AddressOf f.btnShow.PerformClick))
+            Dim r As frmReports = Main.MdiChildren.OfType(Of frmReports).Except(Was.OfType(Of frmReports)).Single
+            Opened.Add(r)
+            Dim Amount As Integer = Enumerable.Range(1, r.grd.Cols - 1).First(Function(c) r.grd.Cell(0, c).Text = "Bill Amount")
+            Dim Lines As List(Of Integer) = Enumerable.Range(1, r.grd.Rows - 1).Where(Function(x) r.grd.Cell(x, 3).Text = Token).ToList
+            Assert.Equal(2, Lines.Count)
+            Dim Start As Long = PrinterEnd()
+            r.PrintToolStripButton.PerformClick()
+            Dim Page As String = Printed(Start, Token)
+            Assert.Contains(GCompanyName, Page)
+            Assert.Contains(r.Text, Page)
+            Assert.Contains("Bill Amount", Page)
+            Assert.All(Lines, Sub(x) Assert.Contains(r.grd.Cell(x, Amount).Text, Page))
+        Finally
+            Exec("DELETE FROM [tblSales] WHERE [InvNo]=@p0", Token)
+        End Try
+    End Sub
+
+    ' Transactions > POS with barcodes: a scanned item's line shows in dark letters on the grid, though
+    ' the window itself writes in white.
+    <Fact>
+    Public Sub BarcodePOSLineIsReadable()
+        Dim Code As String = "9" & New Random().Next(1000, 9999).ToString
+        Dim Was As Boolean = BarCode
+        Exec("INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,1,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Code)
+        Try
+            BarCode = True
+            Dim f As New frmBatchPOS
+            f.LoadWindow("POS", "POS", False, 0)
+            Opened.Add(f)
+            f.Show()
+            Dim Until As Date = Now.AddSeconds(30)
+            Do While f.cboCounter.Items.Count = 0 AndAlso Now < Until
+                Application.DoEvents()
+            Loop
+            f.txtBatchCode.Text = Code
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtBatchCode, {New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmBatchPOS.INa).Text)
+            f.grd.Cell(2, frmBatchPOS.INa).SetFocus()
+            Using Shot As New Bitmap(f.grd.Width, f.grd.Height)
+                f.grd.DrawToBitmap(Shot, New Rectangle(Point.Empty, Shot.Size))
+                Dim Top As Integer = f.grd.Row(0).Height, Dark As Integer
+                For y As Integer = Top To Top + f.grd.Row(1).Height - 1
+                    For x As Integer = f.grd.Column(0).Width To Shot.Width - 1
+                        If Shot.GetPixel(x, y).GetBrightness < 0.4 Then Dark += 1
+                    Next
+                Next
+                Assert.True(Dark > 30, Dark & " dark pixels on the line")
+            End Using
+        Finally
+            BarCode = Was
+            Exec("DELETE FROM [tblBatch] WHERE [BatchCode]=@p0", Code)
         End Try
     End Sub
 End Class
