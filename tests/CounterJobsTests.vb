@@ -24,7 +24,7 @@ Public Class CounterJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         FirstRun.Messages(Sub() Opened.Concat(Application.OpenForms.OfType(Of frmBatchPOS)).ToList.ForEach(Sub(f) f.Close()))
         For Each Id As Integer In obj.GetDataTable("SELECT [InvId] FROM [tblSales] WHERE [Narration] LIKE '" & Token & "%'", False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)))
-            For Each t As String In {"[tblSalesDetails] WHERE [InvId]=@p0", "[tblSales] WHERE [InvId]=@p0", "[tblStockHistory] WHERE [RefId]=@p0", "[tblAccounts] WHERE [VchId]=@p0", "[tblCashCounterDetail] WHERE [InvId]=@p0"}
+            For Each t As String In {"[tblSalesDetails] WHERE [InvId]=@p0", "[tblSales] WHERE [InvId]=@p0", "[tblStockHistory] WHERE [RefId]=@p0 AND [ParentVoucher] IN ('Sales','POS','CashCounter')", "[tblAccounts] WHERE [VchId]=@p0 AND [ParentVoucher] IN ('Sales','POS','CashCounter')", "[tblCashCounterDetail] WHERE [InvId]=@p0"}
                 clsdbConnect.Command(cn, "DELETE FROM " & t, Id).ExecuteNonQuery()
             Next
         Next
