@@ -196,7 +196,7 @@ Public Class frmBarcodeManager
 
             FillItemData(cboBatchCode1, "SELECT [BatchId],[BatchCode] " _
              & "FROM [tblBatch] " _
-             & "WHERE [ItemID]=" & CType(cboItemCode1.SelectedItem, KeyValuePair(Of String, String)).Key, True)
+             & "WHERE [ItemID]=" & CType(cboItemCode1.SelectedItem, KeyValuePair(Of String, String)).Key, False)
             ' Re-inserting the placeholder returns the selection to "<Batch Code>", which also
             ' resets the rate fields.
             cboBatchCode1.Items.Insert(0, "<Batch Code>")

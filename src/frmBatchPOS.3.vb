@@ -72,7 +72,7 @@ Partial Public Class frmBatchPOS
         SetWindow()
 
         If GPriceList = True Then
-            FillItemData(cboPriceList, "SELECT [PriceListID],[PriceList] FROM [tblPriceList] WHERE [Active]='True'", True)
+            FillItemData(cboPriceList, "SELECT [PriceListID],[PriceList] FROM [tblPriceList] WHERE [Active]='True'", False)
         End If
         ' "<NONE>" is inserted even when price lists are off, so index 0 always exists and means
         ' no price list.

@@ -85,7 +85,7 @@ Public Class frmCategory
     Private Sub frmCategory_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         Try
             FillItemData(txtCategory, "SELECT [Category] FROM [tblCategories]", True)
-            FillItemData(cboParent, "SELECT [CategoryId],[Category] FROM [tblCategories] WHERE [lvl]=0", True)
+            FillItemData(cboParent, "SELECT [CategoryId],[Category] FROM [tblCategories] WHERE [lvl]=0", False)
             ' The "0" entry is inserted after the fill so it sits at index 0, which NewEntry and
             ' Load select as the default.
             cboParent.Items.Insert(0, New ValueDescriptionPair("0", "<PARENT>"))

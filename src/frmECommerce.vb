@@ -24,7 +24,7 @@ Public Class frmECommerce
 
     Private Sub frmECommerce_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ''Categories
-        FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories] WHERE [Active]='True'", True)
+        FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories] WHERE [Active]='True'", False)
         ' The placeholder goes in after the fill, at index 0. Selecting it fires
         ' SelectedIndexChanged, and LoadItem then leaves an empty grid.
         cboCategory.Items.Insert(0, "<CATEGORY>")

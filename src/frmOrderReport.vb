@@ -355,12 +355,12 @@ Public Class frmOrderReport
             ' If no active order type rows come back, the list is empty and this assignment
             ' throws. That stops the remaining fills.
             cboOrderType.SelectedIndex = 0
-            FillItemData(cboParty, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER' OR [AccountGroup]='SUPPLIER'", True)
+            FillItemData(cboParty, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER' OR [AccountGroup]='SUPPLIER'", False)
             ' "<ALL>" is inserted after FillItemData so that it lands at index 0, ahead of the
             ' ledger rows.
             cboParty.Items.Insert(0, "<ALL>")
             cboParty.SelectedIndex = 0
-            FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
+            FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
             cboSalesMan.Items.Insert(0, "<ALL>")
             ' Category and manufacturer get no "<ALL>" entry, so those summaries always need one
             ' specific entry.

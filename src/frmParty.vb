@@ -538,7 +538,7 @@ Public Class frmParty
             FillItemData(cboArea, "SELECT [AreaID],[Area] FROM [tblArea] ORDER BY [AreaID]", True)
             FillItemData(grd.ComboBox(CC), "SELECT [CostCenterId],[CostCenter] FROM [tblCostCenter] WHERE [Active]='True'", True)
             FillItemData(grd.ComboBox(SM), "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Active]='True'", True)
-            If GPriceList Then FillItemData(cboPriceList, "SELECT [PriceListID],[PriceList] FROM [tblPriceList] WHERE [Active]='True' ORDER BY [PriceListID]", True)
+            If GPriceList Then FillItemData(cboPriceList, "SELECT [PriceListID],[PriceList] FROM [tblPriceList] WHERE [Active]='True' ORDER BY [PriceListID]", False)
             ' <NONE> is always inserted at index 0 and selected, also when no price lists were
             ' loaded.
             cboPriceList.Items.Insert(0, "<NONE>")

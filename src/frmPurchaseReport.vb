@@ -548,18 +548,18 @@ Public Class frmPurchaseReport
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(AddressOf AccessControl))
         Else
-            Call FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER' OR [CS]='True'", True)
+            Call FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER' OR [CS]='True'", False)
             ' "<ALL>" is inserted as a plain string at index 0, after the data items. Every
             ' DirectCast of SelectedItem in btnShow_Click must therefore be reached only when the
             ' text is not "<ALL>", or the cast throws.
             cboSupplier.Items.Insert(0, "<ALL>") : cboSupplier.SelectedIndex = 0
-            Call FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
+            Call FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
             cboSalesMan.Items.Insert(0, "<ALL>") : cboSalesMan.SelectedIndex = 0
             Call FillItemData(cboVchType, "SELECT [VchTypeId],[VchType] FROM [tblVchType] WHERE [Active]='True' AND ([ParentVoucher]='Purchase' OR [ParentVoucher]='ReceiptNote') ORDER BY [VchOrder]", False)
             cboVchType.SelectedIndex = 0
-            Call FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories]", True)
+            Call FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories]", False)
             cboCategory.Items.Insert(0, "<ALL>") : cboCategory.SelectedIndex = 0
-            Call FillItemData(cboMnf, "SELECT [MnfID],[Mnf] FROM [tblMnf]", True)
+            Call FillItemData(cboMnf, "SELECT [MnfID],[Mnf] FROM [tblMnf]", False)
             cboMnf.Items.Insert(0, "<ALL>") : cboMnf.SelectedIndex = 0
             ' No "<ALL>" entry is added, so every report in btnShow_Click is limited to the single
             ' selected cost center.

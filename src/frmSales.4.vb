@@ -75,7 +75,7 @@ Partial Public Class frmSales
             ' on.
             If AdvancedSearch = False Then FillItemData(grd.ComboBox(4), "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", True)
         End If
-        If GPriceList = True Then FillItemData(cboPriceList, "SELECT [PriceListID],[PriceList] FROM [tblPriceList] WHERE [Active]='True'", True)
+        If GPriceList = True Then FillItemData(cboPriceList, "SELECT [PriceListID],[PriceList] FROM [tblPriceList] WHERE [Active]='True'", False)
         ' "<NONE>" stays at index 0 whether or not the price lists were loaded.
         cboPriceList.Items.Insert(0, "<NONE>")
         cboPriceList.SelectedIndex = 0

@@ -1009,14 +1009,14 @@ Public Class frmSalesReport
             FillItemData(cboCounter, "SELECT [CounterID],[Counter] FROM [tblCounter]", False)
             cboCounter.Items.Insert(0, "<ALL>")
             cboCounter.SelectedIndex = 0
-            FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories]", True)
+            FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories]", False)
             cboCategory.Items.Insert(0, "<ALL>")
             cboCategory.SelectedIndex = 0
-            FillItemData(cboMnf, "SELECT [MnfID],[Mnf] FROM [tblMnf]", True)
+            FillItemData(cboMnf, "SELECT [MnfID],[Mnf] FROM [tblMnf]", False)
             cboMnf.Items.Insert(0, "<ALL>")
             cboMnf.SelectedIndex = 0
 
-            FillItemData(cboUser, "SELECT [UserId],[DisplayName] FROM [tblUser] WHERE [Active]='True' AND [UserName]<>'trader' AND [UserName]<>'dealer'", True)
+            FillItemData(cboUser, "SELECT [UserId],[DisplayName] FROM [tblUser] WHERE [Active]='True' AND [UserName]<>'trader' AND [UserName]<>'dealer'", False)
             cboUser.Items.Insert(0, "<ALL>")
             cboUser.SelectedIndex = 0
 

@@ -644,7 +644,7 @@ Public Class frmStockReports
             cboMnf.Items.Insert(0, "<ALL>")
             cboMnf.SelectedIndex = 0
             ' Only active sizes are listed, each as a possible filter for the Batch Size report.
-            FillItemData(cboSize, "SELECT [SizeID],[Size] FROM [tblSize] WHERE [Active]='True'", True)
+            FillItemData(cboSize, "SELECT [SizeID],[Size] FROM [tblSize] WHERE [Active]='True'", False)
             cboSize.Items.Insert(0, "<ALL>")
             cboSize.SelectedIndex = 0
             'Item

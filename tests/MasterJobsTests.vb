@@ -446,4 +446,36 @@ Public Class MasterJobsTests
             Exec("DELETE FROM [tblAccountsVoucher] WHERE [VchId]=@p0", Vch)
         End Try
     End Sub
+
+    ' Masters > Supplier with price lists in use and one active: saved with the default price list
+    ' <NONE>, the supplier is stored with none.
+    <Fact>
+    Public Sub SupplierSavesWithNoPriceList()
+        Dim Was As Boolean = GPriceList
+        Dim PriceList As Integer = obj.GetMaxID("[PriceListID]", "[tblPriceList]")
+        obj.ExecuteQuery("INSERT INTO [tblPriceList] ([PriceListID],[PriceList],[Base],[FixedRate],[Active]) VALUES (" & PriceList & ",'" & Token & "','Based on S.Rate','False','True')")
+        GPriceList = True
+        Try
+            Quiet(AddressOf Main.SupplierToolStripMenuItem.PerformClick)
+            Dim f As frmParty = Forms.frmParty
+            Await(Function() f.cboPriceList.Items.Count > 1)
+            f.txtName.Text = Token
+            f.txtCode.Text = Token
+            Quiet(Sub() f.btnSave.PerformClick())
+            Assert.Equal({"0", "<NONE>"}, obj.GetDataTable("SELECT [PriceListID],[PriceList] FROM [tblLedger] WHERE [LedgerName]='" & Token & "'", False).Rows(0).ItemArray.Select(Function(x) x.ToString))
+        Finally
+            GPriceList = Was
+            obj.ExecuteQuery("DELETE FROM [tblPriceList] WHERE [PriceListID]=" & PriceList)
+        End Try
+    End Sub
+
+    ' Masters > Category with the parent left at the form's first entry: a top-level category.
+    <Fact>
+    Public Sub TopLevelCategoryKeepsTheFirstEntryAsParent()
+        Quiet(AddressOf Main.CategoryToolStripMenuItem.PerformClick)
+        Dim f As frmCategory = Forms.frmCategory
+        f.txtCategory.Text = Token
+        Quiet(AddressOf f.btnSave.PerformClick)
+        Assert.Equal({"0", "<PARENT>", "0"}, obj.GetDataTable("SELECT [ParentID],[Parent],[lvl] FROM [tblCategories] WHERE [Category]='" & Token & "'", False).Rows(0).ItemArray.Select(Function(x) x.ToString))
+    End Sub
 End Class

@@ -163,19 +163,21 @@ Public Class ReportUtilityJobsTests
         End Using
     End Function
 
-    ' Reports > Purchase Reports, supplier wise: the day's purchases and their total.
+    ' Reports > Purchase Reports, supplier wise with the default supplier <ALL>: the day's purchases
+    ' of two suppliers and their total.
     <Fact>
     Public Sub PurchaseReportListsThePurchases()
-        For Each Bill As Double In {60, 40}
-            Exec("INSERT INTO [tblPurchase] ([VchId],[VchNo],[AN],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[LedgerID],[Party],[MOP],[TaxType],[BillAmount],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,8,'Purchase','Purchase',@p2,101,@p1,'Credit','VAT',@p3,'False',1)",
-                 obj.GetMaxID("[VchId]", "[tblPurchase]"), Token, Day, Bill)
+        Dim Supplier As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        Exec("INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[CS],[Active]) VALUES (@p0,@p1,@p1,'SUPPLIER',11,'False','True')", Supplier, Token & "S")
+        For Each Bill In {(60, 101, "<GENERAL SUPPLIER>"), (40, Supplier, Token & "S")}
+            Exec("INSERT INTO [tblPurchase] ([VchId],[VchNo],[AN],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[LedgerID],[Party],[MOP],[TaxType],[BillAmount],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,8,'Purchase','Purchase',@p2,@p4,@p5,'Credit','VAT',@p3,'False',1)",
+                 obj.GetMaxID("[VchId]", "[tblPurchase]"), Token, Day, Bill.Item1, Bill.Item2, Bill.Item3)
         Next
         Dim f As New frmPurchaseReport
         Open(f, f.bw)
-        ' Under Mono the box keeps showing the first supplier after "<ALL>" is put before it.
-        f.cboSupplier.Text = "<ALL>"
         Dim r As frmReports = Report(Sub() f.btnShow.PerformClick())
         Dim Lines As List(Of Integer) = RowsOf(r.grd, 3, Token)
+        Assert.Equal({"<GENERAL SUPPLIER>", Token & "S"}, Lines.Select(Function(x) r.grd.Cell(x, ColOf(r.grd, "Supplier")).Text).OrderBy(Function(x) x))
         Assert.Equal(100.0, Lines.Sum(Function(x) Val(r.grd.Cell(x, ColOf(r.grd, "Bill Amount")).Text)))
     End Sub
 
@@ -498,5 +500,20 @@ Public Class ReportUtilityJobsTests
                 Directory.Delete(Folder, True)
             End Try
         End Using
+    End Sub
+
+    ' Reports > Order Reports, party wise with the default party <ALL>: the sales orders of two
+    ' parties.
+    <Fact>
+    Public Sub OrderReportListsTheOrdersOfEveryParty()
+        Dim Customer As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        Exec("INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[CS],[Active]) VALUES (@p0,@p1,@p1,'CUSTOMER',10,'False','True')", Customer, Token & "C")
+        Sale(70, VchType:="SalesOrder")
+        Exec("UPDATE [tblSales] SET [LedgerID]=@p0,[Party]=@p1 WHERE [InvId]=@p2", Customer, Token & "C", Sale(30, VchType:="SalesOrder"))
+        Dim f As New frmOrderReport
+        Open(f, f.bw)
+        f.cboOrderType.SelectedIndex = f.cboOrderType.FindStringExact("Sales Order")
+        Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
+        Assert.Equal({Token, Token & "C"}, RowsOf(g, 3, Token).Select(Function(r) g.Cell(r, ColOf(g, "Customer")).Text).OrderBy(Function(x) x))
     End Sub
 End Class
