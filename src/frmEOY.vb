@@ -182,7 +182,7 @@ Public Class frmEOY
                         Dim FldSerial As String = ""
                         If GSize = True Then FldSize = ",[Size]"
                         If GSerialNo = True Then FldSerial = ",[SerialNo]"
-                        SqlStr = "SELECT [CostCenterId],[ItemID],[BatchId],[BatchType],[BatchCode],[MRP]" & FldSerial & FldSize & ",SUM([QtyIN]-[QtyOut]) AS Balance,SUM([FreeQtyIN]-[FreeQtyOut]) AS FreeBalance,AVG(PRate) AS [PRate],AVG(SRate) AS [SRate],AVG(CRate) AS [CRate],SUM([PValue]) AS Value  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [VchDate]<='" & EDate & "' GROUP BY [CostCenterId],[ItemID],[BatchId],[BatchType],[BatchCode],[MRP]" & FldSerial & FldSize
+                        SqlStr = "SELECT [CostCenterId],[ItemID],[BatchId],[BatchType],[BatchCode],[MRP]" & FldSerial & FldSize & ",SUM([QtyIN]-[QtyOut]) AS Balance,SUM([FreeQtyIN]-[FreeQtyOut]) AS FreeBalance,AVG(PRate) AS [PRate],AVG(SRate) AS [SRate],AVG(CRate) AS [CRate],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [VchDate]<='" & EDate & "' GROUP BY [CostCenterId],[ItemID],[BatchId],[BatchType],[BatchCode],[MRP]" & FldSerial & FldSize
                         Dim ds As DataSet = dbConnect.ExcuteSelectQuery(SqlStr, False)
                         Application.DoEvents()
                         pb2.Visible = True
@@ -241,7 +241,7 @@ Public Class frmEOY
                     Try
                         Dim FldSerial As String = ""
                         If GSerialNo = True Then FldSerial = ",[SerialNo]"
-                        SqlStr = "SELECT [CostCenterId],[ItemID]" & FldSerial & ",SUM([QtyIN]-[QtyOut]) AS Balance,SUM([FreeQtyIN]-[FreeQtyOut]) AS FreeBalance,AVG(PRate) AS [PRate],AVG(CRate) AS [CRate],AVG(SRate) AS [SRate],AVG(MRP) AS [MRP],SUM(PValue) AS Value  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [VchDate]<='" & EDate & "' GROUP BY [CostCenterId],[ItemID]" & FldSerial
+                        SqlStr = "SELECT [CostCenterId],[ItemID]" & FldSerial & ",SUM([QtyIN]-[QtyOut]) AS Balance,SUM([FreeQtyIN]-[FreeQtyOut]) AS FreeBalance,AVG(PRate) AS [PRate],AVG(CRate) AS [CRate],AVG(SRate) AS [SRate],AVG(MRP) AS [MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value  FROM [" & SourceDB & "].[dbo].[tblStockHistory] WHERE [VchDate]<='" & EDate & "' GROUP BY [CostCenterId],[ItemID]" & FldSerial
                         Dim ds As DataSet = dbConnect.ExcuteSelectQuery(SqlStr, False)
                         Application.DoEvents()
                         pb2.Visible = True

@@ -24,8 +24,10 @@ Public Class frmLedger
             End If
             If txtAliasName.Text.Trim = "" Then txtAliasName.Text = txtLedgerName.Text
             Dim GroupId As Integer = CType(cboAccountGroup.SelectedItem, ValueDescriptionPair).Value
-            Dim Type As String = "Dr"
+            Dim Type As Object = "Dr"
             If rdoCr.Checked Then Type = "Cr"
+            ' Income and expense ledgers get no Type: End of Year carries the balances of the ledgers that have one.
+            If {"Direct Income", "Direct Expense", "Indirect Income", "Indirect Expense"}.Contains(clsdbConnect.Command(cn, "SELECT [BaseGroup] FROM [tblAccountGroup] WHERE [AccountGroupID]=@p0", GroupId).ExecuteScalar() & "") Then Type = DBNull.Value
             ' Bit columns are written as the text True/False, as everywhere in the program.
             Dim Values() As Object = {txtLedgerName.Text.Trim, txtAliasName.Text.Trim, GroupId, cboAccountGroup.Text, Type, Val(txtOpBalance.Text), chkCS.Checked.ToString, RefId}
             If EditMode Then

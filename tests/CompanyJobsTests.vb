@@ -362,4 +362,34 @@ Public Class CompanyJobsTests
         Assert.Equal(120.0, CDbl(Value("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [DrLID]=1 AND [TrType]='OpeningBalance'")))
         Assert.Equal(GCompanyCode, Value("SELECT [EOFCompanyCode] FROM [tblCompanyMaster]"))
     End Sub
+
+    ' Accounts > End of Year after a cash sale of 45 (10 of the 50 SUGAR 1KG at 3.75, its stock row
+    ' valued as the vouchers value it) and a credit purchase of 30 from <GENERAL SUPPLIER> booked to
+    ' an expense ledger made in the Ledger window: only the balance-sheet ledgers carry their
+    ' balances, and the stock carries at its cost.
+    <Fact>
+    Public Sub EndOfYearCarriesBalanceSheetLedgersAndStockAtCost()
+        LoggedIn(Company())
+        ServerModel = "SERVER" : BarCode = False
+        FyStartDate = #1/1/2020# : FyEndDate = #12/31/2030 11:59:59 PM#
+        Dim l As frmLedger = Open(Of frmLedger)()
+        l.txtLedgerName.Text = Token
+        l.cboAccountGroup.SelectedIndex = l.cboAccountGroup.FindStringExact("DIRECT EXPENSE")
+        Assert.Equal(0, Answered(Sub() l.btnSave.PerformClick()))
+        Dim Expense As Integer = CInt(Value("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]=@p0", Token))
+        Dim Sold As Double = 10, Rate As Double = 3.75
+        Exec("INSERT INTO [tblStockHistory] ([StockHisId],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[QtyIN],[QtyOut],[PRate],[SRate],[CRate],[MRP],[CostCenterId],[VchTypeID],[PValue]) VALUES (9,'Sales','Sales',@p0,1,1,0,@p1,@p2,4.5,@p2,0,1,3,@p3)", #3/1/2025#, Sold, Rate, Sold * Rate)
+        For Each Row In {(3, 45, 0), (5, 0, 45), (Expense, 30, 0), (101, 0, 30)}
+            Exec("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[ParentVoucher],[TrDate],[DrLID],[CrLID],[AmountD],[AmountC],[VchId],[CostCenterId]) VALUES (@p0,'1','Sales','Sales',@p1,@p2,0,@p3,@p4,1,1)", Row.Item1, #3/1/2025#, Row.Item1, Row.Item2, Row.Item3)
+        Next
+        Dim Opening As Double = CDbl(Value("SELECT [QtyIN] FROM [tblStockHistory] WHERE [ItemID]=1 AND [VchType]='Opening'"))
+        Dim f As frmEOY = Open(Of frmEOY)()
+        Codes.Add(f.txtNewCompanyCode.Text)
+        Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
+        Assert.True(LogsIn(Codes.Last))
+        Dim Balance As String = "SELECT SUM([AmountD])-SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [DrLID]="
+        Assert.Equal({45.0, -30.0}, {CDbl(Value(Balance & 3)), CDbl(Value(Balance & 101))})
+        Assert.Equal(0, CInt(Value("SELECT COUNT(*) FROM [tblAccounts] WHERE [DrLID]=5 OR [DrLID]=@p0", Expense)))
+        Assert.Equal((Opening - Sold) * Rate, CDbl(Value("SELECT [PValue] FROM [tblStockHistory] WHERE [ItemID]=1 AND [VchType]='Opening'")))
+    End Sub
 End Class
