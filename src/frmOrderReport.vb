@@ -361,7 +361,7 @@ Public Class frmOrderReport
             cboParty.Items.Insert(0, "<ALL>")
             cboParty.SelectedIndex = 0
             FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
-            cboSalesMan.Items.Insert(0, "<ALL>")
+            cboSalesMan.Items.Insert(0, "<ALL>") : cboSalesMan.SelectedIndex = 0
             ' Category and manufacturer get no "<ALL>" entry, so those summaries always need one
             ' specific entry.
             FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories]", True)

@@ -503,7 +503,7 @@ Public Class ReportUtilityJobsTests
     End Sub
 
     ' Reports > Order Reports, party wise with the default party <ALL>: the sales orders of two
-    ' parties.
+    ' parties; salesman wise with its default <ALL>, the same two.
     <Fact>
     Public Sub OrderReportListsTheOrdersOfEveryParty()
         Dim Customer As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
@@ -515,5 +515,8 @@ Public Class ReportUtilityJobsTests
         f.cboOrderType.SelectedIndex = f.cboOrderType.FindStringExact("Sales Order")
         Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
         Assert.Equal({Token, Token & "C"}, RowsOf(g, 3, Token).Select(Function(r) g.Cell(r, ColOf(g, "Customer")).Text).OrderBy(Function(x) x))
+        f.trvMain.SelectedNode = f.trvMain.Nodes.Find("SalesMan", True)(0) ' its default salesman <ALL> too
+        g = Report(Sub() f.btnShow.PerformClick()).grd
+        Assert.Equal(2, RowsOf(g, 3, Token).Count)
     End Sub
 End Class
