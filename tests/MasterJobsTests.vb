@@ -257,7 +257,7 @@ Public Class MasterJobsTests
     Public Sub PartiesCarryTheirOpeningBalances()
         Quiet(AddressOf Main.CustomerToolStripMenuItem.PerformClick)
         Dim f As frmParty = Forms.frmParty
-        Await(Function() f.cboArea.Items.Count > 0)
+        Await(Function() Not f.bw.IsBusy) ' its lists are filled
         For Each Shown In {0, 1}
             f.txtName.Text = Token
             f.txtCode.Text = Token
@@ -274,7 +274,7 @@ Public Class MasterJobsTests
             Pick(w, Ledger)
             Quiet(AddressOf w.OpenToolStripButton.PerformClick)
             f = Forms.frmParty
-            Await(Function() f.cboArea.Items.Count > 0)
+            Await(Function() Not f.bw.IsBusy)
             Assert.Equal("150", f.txtOpBalance.Text)
             f.txtOpBalance.Text = "200"
             Quiet(Sub() f.btnSave.PerformClick())
@@ -282,7 +282,7 @@ Public Class MasterJobsTests
 
             Quiet(AddressOf Main.SupplierToolStripMenuItem.PerformClick)
             f = Forms.frmParty
-            Await(Function() f.cboArea.Items.Count > 0)
+            Await(Function() Not f.bw.IsBusy)
             f.txtName.Text = Token & "S"
             f.txtCode.Text = Token & "S"
             f.cboArea.SelectedIndex = 0
