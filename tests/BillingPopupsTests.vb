@@ -122,28 +122,6 @@ Public Class BillingPopupsTests
         End Try
     End Sub
 
-    ''' <summary>Runs Work, closing message boxes (counted) and the first-bill number prompt; Dialog
-    ''' answers the other modal windows it opens.</summary>
-    Private Shared Function Answered(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then
-                                           n += 1 : f.Close()
-                                       ElseIf f.GetType Is GetType(Form) Then
-                                           f.Close() ' Mono's InputBox
-                                       ElseIf f.Modal AndAlso f.Visible AndAlso Dialog IsNot Nothing Then
-                                           Dialog(f)
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            Work()
-        End Using
-        Return n
-    End Function
-
     ''' <summary>A bill window opened as the Transactions menu opens it, its lists loaded.</summary>
     Private Shared Function Opened(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
         f.Show()
@@ -209,7 +187,7 @@ Public Class BillingPopupsTests
                 s.cboMOP.Text = MOP
                 If MOP = "Credit" Then s.cboParty.SelectedIndex = s.cboParty.FindStringExact(Token)
                 s.txtNarration.Text = Token
-                Assert.Equal(0, Answered(Sub() s.SaveToolStripButton.PerformClick(), Pay))
+                Assert.Equal(0, FirstRun.Answered(Sub() s.SaveToolStripButton.PerformClick(), Pay))
             Next
             p.MdiParent = Global.Trader.My.MyProject.Forms.frmMain
             p.LoadWindow("POS", "POS", False, 0)
@@ -217,7 +195,7 @@ Public Class BillingPopupsTests
             p.ItemLoad(3)
             p.cboMOP.Text = "Cash"
             p.txtNarration.Text = Token
-            Assert.Equal(0, Answered(Sub() p.btnSave.PerformClick(), Pay))
+            Assert.Equal(0, FirstRun.Answered(Sub() p.btnSave.PerformClick(), Pay))
             Assert.Equal(3, Bills.Count)
             Assert.Equal({"frmCashDesk", "frmCreditDesk", "frmCashDesk"}, Desks.Select(Function(d) d.GetType.Name))
             Assert.All(Desks, Sub(d) Assert.True(d.IsDisposed))
@@ -244,10 +222,10 @@ Public Class BillingPopupsTests
             p.ItemLoad(3)
             p.cboMOP.Text = "Credit"
             p.txtNarration.Text = Token
-            Assert.Equal(1, Answered(Sub() p.btnSave.PerformClick()))
+            Assert.Equal(1, FirstRun.Answered(Sub() p.btnSave.PerformClick()))
             Assert.Empty(Bills)
             p.cboParty.SelectedIndex = p.cboParty.FindStringExact(Token)
-            Assert.Equal(0, Answered(Sub() p.btnSave.PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() p.btnSave.PerformClick()))
             Assert.Equal(Party, CInt(obj.GetValue("SELECT [LedgerId] FROM [tblSales] WHERE [InvId]=" & Bills.Single)))
         Finally
             CleanUp(Party, p)

@@ -35,27 +35,6 @@ Public Class CounterJobsTests
         GWSBarcodeLength = Before(4) : GWSPrefixLength = Before(5) : GWSBatchLength = Before(6) : GWeightPrefix = Before(7)
     End Sub
 
-    ''' <summary>Runs Work, closing message boxes and Mono's InputBox; Dialog answers other modal windows.</summary>
-    Private Shared Function Messages(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then
-                                           n += 1 : f.Close()
-                                       ElseIf f.GetType Is GetType(Form) Then
-                                           f.Close()
-                                       ElseIf f.Modal AndAlso f.Visible AndAlso Dialog IsNot Nothing Then
-                                           Dialog(f)
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            Work()
-        End Using
-        Return n
-    End Function
-
     Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
         Opened.Add(f)
         f.Show()
@@ -111,7 +90,7 @@ Public Class CounterJobsTests
         f.chkAutoPrint.Checked = True : f.cboPrintScheme.Text = "Thermal Print"
         f.cboPrinter.Items.Add("POS") : f.cboPrinter.Text = "POS"
         Dim Printed As Long = New IO.FileInfo("/tmp/printer/POS.out").Length
-        Assert.Equal(0, Messages(Sub() f.btnSave.PerformClick()))
+        Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
         Await(Function() New IO.FileInfo("/tmp/printer/POS.out").Length > Printed)
         Assert.True(New IO.FileInfo("/tmp/printer/POS.out").Length > Printed)
         Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")
@@ -139,7 +118,7 @@ Public Class CounterJobsTests
         Raise(f.grd, "OnKeyUp", New KeyEventArgs(Keys.D2))
         For Each Pwd As String In {"x" & Token, obj.GetValue("SELECT [Password] FROM [tblUser] WHERE [UserName]='admin'").ToString}
             Dim k As New KeyPressEventArgs("5"c)
-            Messages(Sub() Raise(f.txtDisPer, "OnKeyPress", k),
+            FirstRun.Answered(Sub() Raise(f.txtDisPer, "OnKeyPress", k),
                      Sub(d)
                          DirectCast(d, frmPassword).txtPassword.Text = Pwd
                          DirectCast(d, frmPassword).btnOK.PerformClick()
@@ -148,7 +127,7 @@ Public Class CounterJobsTests
         Next
         f.txtNarration.Text = Token
         Dim Listed As Integer
-        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick(),
+        Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick(),
                                  Sub(d)
                                      Dim o As frmShowOffer = d
                                      Listed = o.dgv.Rows.Count
@@ -207,9 +186,9 @@ Public Class CounterJobsTests
         Dim Ids() As Integer = {CounterBill(), CounterBill()}
         Dim Main As frmMain = Global.Trader.My.MyProject.Forms.frmMain
         Dim Was As Form() = Main.MdiChildren
-        Messages(Sub() Main.TransactionsToolStripMenuItem.DropDownItems("CashCounter").PerformClick())
+        FirstRun.Answered(Sub() Main.TransactionsToolStripMenuItem.DropDownItems("CashCounter").PerformClick())
         Dim f As frmCashCounter = Main.MdiChildren.OfType(Of frmCashCounter).Except(Was.OfType(Of frmCashCounter)).Single
-        Messages(Sub() Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter))
+        FirstRun.Answered(Sub() Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter))
         Dim Listed = Function() Enumerable.Range(1, f.grdList.Rows - 1).Where(Function(i) Ids.Contains(CInt(Val(f.grdList.Cell(i, 0).Text)))).ToList
         Assert.Equal(2, Listed().Count)
         f.grdList.Cell(Listed().First, 1).Text = "1"
@@ -218,7 +197,7 @@ Public Class CounterJobsTests
         Assert.Equal(9.0, Val(f.lblTotal.Text))
         f.cboMOP.Text = "Cash"
         f.txtNarration.Text = Token
-        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
         Assert.Equal("True", Sales("[InvId]=" & Ids(0))("Processed").ToString)
         Dim Settled As DataRow = Sales("[InvId]=" & obj.GetID("SELECT [InvId] FROM [tblCashCounterDetail] WHERE [RefId]=" & Ids(0)))
         Assert.Equal({"CashCounter", "9"}, {Settled("VchType").ToString, Settled("BillAmt").ToString})

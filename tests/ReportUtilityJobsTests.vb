@@ -265,7 +265,7 @@ Public Class ReportUtilityJobsTests
         End Try
     End Sub
 
-    ' The report designer (no menu item): the chosen columns of the day's cash sales.
+    ' The report designer (Reports > Report Designer): the chosen columns of the day's cash sales.
     <Fact>
     Public Sub ReportDesignerShowsTheChosenColumns()
         Sale(80)
@@ -458,7 +458,7 @@ Public Class ReportUtilityJobsTests
         End Try
     End Sub
 
-    ' The e-commerce window (no menu item): Sync uploads the category's cart items as
+    ' The e-commerce window (Utilities > E-Commerce): Sync uploads the category's cart items as
     ' products.json to the FTP folder of its settings (Debian's pyftpdlib on this machine).
     <Fact>
     Public Sub ECommerceSyncUploadsTheCartItems()

@@ -22,7 +22,7 @@ Public Class SalesJobsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
+        FirstRun.Answered(Sub() Opened.ForEach(Sub(f) f.Close()))
         For Each Id As Integer In Bills()
             For Each t As String In {"[tblSalesDetails] WHERE [InvId]=@p0", "[tblSales] WHERE [InvId]=@p0", "[tblStockHistory] WHERE [RefId]=@p0 AND [ParentVoucher] IN ('Sales','POS','DeliveryNote')", "[tblAccounts] WHERE [VchId]=@p0 AND [ParentVoucher] IN ('Sales','POS')"}
                 clsdbConnect.Command(cn, "DELETE FROM " & t, Id).ExecuteNonQuery()
@@ -38,28 +38,6 @@ Public Class SalesJobsTests
     ''' <summary>The ids of the bills carrying the token, oldest first.</summary>
     Private Function Bills() As List(Of Integer)
         Return obj.GetDataTable("SELECT [InvId] FROM [tblSales] WHERE [Narration] LIKE '" & Token & "%' ORDER BY [InvId]", False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToList
-    End Function
-
-    ''' <summary>Runs Work, closing every message box (counted) and the first-bill number prompt;
-    ''' Dialog answers any other window Work opens as a dialog.</summary>
-    Private Shared Function Messages(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then
-                                           n += 1 : f.Close()
-                                       ElseIf f.GetType Is GetType(Form) Then
-                                           f.Close() ' Mono's InputBox
-                                       ElseIf f.Modal AndAlso f.Visible AndAlso Dialog IsNot Nothing Then
-                                           Dialog(f)
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            Work()
-        End Using
-        Return n
     End Function
 
     ''' <summary>Shows the form and waits until its background load has filled Lists.</summary>
@@ -109,7 +87,7 @@ Public Class SalesJobsTests
         Key(f, 2, "1")
         f.txtNarration.Text = Token
         Assert.Equal("32.55", f.lblTotal.Text)
-        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
         Dim Id As Integer = Bills.Single
         Assert.Equal(32.55, obj.GetAmount("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id))
         Assert.Equal(2, obj.GetCount("SELECT COUNT(*) FROM [tblSalesDetails] WHERE [InvId]=" & Id))
@@ -134,10 +112,10 @@ Public Class SalesJobsTests
             Dim f As frmSales = SalesWindow("SalesOrder")
             Key(f, 1, "4")
             f.txtNarration.Text = Token
-            Assert.Equal(1, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Assert.Equal(1, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
             Assert.Empty(Bills)
             f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
-            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
             Dim Id As Integer = Bills.Single
             Assert.Equal(Party, obj.GetID("SELECT [LedgerId] FROM [tblSales] WHERE [InvId]=" & Id))
             Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblStockHistory] WHERE [RefId]=" & Id & " AND [VchType]='SalesOrder'") + obj.GetCount("SELECT COUNT(*) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [TrType]='SalesOrder'"))
@@ -158,7 +136,7 @@ Public Class SalesJobsTests
             Key(n, 1, "3")
             n.cboParty.SelectedIndex = n.cboParty.FindStringExact(Token)
             n.txtNarration.Text = Token
-            Assert.Equal(0, Messages(Sub() n.SaveToolStripButton.PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() n.SaveToolStripButton.PerformClick()))
             Dim Note As Integer = Bills.Single
             Assert.Equal(-3.0, Stock("[RefId]=" & Note & " AND [VchType]='DeliveryNote'"))
 
@@ -167,7 +145,7 @@ Public Class SalesJobsTests
             Assert.Equal(2, f.cboDeliveryNote.Items.Count)
             f.cboDeliveryNote.SelectedIndex = 1
             Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmSales.INa).Text)
-            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
             Dim Inv As Integer = Bills.Last
             Assert.Equal("True", obj.GetValue("SELECT [Processed] FROM [tblSales] WHERE [InvId]=" & Note).ToString)
             Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblStockHistory] WHERE [RefId]=" & Inv & " AND [VchType]='Sales'"))
@@ -182,7 +160,7 @@ Public Class SalesJobsTests
         Dim f As frmSales = SalesWindow("Sales")
         Key(f, 1, Qty)
         f.txtNarration.Text = Token
-        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
         Return f
     End Function
 
@@ -195,7 +173,7 @@ Public Class SalesJobsTests
         f.btnPrev.PerformClick()
         Assert.Equal(2.0, Val(f.grd.Cell(1, frmSales.Qty).Text))
         Typed(f.grd, 1, frmSales.Qty, "5")
-        Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
         Assert.Equal(Id, Bills.Single)
         Assert.Equal(-5.0, Stock("[RefId]=" & Id & " AND [VchType]='Sales'"))
         Assert.Equal(23.62, obj.GetAmount("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id), 2)
@@ -210,7 +188,7 @@ Public Class SalesJobsTests
         f.txt.Text = obj.GetValue("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Id).ToString
         GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txt, {New KeyEventArgs(Keys.Enter)})
         Assert.Equal(Token, f.txtNarration.Text)
-        Assert.Equal(2, Messages(Sub() f.CancelToolStripButton.PerformClick()))
+        Assert.Equal(2, FirstRun.Answered(Sub() f.CancelToolStripButton.PerformClick()))
         Assert.Equal("True", obj.GetValue("SELECT [Cancelled] FROM [tblSales] WHERE [InvId]=" & Id).ToString)
         Assert.Equal(0, obj.GetCount("SELECT COUNT(*) FROM [tblStockHistory] WHERE [RefId]=" & Id & " AND [VchType]='Sales'") + obj.GetCount("SELECT COUNT(*) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [TrType]='Sales'"))
     End Sub
@@ -235,7 +213,7 @@ Public Class SalesJobsTests
         Assert.Equal("12.60", f.lblTotal.Text)
         f.cboMOP.Text = "Mixed"
         f.txtNarration.Text = Token
-        Assert.Equal(0, Messages(Sub() f.btnSave.PerformClick(),
+        Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick(),
                                  Sub(d)
                                      Dim Desk As frmCashDesk = d
                                      Desk.txtCashPay.Text = "5"
@@ -272,7 +250,7 @@ Public Class SalesJobsTests
             j.ItemLoad(2)
             Typed(j.grd, 1, frmJobCard.Qty, "2")
             j.txtNarration.Text = Token
-            Assert.Equal(0, Messages(Sub() j.SaveToolStripButton.PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() j.SaveToolStripButton.PerformClick()))
             Dim Card As Integer = obj.GetID("SELECT [JCId] FROM [tblJobCard] WHERE [Narration]='" & Token & "'")
             Assert.Equal(2.0, obj.GetAmount("SELECT [Qty] FROM [tblJobCardDetails] WHERE [JCId]=" & Card & " AND [ItemId]=2"))
 
@@ -281,7 +259,7 @@ Public Class SalesJobsTests
             f.cboJobCard.SelectedIndex = 1
             Assert.Equal("RICE 5KG", f.grd.Cell(1, frmSales.INa).Text)
             f.txtNarration.Text = Token
-            Assert.Equal(0, Messages(Sub() f.SaveToolStripButton.PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
             Dim Inv As Integer = Bills.Single
             Assert.Equal(-2.0, Stock("[RefId]=" & Inv & " AND [VchType]='Sales' AND [ItemID]=2"))
             Assert.Equal("True", obj.GetValue("SELECT [Processed] FROM [tblJobCard] WHERE [JCId]=" & Card).ToString)
@@ -319,19 +297,19 @@ Public Class SalesJobsTests
             Dim Tree As TreeView = Find("tv")
             Tree.Nodes("Footer").Nodes("Narration").Checked = True
             Tree.Nodes("Header").Nodes("CompanyLogo").Checked = True
-            Messages(Sub() CType(Find("btnBrowse"), Button).PerformClick(),
+            FirstRun.Answered(Sub() CType(Find("btnBrowse"), Button).PerformClick(),
                      Sub(Dialog)
                          Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Picture
                          CType(Dialog.AcceptButton, Button).PerformClick()
                      End Sub)
             Find("txtLX").Text = "300"
             Find("txtLY").Text = "40"
-            Assert.Equal(0, Messages(Sub() CType(Find("btnUpdate2"), Button).PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() CType(Find("btnUpdate2"), Button).PerformClick()))
             Assert.Equal(New Point(300, 40), Find("CompanyLogo").Location)
             Assert.True(IO.File.Exists(Logo))
 
             Dim Start As Long = New IO.FileInfo("/tmp/printer/POS.out").Length
-            Assert.Equal(0, Messages(Sub() d.PrintToolStripButton.PerformClick()))
+            Assert.Equal(0, FirstRun.Answered(Sub() d.PrintToolStripButton.PerformClick()))
             ' The printer's jobs from Start on, one at a time, until the one holding the bill's narration.
             Dim Ps As String = IO.Path.GetTempFileName(), Png As String = IO.Path.GetTempFileName()
             Dim Latin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)

@@ -38,4 +38,26 @@ Public Class FirstRun
         End Using
         Return n
     End Function
+
+    ''' <summary>Runs Work, closing every message box (counted) and the first-bill number prompt;
+    ''' Dialog answers any other window Work opens as a dialog.</summary>
+    Public Shared Function Answered(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
+        Dim n As Integer
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType.Name = "MessageBoxForm" Then
+                                           n += 1 : f.Close()
+                                       ElseIf f.GetType Is GetType(Form) Then
+                                           f.Close() ' Mono's InputBox
+                                       ElseIf f.Modal AndAlso f.Visible AndAlso Dialog IsNot Nothing Then
+                                           Dialog(f)
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Work()
+        End Using
+        Return n
+    End Function
 End Class
