@@ -14,6 +14,10 @@ Public Class FirstRun
     Private ReadOnly Forms As Global.Trader.My.MyProject.MyForms = Global.Trader.My.MyProject.Forms
 
     Public Sub New()
+        ' Mono's answer to an exception on the UI thread, with no one to click its dialog, is Application.Exit,
+        ' which closes the main window for every later test; print it and go on, as the dialog's Continue would.
+        ' (The tests' bodies run on xunit's threads, where Mono's text boxes now and then throw while painting.)
+        AddHandler Application.ThreadException, Sub(s, e) Console.WriteLine(e.Exception)
         mdlStartUp.StartUp()
         Forms.frmMain.Show()
         Application.DoEvents()
