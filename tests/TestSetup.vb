@@ -30,17 +30,7 @@ Public Class FirstRun
 
     ''' <summary>Runs Work and closes every message box it shows; answers how many there were.</summary>
     Public Shared Function Messages(Work As System.Action) As Integer
-        Dim n As Integer
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" Then n += 1 : f.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            Work()
-        End Using
-        Return n
+        Return Answered(Work)
     End Function
 
     ''' <summary>Runs Work, closing every message box (counted) and the first-bill number prompt;
