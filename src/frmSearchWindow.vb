@@ -704,12 +704,15 @@ Public Class frmSearchWindow
                 Case "Sales Order"
                     RefId = Val(Me.grd.Cell(Me.grd.ActiveCell.Row, 1).Text)
                     ' For an Integer, Nothing is 0, so this stops on an unselected or header row.
-                    ' Past this check, (RefId <> Nothing) is always True.
                     If RefId = Nothing Then
                         Exit Sub
                     End If
                     Dim frm As New frmSales
-                    frm.LoadWindow("SalesOrder", True, (RefId <> Nothing), 0)
+                    ' The entry forms' LoadWindow takes (VchType, ParentVoucher, EditMode, RefId).
+                    ' Each built-in voucher type is its own parent voucher in tblVchType, e.g.
+                    ' ('Sales','Sales'), so this case and those below pass the type twice, then
+                    ' True and RefId to load that voucher for editing.
+                    frm.LoadWindow("SalesOrder", "SalesOrder", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -719,7 +722,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmSales
-                    frm.LoadWindow("Sales", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Sales", "Sales", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -729,7 +732,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmSales
-                    frm.LoadWindow("PettySales", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("PettySales", "PettySales", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -739,7 +742,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmPOS
-                    frm.LoadWindow("POS", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("POS", "POS", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -749,7 +752,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmSales
-                    frm.LoadWindow("Quotation", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Quotation", "Quotation", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -759,7 +762,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmStockJournal
-                    frm.LoadWindow("SalesReturn", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("SalesReturn", "SalesReturn", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -769,7 +772,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmPurchase
-                    frm.LoadWindow("PurchaseOrder", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("PurchaseOrder", "PurchaseOrder", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -779,7 +782,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmPurchase
-                    frm.LoadWindow("Purchase", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Purchase", "Purchase", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -789,7 +792,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmStockJournal
-                    frm.LoadWindow("PurchaseReturn", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("PurchaseReturn", "PurchaseReturn", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -799,7 +802,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmStockJournal
-                    frm.LoadWindow("OpeningStock", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("OpeningStock", "OpeningStock", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -809,7 +812,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmSales
-                    frm.LoadWindow("DeliveryNote", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("DeliveryNote", "DeliveryNote", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -819,7 +822,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmPurchase
-                    frm.LoadWindow("ReceiptNote", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("ReceiptNote", "ReceiptNote", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -829,7 +832,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmAccounts
-                    frm.LoadWindow("Receipt", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Receipt", "Receipt", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -839,7 +842,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmAccounts
-                    frm.LoadWindow("Payment", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Payment", "Payment", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -849,7 +852,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmJournal
-                    frm.LoadWindow("Journal", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Journal", "Journal", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -859,7 +862,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmJournal
-                    frm.LoadWindow("Contra", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Contra", "Contra", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -869,7 +872,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmAccounts
-                    frm.LoadWindow("CreditNote", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("CreditNote", "CreditNote", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -883,7 +886,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmAccounts
-                    frm.LoadWindow("DebitNote", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("DebitNote", "DebitNote", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -893,7 +896,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmStockJournal
-                    frm.LoadWindow("PhysicalStock", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("PhysicalStock", "PhysicalStock", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()
@@ -903,7 +906,7 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmProduction
-                    frm.LoadWindow("Production", True, (RefId <> Nothing), 0)
+                    frm.LoadWindow("Production", "Production", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
                     frm.Activate()

@@ -97,4 +97,123 @@ Public Class StartTests
             clsdbConnect.Command(cn, "DELETE FROM [tblSales] WHERE [InvId]=@p0", Id).ExecuteNonQuery()
         End Try
     End Sub
+
+    ''' <summary>Runs Work, which must show no message box; answers the window of type T it opened in the main window.</summary>
+    Private Function Opens(Of T As Form)(Work As System.Action) As T
+        Dim Was As Form() = Forms.frmMain.MdiChildren
+        Assert.Equal(0, FirstRun.Messages(Work))
+        Return Added(Was).OfType(Of T).Single
+    End Function
+
+    ''' <summary>Waits until a window's background load has filled Lists.</summary>
+    Private Shared Sub Loaded(ParamArray Lists() As ComboBox)
+        Dim Until As Date = Now.AddSeconds(30)
+        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Raises the grid's key or mouse event (Method: OnKeyUp, OnMouseDoubleClick, ...) as a key or the mouse does.</summary>
+    Private Shared Sub Raise(g As FlexCell.Grid, Method As String, e As EventArgs)
+        GetType(Control).GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {e})
+    End Sub
+
+    ''' <summary>Types Text into a grid cell: the cell becomes active, takes the text, a key comes up.</summary>
+    Private Shared Sub Typed(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
+        g.Cell(Row, Col).SetFocus()
+        g.Cell(Row, Col).Text = Text
+        Raise(g, "OnKeyUp", New KeyEventArgs(Keys.D0))
+    End Sub
+
+    ''' <summary>In the Search Window w, picks the node Node and the row of voucher Id (column 1), then
+    ''' opens it by Open; answers the voucher's window.</summary>
+    Private Function Opened(Of T As Form)(w As frmSearchWindow, Node As String, Id As Integer, Open As System.Action) As T
+        w.trvMain.SelectedNode = w.trvMain.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = Node)
+        w.grd.Cell(Enumerable.Range(1, w.grd.Rows - 1).Single(Function(r) w.grd.Cell(r, 1).Text = Id.ToString), 2).SetFocus()
+        Return Opens(Of T)(Open)
+    End Function
+
+    ' Windows > Search Window opens the voucher of the row picked in its own window, with its
+    ' number, party and lines: a sales bill (double-click), a purchase (Enter) and a receipt (Open),
+    ' each saved first through the window the Transactions menu opens. Save on the opened bill edits
+    ' it and makes no new bill; the header row opens nothing.
+    <Fact>
+    Public Sub SearchWindowOpensThePickedVoucher()
+        Dim m As frmMain = Forms.frmMain
+        Dim obj As New clsdbConnect("")
+        Dim Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
+        Dim Before As Form() = m.MdiChildren, WasBarCode As Boolean = BarCode
+        BarCode = False ' items keyed by code
+        Dim Customer As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        For Each Party In {(Customer, Token, "CUSTOMER", 10), (Customer + 1, Token & "S", "SUPPLIER", 11)}
+            clsdbConnect.Command(cn, "INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Type],[OpBalance],[CreditLimit],[CreditDays],[DiscountPer],[CS],[Active],[COP]) VALUES (@p0,@p1,@p1,@p2,@p3,'Dr',0,0,0,0,'False','True','False')",
+                                 Party.Item1, Party.Item2, Party.Item3, Party.Item4).ExecuteNonQuery()
+        Next
+        Dim Menu As Func(Of String, System.Action) = Function(VchType) AddressOf m.TransactionsToolStripMenuItem.DropDownItems(VchType).PerformClick
+        Try
+            ' A cash bill of 2 SUGAR 1KG to the customer, a credit purchase Token of 3 RICE 5KG from
+            ' the supplier, and a receipt Token of 40 from the customer.
+            Dim s As frmSales = Opens(Of frmSales)(Menu("Sales"))
+            Loaded(s.cboSalesMan, s.cboCostCenter, s.cboCounter, s.cboParty)
+            s.cboParty.SelectedIndex = s.cboParty.FindStringExact(Token)
+            s.grd.Cell(1, frmSales.ICo).SetFocus()
+            s.ItemLoad(1)
+            Typed(s.grd, 1, frmSales.Qty, "2")
+            s.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Messages(Sub() s.SaveToolStripButton.PerformClick()))
+            Dim p As frmPurchase = Opens(Of frmPurchase)(Menu("Purchase"))
+            Loaded(p.cboParty, p.cboSalesMan, p.cboCostCenter)
+            p.chkBarcodePrint.Checked = False
+            p.cboMOP.Text = "Credit"
+            p.cboParty.SelectedIndex = p.cboParty.FindStringExact(Token & "S")
+            p.txtInvNo.Text = Token
+            p.grd.Cell(1, frmPurchase.ICo).SetFocus()
+            p.ItemLoad(2)
+            Typed(p.grd, 1, frmPurchase.Qty, "3")
+            Assert.Equal(0, FirstRun.Messages(Sub() p.SaveToolStripButton.PerformClick()))
+            Dim a As frmAccounts = Opens(Of frmAccounts)(Menu("Receipt"))
+            Loaded(a.cboCostCenter)
+            a.chkAutoPrint.Checked = False : a.chkPrintPreview.Checked = False
+            a.txtVchNo.Text = Token
+            a.grd.Cell(1, frmAccounts.Lr).SetFocus() ' the ledger picked in the cell's list
+            Raise(a.grd, "OnKeyPress", New KeyPressEventArgs(Token(0)))
+            a.grd.ComboBox(frmAccounts.Lr).Text = Token
+            Typed(a.grd, 1, frmAccounts.Amt, "40")
+            Assert.Equal(0, FirstRun.Messages(Sub() a.SaveToolStripButton.PerformClick()))
+            Dim Bill As Integer = obj.GetID("SELECT [InvId] FROM [tblSales] WHERE [Narration]='" & Token & "'")
+            Dim Bills As Func(Of Integer) = Function() obj.GetCount("SELECT COUNT(*) FROM [tblSales] WHERE [VchType]='Sales'")
+            Dim Count As Integer = Bills()
+
+            Dim w As frmSearchWindow = Opens(Of frmSearchWindow)(AddressOf m.ToolStripMenuItem2.PerformClick)
+            Dim DoubleClick As System.Action = Sub() Raise(w.grd, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+            s = Opened(Of frmSales)(w, "Sales", Bill, DoubleClick)
+            Loaded(s.cboSalesMan, s.cboCostCenter, s.cboCounter, s.cboParty)
+            Assert.Equal({obj.GetValue("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Bill).ToString, Token, "SUGAR 1KG", "2", "3"},
+                         {s.txtInvNo.Text, s.cboParty.Text, s.grd.Cell(1, frmSales.INa).Text, Val(s.grd.Cell(1, frmSales.Qty).Text).ToString, s.grd.Rows.ToString})
+            Typed(s.grd, 1, frmSales.Qty, "5")
+            Assert.Equal(0, FirstRun.Messages(Sub() s.SaveToolStripButton.PerformClick()))
+            Assert.Equal(Count, Bills())
+            Assert.Equal(5.0, obj.GetAmount("SELECT SUM([Qty]) FROM [tblSalesDetails] WHERE [InvId]=" & Bill))
+            p = Opened(Of frmPurchase)(w, "Purchase", obj.GetID("SELECT [VchId] FROM [tblPurchase] WHERE [VchNo]='" & Token & "'"), Sub() Raise(w.grd, "OnKeyDown", New KeyEventArgs(Keys.Enter)))
+            Loaded(p.cboParty, p.cboSalesMan, p.cboCostCenter)
+            Assert.Equal({Token, Token & "S", "RICE 5KG", "3", "3"}, {p.txtInvNo.Text, p.cboParty.Text, p.grd.Cell(1, frmPurchase.INa).Text, Val(p.grd.Cell(1, frmPurchase.Qty).Text).ToString, p.grd.Rows.ToString})
+            a = Opened(Of frmAccounts)(w, "Receipt", obj.GetID("SELECT [VchId] FROM [tblAccountsVoucher] WHERE [VchNo]='" & Token & "'"), AddressOf w.OpenToolStripButton.PerformClick)
+            Loaded(a.cboCostCenter)
+            Assert.Equal({Token, Token, "40"}, {a.txtVchNo.Text, a.grd.Cell(1, frmAccounts.Lr).Text, Val(a.grd.Cell(1, frmAccounts.Amt).Text).ToString})
+            w.grd.Cell(0, 2).SetFocus() ' the header row
+            Dim Was As Form() = m.MdiChildren
+            Assert.Equal(0, FirstRun.Messages(DoubleClick))
+            Assert.Empty(Added(Was))
+        Finally
+            FirstRun.Messages(Sub() Added(Before).ToList.ForEach(Sub(f) f.Close()))
+            BarCode = WasBarCode
+            For Each t As String In {"[tblSalesDetails] WHERE [InvId] IN (SELECT [InvId] FROM [tblSales] WHERE [Narration]=@p0)", "[tblStockHistory] WHERE [VchType]='Sales' AND [RefId] IN (SELECT [InvId] FROM [tblSales] WHERE [Narration]=@p0)",
+                                     "[tblAccounts] WHERE [TrType]='Sales' AND [VchId] IN (SELECT [InvId] FROM [tblSales] WHERE [Narration]=@p0)", "[tblSales] WHERE [Narration]=@p0",
+                                     "[tblPurchaseDetails] WHERE [VchId] IN (SELECT [VchId] FROM [tblPurchase] WHERE [VchNo]=@p0)", "[tblStockHistory] WHERE [VchType]='Purchase' AND [RefId] IN (SELECT [VchId] FROM [tblPurchase] WHERE [VchNo]=@p0)", "[tblPurchase] WHERE [VchNo]=@p0",
+                                     "[tblAccountsVoucherDetails] WHERE [VchId] IN (SELECT [VchId] FROM [tblAccountsVoucher] WHERE [VchNo]=@p0)", "[tblAccountsVoucher] WHERE [VchNo]=@p0", "[tblAccounts] WHERE [VchNo]=@p0", "[tblLedger] WHERE [LedgerName] LIKE @p1"}
+                clsdbConnect.Command(cn, "DELETE FROM " & t, Token, Token & "%").ExecuteNonQuery()
+            Next
+        End Try
+    End Sub
 End Class
