@@ -708,10 +708,8 @@ Public Class frmSearchWindow
                         Exit Sub
                     End If
                     Dim frm As New frmSales
-                    ' The entry forms' LoadWindow takes (VchType, ParentVoucher, EditMode, RefId).
-                    ' Each built-in voucher type is its own parent voucher in tblVchType, e.g.
-                    ' ('Sales','Sales'), so this case and those below pass the type twice, then
-                    ' True and RefId to load that voucher for editing.
+                    ' LoadWindow takes (VchType, ParentVoucher, EditMode, RefId); each built-in
+                    ' voucher type is its own parent voucher in tblVchType.
                     frm.LoadWindow("SalesOrder", "SalesOrder", True, RefId)
                     frm.MdiParent = frmMain
                     frm.Show()
