@@ -1133,6 +1133,7 @@ Public Class frmBarcodePrint
         pd.PrinterSettings.PrinterName = cboPrinter.Text
 
 
+        PrinterUnits(pd)
         AddHandler pd.PrintPage, AddressOf pd_PrintPage
 
         Return pd

@@ -41,16 +41,7 @@ Module mdlPrint
         If Printer <> "" Then pd.PrinterSettings.PrinterName = Printer
         pd.DefaultPageSettings.PaperSize = New PaperSize("Custom", Width, Height)
         pd.DefaultPageSettings.Margins = Margins
-        ' On a printer page Mono's libgdiplus places text in points but lines in the page unit
-        ' (hundredths of an inch); drawing in points scaled to hundredths puts both where they belong.
-        ' Its preview pages are right as they are.
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
-            AddHandler pd.PrintPage, Sub(sender, e)
-                                         If pd.PrintController.IsPreview Then Exit Sub
-                                         e.Graphics.PageUnit = GraphicsUnit.Point
-                                         e.Graphics.ScaleTransform(0.72F, 0.72F)
-                                     End Sub
-        End If
+        PrinterUnits(pd)
         For Each ctl As Control In pl.Controls
             Dim Value As String = Nothing
             If ctl.Name = "User" Then Value = DisplayName
@@ -70,4 +61,20 @@ Module mdlPrint
         Next
         Return pd
     End Function
+
+    ''' <summary>
+    ''' Called before a document adds its own PrintPage handler, which then draws in these units.
+    ''' </summary>
+    Public Sub PrinterUnits(pd As PrintDocument)
+        ' On a printer page Mono's libgdiplus places text in points but lines and images in the page
+        ' unit (hundredths of an inch); drawing in points scaled to hundredths puts both where they
+        ' belong. Its preview pages are right as they are.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            AddHandler pd.PrintPage, Sub(sender, e)
+                                         If pd.PrintController.IsPreview Then Exit Sub
+                                         e.Graphics.PageUnit = GraphicsUnit.Point
+                                         e.Graphics.ScaleTransform(0.72F, 0.72F)
+                                     End Sub
+        End If
+    End Sub
 End Module
