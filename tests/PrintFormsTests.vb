@@ -46,8 +46,9 @@ Public Class PrintFormsTests
         pd.Print()
     End Sub
 
-    ' The text of the pages the printer received from byte Start on, once Expected shows in it.
-    Private Shared Function Printed(Start As Long, Expected As String) As String
+    ' The text of the pages the printer received from byte Start on (as ghostscript's txtwrite
+    ' gives it in Format, e.g. -dTextFormat=1 with each text's place), once Expected shows in it.
+    Private Shared Function Printed(Start As Long, Expected As String, Optional Format As String = "") As String
         Dim Pages As String = ""
         Dim Latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
         For i As Integer = 1 To 100
@@ -56,7 +57,7 @@ Public Class PrintFormsTests
             For Each Job As String In Latin1.GetString(All, Start, All.Length - Start).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries)
                 Dim Ps As String = IO.Path.GetTempFileName()
                 IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
-                Dim gs As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite -o - " & Ps) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim gs As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite " & Format & " -o - " & Ps) With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Pages &= gs.StandardOutput.ReadToEnd()
                 gs.WaitForExit()
                 IO.File.Delete(Ps)
@@ -286,6 +287,47 @@ Public Class PrintFormsTests
             IMRowsRemove(Item)
             Exec("DELETE FROM [tblBatch] WHERE [BatchCode]=@p0", Token & "B")
             Exec("DELETE FROM [tblItemMaster] WHERE [ItemID]=@p0", Item)
+        End Try
+    End Sub
+
+    ' Utilities > Barcode Print, Label tab, a purchase of RICE 5KG x2 and MILK 1LTR x1 chosen, Label
+    ' Print: on the printed page each of the three labels has its name, batch code and price in its
+    ' own band (the default label, 94 high with 15 between), beside its own barcode.
+    <Fact>
+    Public Sub LabelPrintKeepsEachLabelsTextsBesideItsBarcode()
+        Dim Vch As Integer = obj.GetMaxID("[VchId]", "[tblPurchase]")
+        Dim Was As Boolean = GLabelPrinting
+        Try
+            Exec("INSERT INTO [tblPurchase] ([VchId],[VchNo],[AN],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[LedgerID],[Party],[MOP],[TaxType],[BillAmount],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,8,'Purchase','Purchase',@p2,101,'<GENERAL SUPPLIER>','Credit','VAT',50,'False',1)", Vch, Token, Today)
+            For Each Line In {(1, "RICE 5KG", 2, 22), (2, "MILK 1LTR", 1, 6)}
+                Exec("INSERT INTO [tblPurchaseDetails] ([VchId],[SlNo],[ItemID],[ItemCode],[ItemName],[BatchId],[BatchType],[BatchCode],[Qty],[PRate],[CRate],[SRate],[MRP],[ExpDate]) VALUES (@p0,@p1,@p2,@p3,@p4,0,'MNF',@p5,@p6,8,8,@p7,@p7,'')",
+                     Vch, Line.Item1, Line.Item1 + 1, (1001 + Line.Item1).ToString, Line.Item2, Token & Line.Item1, Line.Item3, Line.Item4)
+            Next
+            GLabelPrinting = True
+            Dim f As New frmBarcodePrint
+            Open(f, Function() Not f.bw.IsBusy)
+            f.cboPrinter.Text = "POS"
+            f.cboVchType.SelectedIndex = f.cboVchType.FindStringExact("Purchase")
+            f.cboInvNo.SelectedIndex = f.cboInvNo.FindStringExact(Token)
+            f.tabMain.SelectedTab = f.tabLabel
+            Dim Start As Long = PrinterEnd()
+            Assert.Equal(0, FirstRun.Messages(AddressOf f.btnLabelPrint.PerformClick))
+            Printed(Start, "RICE 5KG")
+            ' Each text on the page with its baseline's height from the top, in points.
+            Dim Texts As New List(Of (Y As Double, Text As String))
+            For Each Span As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(Printed(Start, "", "-dTextFormat=1"), "<span bbox=""\S+ (\S+)[\s\S]*?</span>")
+                Texts.Add((Val(Span.Groups(1).Value), String.Concat(From c In System.Text.RegularExpressions.Regex.Matches(Span.Value, " c=""(.)""") Select c.Groups(1).Value)))
+            Next
+            For Each Label In {(0, "RICE 5KG", 1, 22), (1, "RICE 5KG", 1, 22), (2, "MILK 1LTR", 2, 6)}
+                For Each Text As String In {Label.Item2, Token & Label.Item3, Label.Item4.ToString(FixPFormat)}
+                    Assert.True(Texts.Any(Function(t) t.Text.Contains(Text) AndAlso t.Y >= Label.Item1 * 109 * 0.72 AndAlso t.Y <= (Label.Item1 * 109 + 94) * 0.72),
+                                Text & " is not on label " & (Label.Item1 + 1) & ": " & String.Join(", ", Texts.Select(Function(t) t.Text & " at " & t.Y)))
+                Next
+            Next
+        Finally
+            GLabelPrinting = Was
+            Exec("DELETE FROM [tblPurchaseDetails] WHERE [VchId]=@p0", Vch)
+            Exec("DELETE FROM [tblPurchase] WHERE [VchId]=@p0", Vch)
         End Try
     End Sub
 
