@@ -8,11 +8,15 @@ Public Class frmControlPanel
 
             Dim obj As New clsdbConnect("")
 
+            ' Run on cn directly: clsdbConnect's methods drop the server's error, which the Catch shows.
             If chkSelect.Checked Then
-                Dim dt As DataTable = obj.GetDataTable(txtQuery.Text, False)
+                Dim dt As New DataTable
+                Using da As New SqlDataAdapter(clsdbConnect.Command(cn, txtQuery.Text))
+                    da.Fill(dt)
+                End Using
                 dgv.DataSource = dt
             Else
-                Dim affectedRows As Integer = obj.ExecuteQuery(txtQuery.Text)
+                Dim affectedRows As Integer = clsdbConnect.Command(cn, txtQuery.Text).ExecuteNonQuery()
                 MsgBox("Executed;affected Rows=" & affectedRows.ToString)
             End If
         Catch ex As Exception
