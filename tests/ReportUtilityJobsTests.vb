@@ -63,23 +63,6 @@ Public Class ReportUtilityJobsTests
         Return Added(Of frmReports)(Was)
     End Function
 
-    ''' <summary>Runs Work and answers the texts of the message boxes it shows, closing each as FirstRun.Messages does.</summary>
-    Private Shared Function Said(Work As System.Action) As List(Of String)
-        Dim Texts As New List(Of String)
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
-                                       ' Mono's message box draws its text itself, from this field.
-                                       Texts.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                       f.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            Work()
-        End Using
-        Return Texts
-    End Function
-
     ''' <summary>The window of type T that the main window holds now and did not hold in Was (closed again after the test).</summary>
     Private Function Added(Of T As Form)(Was As Form()) As T
         Dim w As T = Main.MdiChildren.OfType(Of T).Except(Was.OfType(Of T)).Single
@@ -450,7 +433,8 @@ Public Class ReportUtilityJobsTests
         f.txtQuery.Text = "SELEC * FRM tblBatch"
         For Each Selected In {False, True}
             f.chkSelect.Checked = Selected
-            Assert.Contains("Incorrect syntax near", Assert.Single(Said(Sub() f.btnExecute.PerformClick())))
+            Assert.Equal(1, FirstRun.Messages(Sub() f.btnExecute.PerformClick()))
+            Assert.Contains("Incorrect syntax near", FirstRun.Said.Single)
         Next
     End Sub
 

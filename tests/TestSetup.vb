@@ -33,14 +33,20 @@ Public Class FirstRun
         Return Answered(Work)
     End Function
 
+    ''' <summary>The texts of the message boxes the last Answered closed.</summary>
+    Public Shared ReadOnly Said As New List(Of String)
+
     ''' <summary>Runs Work, closing every message box (counted) and the first-bill number prompt;
     ''' Dialog answers any other window Work opens as a dialog.</summary>
     Public Shared Function Answered(Work As System.Action, Optional Dialog As Action(Of Form) = Nothing) As Integer
         Dim n As Integer
+        Said.Clear()
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
                                        If f.GetType.Name = "MessageBoxForm" Then
+                                           ' Mono's message box draws its text itself, from this field.
+                                           Said.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                            n += 1 : f.Close()
                                        ElseIf f.GetType Is GetType(Form) Then
                                            f.Close() ' Mono's InputBox
