@@ -49,7 +49,7 @@ Module mdlPrint
                 For Each Member As String In Fields(ctl.Name)
                     Try
                         Dim v As Object = CallByName(frm, Member, CallType.Get)
-                        Value = If(TypeOf v Is Control, v.Text, v)
+                        Value = If(TypeOf v Is DateTimePicker, Format(v.Value, If(v.CustomFormat, "d")), If(TypeOf v Is Control, v.Text, v))
                         Exit For
                     Catch ex As MissingMemberException
                     End Try
