@@ -70,6 +70,7 @@ Public Class CounterJobsTests
         Using p As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite -o - " & Job) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim Out As String = p.StandardOutput.ReadToEnd()
             p.WaitForExit()
+            IO.File.Delete(Job)
             Return Out
         End Using
     End Function
