@@ -44,29 +44,14 @@ Public Class AccountVoucherJobsTests
     Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
         Opened.Add(f)
         f.Show()
-        Dim Until As Date = Now.AddSeconds(30)
-        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
+        Loaded(Lists)
         Return f
     End Function
-
-    Private Shared Sub Key(g As FlexCell.Grid, Method As String, e As EventArgs)
-        GetType(Control).GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {e})
-    End Sub
-
-    ''' <summary>Types Text into a grid cell: the cell becomes active, takes the text, a key comes up.</summary>
-    Private Shared Sub Typed(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
-        g.Cell(Row, Col).SetFocus()
-        g.Cell(Row, Col).Text = Text
-        Key(g, "OnKeyUp", New KeyEventArgs(Keys.D0))
-    End Sub
 
     ''' <summary>Picks Text in a combo column: typed into the cell's list, then the next cell is entered.</summary>
     Private Shared Sub Picked(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
         g.Cell(Row, Col).SetFocus()
-        Key(g, "OnKeyPress", New KeyPressEventArgs(Text(0)))
+        Raise(g, "OnKeyPress", New KeyPressEventArgs(Text(0)))
         g.ComboBox(Col).Text = Text
         g.Cell(Row, Col + 1).SetFocus()
     End Sub

@@ -125,11 +125,7 @@ Public Class BillingPopupsTests
     ''' <summary>A bill window opened as the Transactions menu opens it, its lists loaded.</summary>
     Private Shared Function Opened(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
         f.Show()
-        Dim Until As Date = Now.AddSeconds(30)
-        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
+        Loaded(Lists)
         Return f
     End Function
 

@@ -38,21 +38,9 @@ Public Class CounterJobsTests
     Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
         Opened.Add(f)
         f.Show()
-        Await(Function() Lists.All(Function(c) c.Items.Count > 0))
+        Loaded(Lists)
         Return f
     End Function
-
-    Private Shared Sub Await(Done As Func(Of Boolean))
-        Dim Until As Date = Now.AddSeconds(30)
-        While Not Done() AndAlso Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
-    Private Shared Sub Raise(c As Control, Method As String, e As EventArgs)
-        GetType(Control).GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
-    End Sub
 
     ''' <summary>A batch Code of SUGAR 1KG (item 1) selling at 10.</summary>
     Private Sub SugarBatch()

@@ -164,15 +164,6 @@ Public Class MasterJobsTests
         GetType(Control).GetMethod("On" & Kind, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {New KeyEventArgs(k)})
     End Sub
 
-    ''' <summary>Lets the form's background work run until Done holds.</summary>
-    Private Shared Sub Await(Done As Func(Of Boolean))
-        Dim Until As Date = Now.AddSeconds(30)
-        While Not Done() AndAlso Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
     ' Windows > Item Search, F3: a new item with a new category and 12 in opening stock (no
     ' barcodes); once saved its code is in the search box, and the list shows it with its stock.
     <Fact>

@@ -205,10 +205,7 @@ Public Class PrintFormsTests
         Opened.Add(f)
         f.MdiParent = Main
         Assert.Equal(0, FirstRun.Messages(Sub() f.Show()))
-        Dim Until As Date = Now.AddSeconds(30)
-        Do While Not Ready() AndAlso Now < Until
-            Application.DoEvents()
-        Loop
+        Await(Ready)
         Return f
     End Function
 
@@ -426,10 +423,7 @@ Public Class PrintFormsTests
             f.LoadWindow("POS", "POS", False, 0)
             Opened.Add(f)
             f.Show()
-            Dim Until As Date = Now.AddSeconds(30)
-            Do While f.cboCounter.Items.Count = 0 AndAlso Now < Until
-                Application.DoEvents()
-            Loop
+            Loaded(f.cboCounter)
             f.txtBatchCode.Text = Code
             GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtBatchCode, {New KeyEventArgs(Keys.Enter)})
             Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmBatchPOS.INa).Text)

@@ -39,14 +39,6 @@ Public Class SessionJobsTests
         clsdbConnect.Command(cn, Sql, Values).ExecuteNonQuery()
     End Sub
 
-    Private Sub WaitFor(Done As Func(Of Boolean))
-        Dim Until As Date = Now.AddSeconds(30)
-        While Not Done() AndAlso Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
     ''' <summary>Runs Click, failing on any message box it shows, and answers the window of type T it opened in the main window.</summary>
     Private Function Shown(Of T As Form)(Click As System.Action) As T
         Dim Was As Form() = Main.MdiChildren
@@ -95,7 +87,7 @@ Public Class SessionJobsTests
         Dim Loaded As Reflection.FieldInfo = GetType(frmMain).GetField("IL", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Loaded.SetValue(Main, False)
         Try
-            WaitFor(Function() CBool(Loaded.GetValue(Main)))
+            Await(Function() CBool(Loaded.GetValue(Main)))
             Assert.Equal(Token, dictIM(Item.ToString))
             Assert.True(acsItem.Contains(Token))
             Assert.Contains(New KeyValuePair(Of String, String)(Customer.ToString, Token), lstCUST)
@@ -117,7 +109,7 @@ Public Class SessionJobsTests
         Dim Live As New clsLive
         Try
             GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.tmTSL, {EventArgs.Empty})
-            WaitFor(Function() Not Main.bwTSL.IsBusy)
+            Await(Function() Not Main.bwTSL.IsBusy)
             Assert.Equal("45", Live.GetDataTable("SELECT [BillAmt] FROM [tblSales] WHERE [UserID]=1 AND [InvId]=" & Id).Rows(0)(0).ToString)
             Assert.Equal("True", obj.GetDataTable("SELECT [Sync] FROM [tblSales] WHERE [InvId]=" & Id, False).Rows(0)(0).ToString)
         Finally

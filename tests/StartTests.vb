@@ -105,27 +105,6 @@ Public Class StartTests
         Return Added(Was).OfType(Of T).Single
     End Function
 
-    ''' <summary>Waits until a window's background load has filled Lists.</summary>
-    Private Shared Sub Loaded(ParamArray Lists() As ComboBox)
-        Dim Until As Date = Now.AddSeconds(30)
-        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
-    ''' <summary>Raises the grid's key or mouse event (Method: OnKeyUp, OnMouseDoubleClick, ...) as a key or the mouse does.</summary>
-    Private Shared Sub Raise(g As FlexCell.Grid, Method As String, e As EventArgs)
-        GetType(Control).GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {e})
-    End Sub
-
-    ''' <summary>Types Text into a grid cell: the cell becomes active, takes the text, a key comes up.</summary>
-    Private Shared Sub Typed(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
-        g.Cell(Row, Col).SetFocus()
-        g.Cell(Row, Col).Text = Text
-        Raise(g, "OnKeyUp", New KeyEventArgs(Keys.D0))
-    End Sub
-
     ''' <summary>In the Search Window w, picks the node Node and the row of voucher Id (column 1), then
     ''' opens it by Open; answers the voucher's window.</summary>
     Private Function Opened(Of T As Form)(w As frmSearchWindow, Node As String, Id As Integer, Open As System.Action) As T

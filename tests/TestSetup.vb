@@ -61,3 +61,32 @@ Public Class FirstRun
         Return n
     End Function
 End Class
+
+''' <summary>What a user's hands and eyes do in the program's windows, for every test.</summary>
+Public Module UserActs
+    ''' <summary>Lets the windows' background work run until Done holds (30 s at most).</summary>
+    Public Sub Await(Done As Func(Of Boolean))
+        Dim Until As Date = Now.AddSeconds(30)
+        While Not Done() AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Waits until a window's background load has filled Lists.</summary>
+    Public Sub Loaded(ParamArray Lists() As ComboBox)
+        Await(Function() Lists.All(Function(c) c.Items.Count > 0))
+    End Sub
+
+    ''' <summary>Raises c's event as a key or the mouse does (Method: OnKeyUp, OnMouseDoubleClick, ...).</summary>
+    Public Sub Raise(c As Control, Method As String, e As EventArgs)
+        GetType(Control).GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Types Text into a grid cell: the cell becomes active, takes the text, a key comes up.</summary>
+    Public Sub Typed(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
+        g.Cell(Row, Col).SetFocus()
+        g.Cell(Row, Col).Text = Text
+        Raise(g, "OnKeyUp", New KeyEventArgs(Keys.D0))
+    End Sub
+End Module

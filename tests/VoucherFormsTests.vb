@@ -38,20 +38,9 @@ Public Class VoucherFormsTests
     Private Function Open(Of T As Form)(f As T, ParamArray Lists() As ComboBox) As T
         Opened.Add(f)
         f.Show()
-        Dim Until As Date = Now.AddSeconds(30)
-        While Lists.Any(Function(c) c.Items.Count = 0) AndAlso Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
+        Loaded(Lists)
         Return f
     End Function
-
-    ''' <summary>Types Text into a grid cell: the cell becomes active, takes the text, a key comes up.</summary>
-    Private Shared Sub Typed(g As FlexCell.Grid, Row As Integer, Col As Integer, Text As String)
-        g.Cell(Row, Col).SetFocus()
-        g.Cell(Row, Col).Text = Text
-        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New KeyEventArgs(Keys.D0)})
-    End Sub
 
     ''' <summary>A batch of its own (the token) for RICE 5KG, as the item master makes one.</summary>
     Private Sub RiceBatch()
