@@ -51,18 +51,6 @@ Public Class CounterJobsTests
         Return obj.GetDataTable("SELECT * FROM [tblSales] WHERE " & Where, False).Rows.Cast(Of DataRow).Single
     End Function
 
-    ''' <summary>The text of what the printer received from byte Start on.</summary>
-    Private Shared Function Printout(Start As Long) As String
-        Dim Job As String = IO.Path.GetTempFileName()
-        IO.File.WriteAllBytes(Job, IO.File.ReadAllBytes("/tmp/printer/POS.out").Skip(CInt(Start)).ToArray)
-        Using p As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite -o - " & Job) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim Out As String = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            IO.File.Delete(Job)
-            Return Out
-        End Using
-    End Function
-
     ' Barcode POS (BATCHCODE on): the batch scanned once, and a weighed label of 1.250 of it; with
     ' the bill held, New opens a second window and the held bill stays; saved in cash, the bill
     ' holds 2.25, the stock goes out and the bill is printed (Thermal Print, auto print) with its date.
@@ -90,10 +78,9 @@ Public Class CounterJobsTests
         f.chkAutoPrint.Checked = True : f.cboPrintScheme.Text = "Thermal Print"
         f.cboPrinter.Items.Add("POS") : f.cboPrinter.Text = "POS"
         Dim Shown As String = Format(f.dtpDate.Value, "dd-MMM-yyyy") ' as the bill's date picker shows it
-        Dim Printed As Long = New IO.FileInfo("/tmp/printer/POS.out").Length
+        Dim Start As Long = New IO.FileInfo(PrinterFile).Length
         Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
-        Await(Function() Printout(Printed).Contains("Date"))
-        Assert.Matches("Date *: *" & Shown, Printout(Printed))
+        Assert.Matches("Date *: *" & Shown, Printed(Start, "Date"))
         Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")
         Assert.Equal({"POS", "2.25", "22.5"}, {Bill("VchType").ToString, Bill("Qty").ToString, Bill("GrossAmt").ToString})
         Assert.Equal(-2.25, obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [RefId]=" & Bill("InvId").ToString & " AND [BatchCode]='" & Code & "'"))

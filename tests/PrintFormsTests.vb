@@ -6,7 +6,6 @@
 <Collection("Database")>
 Public Class PrintFormsTests
     Implements IDisposable
-    Const PrinterFile As String = "/tmp/printer/POS.out"
     ' In capitals: the printed pages join "ff" and "fi" into one letter.
     ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
     ReadOnly obj As clsdbConnect
@@ -45,28 +44,6 @@ Public Class PrintFormsTests
         pd.PrintController = New Printing.StandardPrintController
         pd.Print()
     End Sub
-
-    ' The text of the pages the printer received from byte Start on (as ghostscript's txtwrite
-    ' gives it in Format, e.g. -dTextFormat=1 with each text's place), once Expected shows in it.
-    Private Shared Function Printed(Start As Long, Expected As String, Optional Format As String = "") As String
-        Dim Pages As String = ""
-        Dim Latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
-        For i As Integer = 1 To 100
-            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
-            Pages = ""
-            For Each Job As String In Latin1.GetString(All, Start, All.Length - Start).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries)
-                Dim Ps As String = IO.Path.GetTempFileName()
-                IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
-                Dim gs As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite " & Format & " -o - " & Ps) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                Pages &= gs.StandardOutput.ReadToEnd()
-                gs.WaitForExit()
-                IO.File.Delete(Ps)
-            Next
-            If Pages.Contains(Expected) Then Exit For
-            Threading.Thread.Sleep(300)
-        Next
-        Return Pages
-    End Function
 
     Private Shared Function PrinterEnd() As Long
         Return New IO.FileInfo(PrinterFile).Length

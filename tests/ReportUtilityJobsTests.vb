@@ -8,7 +8,6 @@ Imports System.IO
 Public Class ReportUtilityJobsTests
     Implements IDisposable
 
-    Const PrinterFile As String = "/tmp/printer/POS.out"
     Private ReadOnly Token As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
     Private ReadOnly Day As Date = #6/15/2029#
     Private ReadOnly obj As New clsdbConnect("")

@@ -64,6 +64,9 @@ End Class
 
 ''' <summary>What a user's hands and eyes do in the program's windows, for every test.</summary>
 Public Module UserActs
+    ''' <summary>Where the printer stand-in (stubs/printer.sh) appends each job it receives.</summary>
+    Public Const PrinterFile As String = "/tmp/printer/POS.out"
+
     ''' <summary>Lets the windows' background work run until Done holds (30 s at most).</summary>
     Public Sub Await(Done As Func(Of Boolean))
         Dim Until As Date = Now.AddSeconds(30)
@@ -89,4 +92,26 @@ Public Module UserActs
         g.Cell(Row, Col).Text = Text
         Raise(g, "OnKeyUp", New KeyEventArgs(Keys.D0))
     End Sub
+
+    ''' <summary>The text of the pages the printer received from byte Start on (as ghostscript's txtwrite
+    ''' gives it in Format, e.g. -dTextFormat=1 with each text's place), once Expected shows in it.</summary>
+    Public Function Printed(Start As Long, Expected As String, Optional Format As String = "") As String
+        Dim Pages As String = ""
+        Dim Latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
+        For i As Integer = 1 To 100
+            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
+            Pages = ""
+            For Each Job As String In Latin1.GetString(All, Start, All.Length - Start).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries)
+                Dim Ps As String = IO.Path.GetTempFileName()
+                IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
+                Dim gs As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite " & Format & " -o - " & Ps) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Pages &= gs.StandardOutput.ReadToEnd()
+                gs.WaitForExit()
+                IO.File.Delete(Ps)
+            Next
+            If Pages.Contains(Expected) Then Exit For
+            Threading.Thread.Sleep(300)
+        Next
+        Return Pages
+    End Function
 End Module
