@@ -226,6 +226,13 @@ Public Class frmSearchWindow
                 Case Else
                     Exit Sub
             End Select
+            ' A number in Vch No keeps only the vouchers of that number (grid column 2, the
+            ' second column of every SELECT).
+            For i As Integer = grd.Rows - 1 To 1 Step -1
+                If Me.txtVchNo.Text <> "" And grd.Cell(i, 2).Text <> Me.txtVchNo.Text Then
+                    grd.Row(i).Delete()
+                End If
+            Next
             ' Column 1 holds the id (InvId or VchID). It is hidden but still read through
             ' Cell(row, 1) by open, delete and cancel, so it must stay first in every SELECT.
             grd.Column(1).Visible = False

@@ -116,7 +116,8 @@ Public Class StartTests
     ' Windows > Search Window opens the voucher of the row picked in its own window, with its
     ' number, party and lines: a sales bill (double-click), a purchase (Enter) and a receipt (Open),
     ' each saved first through the window the Transactions menu opens. Save on the opened bill edits
-    ' it and makes no new bill; the header row opens nothing.
+    ' it and makes no new bill; the header row opens nothing. A number in "Vch No" lists only the
+    ' vouchers of that number (none for a number no voucher has); an empty box lists them all.
     <Fact>
     Public Sub SearchWindowOpensThePickedVoucher()
         Dim m As frmMain = Forms.frmMain
@@ -160,20 +161,25 @@ Public Class StartTests
             a.grd.ComboBox(frmAccounts.Lr).Text = Token
             Typed(a.grd, 1, frmAccounts.Amt, "40")
             Assert.Equal(0, FirstRun.Messages(Sub() a.SaveToolStripButton.PerformClick()))
-            Dim Bill As Integer = obj.GetID("SELECT [InvId] FROM [tblSales] WHERE [Narration]='" & Token & "'")
+            Dim Bill As Integer = obj.GetID("SELECT [InvId] FROM [tblSales] WHERE [Narration]='" & Token & "'"), No As String = obj.GetValue("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Bill).ToString
+            clsdbConnect.Command(cn, "INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[Party],[BillAmt],[Cancelled],[Narration]) VALUES (@p0,@p1,@p0,@p2,3,'Sales','Sales','Cash','CASH',7,'False',@p1)",
+                                 clsdbConnect.GetMaxID("[InvId]", "[tblSales]"), Token, LoginDate.Date).ExecuteNonQuery() ' a second bill, numbered Token
             Dim Bills As Func(Of Integer) = Function() obj.GetCount("SELECT COUNT(*) FROM [tblSales] WHERE [VchType]='Sales'")
             Dim Count As Integer = Bills()
 
             Dim w As frmSearchWindow = Opens(Of frmSearchWindow)(AddressOf m.ToolStripMenuItem2.PerformClick)
             Dim DoubleClick As System.Action = Sub() Raise(w.grd, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+            w.txtVchNo.Text = No
             s = Opened(Of frmSales)(w, "Sales", Bill, DoubleClick)
+            Assert.Equal(2, w.grd.Rows) ' the bill of that number alone
             Loaded(s.cboSalesMan, s.cboCostCenter, s.cboCounter, s.cboParty)
-            Assert.Equal({obj.GetValue("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Bill).ToString, Token, "SUGAR 1KG", "2", "3"},
+            Assert.Equal({No, Token, "SUGAR 1KG", "2", "3"},
                          {s.txtInvNo.Text, s.cboParty.Text, s.grd.Cell(1, frmSales.INa).Text, Val(s.grd.Cell(1, frmSales.Qty).Text).ToString, s.grd.Rows.ToString})
             Typed(s.grd, 1, frmSales.Qty, "5")
             Assert.Equal(0, FirstRun.Messages(Sub() s.SaveToolStripButton.PerformClick()))
             Assert.Equal(Count, Bills())
             Assert.Equal(5.0, obj.GetAmount("SELECT SUM([Qty]) FROM [tblSalesDetails] WHERE [InvId]=" & Bill))
+            w.txtVchNo.Text = ""
             p = Opened(Of frmPurchase)(w, "Purchase", obj.GetID("SELECT [VchId] FROM [tblPurchase] WHERE [VchNo]='" & Token & "'"), Sub() Raise(w.grd, "OnKeyDown", New KeyEventArgs(Keys.Enter)))
             Loaded(p.cboParty, p.cboSalesMan, p.cboCostCenter)
             Assert.Equal({Token, Token & "S", "RICE 5KG", "3", "3"}, {p.txtInvNo.Text, p.cboParty.Text, p.grd.Cell(1, frmPurchase.INa).Text, Val(p.grd.Cell(1, frmPurchase.Qty).Text).ToString, p.grd.Rows.ToString})
@@ -184,6 +190,9 @@ Public Class StartTests
             Dim Was As Form() = m.MdiChildren
             Assert.Equal(0, FirstRun.Messages(DoubleClick))
             Assert.Empty(Added(Was))
+            w.txtVchNo.Text = Token & "X" ' a number no voucher has lists nothing
+            Assert.Equal(0, FirstRun.Messages(AddressOf w.btnShow.PerformClick))
+            Assert.Equal(1, w.grd.Rows)
         Finally
             FirstRun.Messages(Sub() Added(Before).ToList.ForEach(Sub(f) f.Close()))
             BarCode = WasBarCode
