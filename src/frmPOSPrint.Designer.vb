@@ -1907,7 +1907,7 @@ Partial Class frmPOSPrint
         'frmPOSPrint
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1043, 615)
         Me.Controls.Add(Me.ToolStrip)
         Me.Controls.Add(Me.tv)

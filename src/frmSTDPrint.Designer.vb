@@ -2606,7 +2606,7 @@ Partial Class frmSTDPrint
         'frmSTDPrint
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1252, 624)
         Me.Controls.Add(Me.tv)
         Me.Controls.Add(Me.gbSettings)

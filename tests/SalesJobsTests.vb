@@ -317,6 +317,8 @@ Public Class SalesJobsTests
             Run("gs", "-q -sDEVICE=png16m -r30 -o " & Png & " " & Ps)
             Using Page As New Bitmap(Png)
                 Assert.Contains(True, From x In Enumerable.Range(0, Page.Width) From y In Enumerable.Range(0, Page.Height) Let c = Page.GetPixel(x, y) Select c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
+                ' Nothing runs off the page's right edge (the right-hand boxes, Tax Reg No, Authorised Signatory).
+                Assert.DoesNotContain(True, From x In Enumerable.Range(Page.Width - 3, 3) From y In Enumerable.Range(0, Page.Height) Select Page.GetPixel(x, y).GetBrightness < 0.5)
             End Using
         Finally
             SetSettings("Sales_CURRENT PRINTSCHEME", Was)
