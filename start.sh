@@ -10,7 +10,7 @@ cd $out
 [ -f Resources/ServerName.ini ] || printf '127.0.0.1,14330\nSERVER\n' > Resources/ServerName.ini
 (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null || { dotnet ../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 14330 >> sqlserver.log 2>&1 & }
 until (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null; do sleep 0.2; done
-export MONO_IOMAP=all
+export MONO_IOMAP=all FONTCONFIG_FILE=$(pwd)/../../../../stubs/fonts.conf
 # frmSecondDisplay lists the user's Pictures folder, which a Windows profile always has.
 mkdir -p "${XDG_PICTURES_DIR:-$HOME/Pictures}"
 if [ -n "${DISPLAY:-}" ]; then exec mono Trader.exe; fi

@@ -133,15 +133,16 @@ Public Class PrintFormsTests
     End Sub
 
     ' Each sales layout designer, opened from a sales bill: its preview shows the bill, its date
-    ' where the layout was designed (DateX hundredths of an inch from the left), and after the
-    ' invoice-number caption is changed and the layout saved, the next print of the bill (a new
-    ' window, as the sales window prints) carries the new caption, the date in the same place.
+    ' where the layout was designed (DateX hundredths of an inch from the left) and wholly on the
+    ' page (PageWidth hundredths wide), and after the invoice-number caption is changed and the
+    ' layout saved, the next print of the bill (a new window, as the sales window prints) carries
+    ' the new caption, the date in the same place.
     <Theory>
-    <InlineData(GetType(frmSTDPrint), "STANDARD", 426)>
-    <InlineData(GetType(frmNewSTDPrint), "STDPrint", 426)>
-    <InlineData(GetType(frmPOSPrint), "POSPrint", 178)>
-    <InlineData(GetType(frmRollPrint), "ThermalWSPrint", 178)>
-    Public Sub DesignerPreviewsAndItsSavedLayoutIsPrinted(Designer As Type, Scheme As String, DateX As Integer)
+    <InlineData(GetType(frmSTDPrint), "STANDARD", 426, 827)>
+    <InlineData(GetType(frmNewSTDPrint), "STDPrint", 426, 827)>
+    <InlineData(GetType(frmPOSPrint), "POSPrint", 178, 300)>
+    <InlineData(GetType(frmRollPrint), "ThermalWSPrint", 178, 300)>
+    Public Sub DesignerPreviewsAndItsSavedLayoutIsPrinted(Designer As Type, Scheme As String, DateX As Integer, PageWidth As Integer)
         Dim Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}
         Bill.txtInvNo.Text = "INV" & Token
         Bill.cboPrinter.Items.Add("POS")
@@ -159,7 +160,9 @@ Public Class PrintFormsTests
             d.PrintPreview()
             Seen = Nothing
             Assert.Contains("Widget " & Token, Printed(Start, "INV" & Token))
-            Assert.Equal(DateX * 0.72, DateAt(Start), 0)
+            Dim At As Double() = DateAt(Start)
+            Assert.Equal(DateX * 0.72, At(0), 0)
+            Assert.InRange(At(1), 0, PageWidth * 0.72)
             CType(d, Form).Controls.Find("InvoiceNo", True)(0).Text = "Bill" & Token & " :"
             Dim Save As ToolStripItem = CType(CType(d, Form).Controls.Find("ToolStrip", True)(0), ToolStrip).Items("SaveToolStripButton")
             Save.PerformClick()
@@ -169,18 +172,22 @@ Public Class PrintFormsTests
             Start = PrinterEnd()
             d.Print()
             Assert.Contains("Bill" & Token, Printed(Start, "INV" & Token))
-            Assert.Equal(DateX * 0.72, DateAt(Start), 0)
+            At = DateAt(Start)
+            Assert.Equal(DateX * 0.72, At(0), 0)
+            Assert.InRange(At(1), 0, PageWidth * 0.72)
         Finally
             IO.File.Delete(Application.StartupPath & "\Resources\" & GCompanyCode & "\" & Token & "_" & Scheme & ".xml")
             obj.ExecuteQuery("DELETE FROM [tblPrintScheme] WHERE [VchType]='" & Token & "'")
         End Try
     End Sub
 
-    ' Where the date's caption ("Date :") starts on the pages printed from Start on, in points from the
-    ' left (ghostscript's characters in the order drawn, as a long caption may overlap the date).
-    Private Shared Function DateAt(Start As Long) As Double
-        Dim Chars As List(Of System.Text.RegularExpressions.Match) = System.Text.RegularExpressions.Regex.Matches(Printed(Start, "", "-dTextFormat=0"), "<char bbox=""(\S+) [^>]*c=""(.)""").Cast(Of System.Text.RegularExpressions.Match).ToList
-        Return Val(Chars(String.Concat(Chars.Select(Function(c) c.Groups(2).Value)).IndexOf("Date ")).Groups(1).Value)
+    ' Where the date's caption ("Date :") starts and the date after it ("Date : dd-MMM-yyyy") ends on the
+    ' pages printed from Start on, in points from the left (ghostscript's characters in the order drawn,
+    ' as a long caption may overlap the date).
+    Private Shared Function DateAt(Start As Long) As Double()
+        Dim Chars As List(Of System.Text.RegularExpressions.Match) = System.Text.RegularExpressions.Regex.Matches(Printed(Start, "", "-dTextFormat=0"), "<char bbox=""(\S+) \S+ (\S+) [^>]*c=""(.)""").Cast(Of System.Text.RegularExpressions.Match).ToList
+        Dim i As Integer = String.Concat(Chars.Select(Function(c) c.Groups(3).Value)).IndexOf("Date ")
+        Return {Val(Chars(i).Groups(1).Value), Val(Chars(i + 17).Groups(2).Value)}
     End Function
 
     Private Sub Exec(Sql As String, ParamArray Values() As Object)
