@@ -26,6 +26,7 @@ Partial Public Class frmEditWindow
                     ' ShowDialog blocks until the screen closes, so FillGrid below runs after the
                     ' edit is saved or cancelled and the list shows the change.
                     frmCategory.ShowDialog()
+                    frmCategory.Dispose()
 
                     FillGrid()
                 Case "Manufacturer"
@@ -34,6 +35,7 @@ Partial Public Class frmEditWindow
 
                     frmManufacturer.LoadWindow(True, RefId, False, Nothing)
                     frmManufacturer.ShowDialog()
+                    frmManufacturer.Dispose()
 
                     FillGrid()
                 Case "Item"
@@ -56,6 +58,7 @@ Partial Public Class frmEditWindow
                     ' its LoadWindow signature differs from theirs.
                     frmAccountGroup.LoadWindow(True, RefId, False)
                     frmAccountGroup.ShowDialog()
+                    frmAccountGroup.Dispose()
 
                     FillGrid()
                 Case "Ledger"

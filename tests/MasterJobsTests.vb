@@ -14,7 +14,8 @@ Public Class MasterJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         FirstRun.Messages(Sub() Main.MdiChildren.Where(Function(f) f IsNot Forms.frmLogin).ToList.ForEach(Sub(f) f.Close()))
         For Each t As String In {"[tblCategories] WHERE [Category]", "[tblItemMaster] WHERE [ItemCode]", "[tblEmployeeMaster] WHERE [EmpCode]", "[tblLedger] WHERE [LedgerName]",
-                                 "[tblCostCenter] WHERE [CostCenter]", "[tblCounter] WHERE [Counter]", "[tblSize] WHERE [Size]", "[tblUnit] WHERE [Unit]"}
+                                 "[tblCostCenter] WHERE [CostCenter]", "[tblCounter] WHERE [Counter]", "[tblSize] WHERE [Size]", "[tblUnit] WHERE [Unit]",
+                                 "[tblMnf] WHERE [Mnf]", "[tblAccountGroup] WHERE [AccountGroup]"}
             clsdbConnect.Command(cn, "DELETE FROM " & t & " LIKE @p0", "%" & Token & "%").ExecuteNonQuery()
         Next
     End Sub
@@ -91,6 +92,31 @@ Public Class MasterJobsTests
         Assert.Equal(1, FirstRun.Messages(Sub() w.DeleteToolStripButton.PerformClick()))
         Assert.Null(Pick(w, Cat))
         Assert.Equal(0, Id("SELECT COUNT(*) FROM [tblCategories] WHERE [CategoryID]=" & Cat))
+    End Sub
+
+    ' Masters > Category, Manufacturer and Account Group, and the Analysis window's New, open each
+    ' window again, in the main one, after the Analysis window has shown a record of it as a dialog;
+    ' each saves a new record.
+    <Fact>
+    Public Sub MastersOpenAgainAfterTheAnalysisWindowShowedOne()
+        Dim n As Integer
+        For Each m In {(Main.CategoryToolStripMenuItem, "Category", "tblCategories", "Category"), (Main.ManufacturerToolStripMenuItem, "Manufacturer", "tblMnf", "Mnf"),
+                       (Main.AccountGroupToolStripMenuItem, "AccountGroup", "tblAccountGroup", "AccountGroup")}
+            For Each Opens As System.Action In {AddressOf m.Item1.PerformClick, AddressOf m.Item1.PerformClick, Sub() Analysis(m.Item2).NewToolStripButton.PerformClick()}
+                Quiet(Opens)
+                Dim f As Form = CallByName(Forms, "frm" & m.Item2, CallType.Get)
+                Assert.Same(Main, f.MdiParent)
+                f.Controls.Find("txt" & m.Item4, True)(0).Text = Token & n
+                n += 1
+                Quiet(Sub() CType(f.Controls.Find("btnSave", True)(0), Button).PerformClick())
+                f.Close()
+                Dim w As frmEditWindow = Analysis(m.Item2)
+                Assert.NotNull(Pick(w, Id("SELECT MAX([" & m.Item4 & "ID]) FROM [" & m.Item3 & "] WHERE [" & m.Item4 & "] LIKE @%'")))
+                Quiet(Sub() Modal(Of Form)(AddressOf w.OpenToolStripButton.PerformClick, Sub(d) d.Close()))
+                w.Close()
+            Next
+            Assert.Equal(3, Id("SELECT COUNT(*) FROM [" & m.Item3 & "] WHERE [" & m.Item4 & "] LIKE @%'"))
+        Next
     End Sub
 
     ' Masters > Salesman and Employee add a row each (the employee with its EMP_ ledger); the
