@@ -179,7 +179,7 @@ Public Class BillingPopupsTests
                 s.ItemLoad(1)
                 s.grd.Cell(1, frmSales.Qty).SetFocus()
                 s.grd.Cell(1, frmSales.Qty).Text = "1"
-                GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.grd, {New KeyEventArgs(Keys.D1)})
+                Raise(s.grd, "OnKeyUp", New KeyEventArgs(Keys.D1))
                 s.cboMOP.Text = MOP
                 If MOP = "Credit" Then s.cboParty.SelectedIndex = s.cboParty.FindStringExact(Token)
                 s.txtNarration.Text = Token

@@ -163,7 +163,7 @@ Public Class CompanyJobsTests
         Dim Locked As String = Company(), Deleted As String = Company()
         Assert.True(LogsIn(Locked))
         Dim f As frmCompany = Open(Of frmCompany)()
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.Control Or Keys.U)})
+        Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.U))
         f.tabMain.SelectedTab = f.tabLock
         f.lvLock.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = Locked).Checked = True
         Assert.Equal(1, Answered(Sub() f.btnLock.PerformClick()))

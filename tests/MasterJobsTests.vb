@@ -187,7 +187,7 @@ Public Class MasterJobsTests
 
     ''' <summary>Raises a key on Box as the keyboard would (KeyDown or KeyUp).</summary>
     Private Shared Sub Key(Box As Control, Kind As String, k As Keys)
-        GetType(Control).GetMethod("On" & Kind, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {New KeyEventArgs(k)})
+        Raise(Box, "On" & Kind, New KeyEventArgs(k))
     End Sub
 
     ' Windows > Item Search, F3: a new item with a new category and 12 in opening stock (no
@@ -456,7 +456,7 @@ Public Class MasterJobsTests
             Assert.Equal(2, f.grd.Rows)
             Assert.Equal({Token, "500"}, {f.grd.Cell(1, 2).Text, f.grd.Cell(1, 8).Text})
             f.grd.Cell(1, 2).SetFocus()
-            GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.grd, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+            Raise(f.grd, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
             Dim a As frmAccounts = Main.MdiChildren.OfType(Of frmAccounts).Last
             Assert.Equal(Token, a.txtVchNo.Text)
         Finally

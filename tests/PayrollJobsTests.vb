@@ -81,7 +81,7 @@ Public Class PayrollJobsTests
         Dim f As frmPayroll = Payroll()
         For i As Integer = 2 To f.grd.Rows
             f.grd.Cell(1, frmPayroll.ENa).SetFocus()
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.grd, {New KeyEventArgs(Keys.F8)})
+            Raise(f.grd, "OnKeyDown", New KeyEventArgs(Keys.F8))
         Next
         Dim Before As Integer = obj.GetMaxID("[VchId]", "[tblPayrollVoucher]")
         Assert.Equal(1, FirstRun.Messages(AddressOf f.btnSave.PerformClick))

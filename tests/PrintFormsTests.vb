@@ -419,7 +419,7 @@ Public Class PrintFormsTests
             f.Show()
             Loaded(f.cboCounter)
             f.txtBatchCode.Text = Code
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtBatchCode, {New KeyEventArgs(Keys.Enter)})
+            Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
             Assert.Equal("SUGAR 1KG", f.grd.Cell(1, frmBatchPOS.INa).Text)
             f.grd.Cell(2, frmBatchPOS.INa).SetFocus()
             Using Shot As New Bitmap(f.grd.Width, f.grd.Height)

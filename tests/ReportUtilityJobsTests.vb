@@ -127,7 +127,7 @@ Public Class ReportUtilityJobsTests
         Assert.Equal(150.0, Lines.Sum(Function(r) Val(g.Cell(r, ColOf(g, "Bill Amount")).Text)))
         g.Cell(Lines.Single(Function(r) Val(g.Cell(r, 1).Text) = Id), 3).SetFocus()
         Dim Was As Form() = Main.MdiChildren
-        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+        Raise(g, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
         Assert.Equal(Token, Added(Of frmSales)(Was).txtInvNo.Text)
     End Sub
 
@@ -367,7 +367,7 @@ Public Class ReportUtilityJobsTests
         WithLabelPrinting(True, Sub()
                                     Dim f As frmBarcodePrint = BarcodeWindow(Code)
                                     f.tabMain.SelectedTab = f.tabLabel
-                                    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Controls.Find("ItemName", True)(0), {EventArgs.Empty})
+                                    Raise(f.Controls.Find("ItemName", True)(0), "OnClick", EventArgs.Empty)
                                     f.Controls.Find("txtX", True)(0).Text = "20"
                                     Assert.Equal(0, FirstRun.Messages(Sub() CType(f.Controls.Find("btnUpdate", True)(0), Button).PerformClick()))
                                     ' Under Mono the printed barcode comes out some 7% wider than its box: a wider label keeps it whole.

@@ -320,7 +320,7 @@ Public Class ReportsTests
         f.cboParty.Text = "<ALL>"
         Dim g As FlexCell.Grid = Shown(Of frmReports)(Sub() f.btnShow.PerformClick()).grd
         g.Cell(RowOf(g, 3, Token), 3).SetFocus()
-        Dim Order As frmSales = Shown(Of frmSales)(Sub() GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)}))
+        Dim Order As frmSales = Shown(Of frmSales)(Sub() Raise(g, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)))
         Assert.Equal(Token, Order.txtInvNo.Text)
     End Sub
 End Class

@@ -175,7 +175,7 @@ Public Class SalesJobsTests
         Dim f As frmSales = SavedBill("1")
         Dim Id As Integer = Bills.Single
         f.txt.Text = obj.GetValue("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Id).ToString
-        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txt, {New KeyEventArgs(Keys.Enter)})
+        Raise(f.txt, "OnKeyUp", New KeyEventArgs(Keys.Enter))
         Assert.Equal(Token, f.txtNarration.Text)
         Assert.Equal(2, FirstRun.Answered(Sub() f.CancelToolStripButton.PerformClick()))
         Assert.Equal("True", obj.GetValue("SELECT [Cancelled] FROM [tblSales] WHERE [InvId]=" & Id).ToString)

@@ -128,7 +128,7 @@ Public Class SessionJobsTests
             Using f As New frmLogin
                 GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
                 Assert.False(Listed(f))
-                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.Control Or Keys.U)})
+                Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.U))
                 Assert.True(Listed(f))
             End Using
         Finally
@@ -181,7 +181,7 @@ Public Class SessionJobsTests
         Dim r As Integer = Enumerable.Range(1, g.Rows - 1).Single(Function(i) g.Cell(i, 4).Text = Token)
         Assert.Equal(30.0, Val(g.Cell(r, 5).Text))
         g.Cell(r, 1).SetFocus()
-        Dim Receipt As frmAccounts = Shown(Of frmAccounts)(Sub() GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)}))
+        Dim Receipt As frmAccounts = Shown(Of frmAccounts)(Sub() Raise(g, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)))
         Assert.Equal(Token, Receipt.txtVchNo.Text)
         f.trvMain.SelectedNode = f.trvMain.Nodes.Find("OutstandCustBillWise", True)(0)
         f.cboCustomer.SelectedIndex = f.cboCustomer.FindStringExact(Token)
