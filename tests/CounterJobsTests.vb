@@ -78,7 +78,7 @@ Public Class CounterJobsTests
         f.chkAutoPrint.Checked = True : f.cboPrintScheme.Text = "Thermal Print"
         f.cboPrinter.Items.Add("POS") : f.cboPrinter.Text = "POS"
         Dim Shown As String = Format(f.dtpDate.Value, "dd-MMM-yyyy") ' as the bill's date picker shows it
-        Dim Start As Long = New IO.FileInfo(PrinterFile).Length
+        Dim Start As Long = PrinterEnd()
         Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
         Assert.Matches("Date *: *" & Shown, Printed(Start, "Date"))
         Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")

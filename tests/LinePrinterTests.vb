@@ -18,7 +18,7 @@ Public Class LinePrinterTests
         ' Other jobs may come in between; only the order counts.
         Dim at As Integer = -1
         For i As Integer = 1 To 150
-            Dim got As String = IO.File.ReadAllText("/tmp/printer/POS.out", Text.Encoding.GetEncoding(28591))
+            Dim got As String = IO.File.ReadAllText(PrinterFile, Text.Encoding.GetEncoding(28591))
             at = got.IndexOf(body, StringComparison.Ordinal)
             For Each code As String In {cut, kick}
                 If at >= 0 Then at = got.IndexOf(code, at, StringComparison.Ordinal)
@@ -26,7 +26,7 @@ Public Class LinePrinterTests
             If at >= 0 Then Exit For
             Threading.Thread.Sleep(200)
         Next
-        Assert.True(at >= 0, "bill, cut and drawer codes not found in order in /tmp/printer/POS.out")
+        Assert.True(at >= 0, "bill, cut and drawer codes not found in order in " & PrinterFile)
     End Sub
 
 End Class

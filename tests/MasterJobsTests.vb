@@ -411,11 +411,10 @@ Public Class MasterJobsTests
     Public Sub ListPrintsAndExportsToExcelAndPdf()
         Dim w As frmEditWindow = Analysis("Unit")
         Quiet(Sub() Modal(Of PrintPreviewDialog)(AddressOf w.PrintPreviewToolStripButton.PerformClick, Sub(d) d.Close()))
-        Dim Printed As Func(Of Long) = Function() New IO.FileInfo("/tmp/printer/POS.out").Length
-        Dim Start As Long = Printed()
+        Dim Start As Long = PrinterEnd()
         Quiet(AddressOf w.PrintToolStripButton.PerformClick)
-        Await(Function() Printed() > Start)
-        Assert.True(Printed() > Start)
+        Await(Function() PrinterEnd() > Start)
+        Assert.True(PrinterEnd() > Start)
         For Each Export In {(w.ExcelToolStrip, ".xls", New Byte() {&HD0, &HCF, &H11, &HE0}), (w.PDFToolStrip, ".pdf", Text.Encoding.ASCII.GetBytes("%PDF"))}
             Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath, Token & Export.Item2)
             Try

@@ -45,10 +45,6 @@ Public Class PrintFormsTests
         pd.Print()
     End Sub
 
-    Private Shared Function PrinterEnd() As Long
-        Return New IO.FileInfo(PrinterFile).Length
-    End Function
-
     ' A receipt of 1234.50 into CASH, numbered Token, saved in the database and opened in frmAccounts
     ' as the search window opens a saved voucher.
     Private Function SavedReceipt() As frmAccounts
@@ -201,18 +197,6 @@ Public Class PrintFormsTests
         Assert.Equal(0, FirstRun.Messages(Sub() f.Show()))
         Await(Ready)
         Return f
-    End Function
-
-    ' The bytes the printer received from Start on, as text, once Expected shows in them.
-    Private Shared Function Received(Start As Long, Expected As String) As String
-        Dim Got As String = ""
-        For i As Integer = 1 To 100
-            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
-            Got = System.Text.Encoding.GetEncoding(28591).GetString(All, CInt(Start), All.Length - CInt(Start))
-            If Got.Contains(Expected) Then Exit For
-            Threading.Thread.Sleep(300)
-        Next
-        Return Got
     End Function
 
     Private Shared Function Count(Text As String, Part As String) As Integer

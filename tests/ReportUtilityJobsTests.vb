@@ -131,37 +131,6 @@ Public Class ReportUtilityJobsTests
         Assert.Equal(Token, Added(Of frmSales)(Was).txtInvNo.Text)
     End Sub
 
-    ''' <summary>The PostScript jobs the printer received from byte Start on, each in a file of its own (other runs may print to it too).</summary>
-    Private Shared Function Jobs(Start As Long) As List(Of String)
-        Dim Latin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)
-        Dim All As Byte() = File.ReadAllBytes(PrinterFile)
-        Return Latin1.GetString(All, CInt(Start), All.Length - CInt(Start)).Split({"%!PS"}, StringSplitOptions.None).Skip(1).Select(
-            Function(Job)
-                Dim Ps As String = Path.GetTempFileName()
-                File.WriteAllText(Ps, "%!PS" & Job, Latin1)
-                Return Ps
-            End Function).ToList
-    End Function
-
-    ''' <summary>The text of the PostScript pages the printer received from byte Start on, once Expected shows in it.</summary>
-    Private Shared Function Printed(Start As Long, Expected As String) As String
-        Dim Pages As String = ""
-        For i As Integer = 1 To 200
-            Pages = String.Concat(Jobs(Start).Select(Function(Ps) Run("gs", "-q -sDEVICE=txtwrite -o - " & Ps)))
-            If Pages.Contains(Expected) Then Exit For
-            Threading.Thread.Sleep(300)
-        Next
-        Return Pages
-    End Function
-
-    Private Shared Function Run(Program As String, Args As String) As String
-        Using p As Process = Process.Start(New ProcessStartInfo(Program, Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim Out As String = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return Out
-        End Using
-    End Function
-
     ' Reports > Purchase Reports, supplier wise with the default supplier <ALL>: the day's purchases
     ' of two suppliers and their total.
     <Fact>
@@ -234,7 +203,7 @@ Public Class ReportUtilityJobsTests
         f.cboCustomer.SelectedIndex = f.cboCustomer.FindStringExact(Token)
         Assert.Equal(0, FirstRun.Messages(Sub() f.btnShow.PerformClick()))
         Assert.Equal({Token, "50", "20", "30"}, Enumerable.Range(3, 4).Select(Function(c) f.grd.Cell(1, c).Text))
-        Dim Start As Long = New FileInfo(PrinterFile).Length
+        Dim Start As Long = PrinterEnd()
         Assert.Equal(0, FirstRun.Messages(Sub() f.PrintToolStripButton.PerformClick()))
         Assert.Contains("Credit Point", Printed(Start, "Credit Point"))
     End Sub
@@ -345,15 +314,10 @@ Public Class ReportUtilityJobsTests
                                      f.txtTemplate.Text = "<ItemName>" & vbCrLf & "<BCODE>" & vbCrLf & "<PRICE>"
                                      Assert.Equal(1, FirstRun.Messages(Sub() f.btnSaveTemplate.PerformClick()))
                                      f.tabMain.SelectedTab = f.tabGeneral
-                                     Dim Start As Long = New FileInfo(PrinterFile).Length
+                                     Dim Start As Long = PrinterEnd()
                                      Assert.Equal(0, FirstRun.Messages(Sub() f.btnPrint.PerformClick()))
                                      Dim Expected As String = String.Join(Environment.NewLine, {Token & " ", Token & "S", (12).ToString(FixPFormat) & " "})
-                                     Dim Got As String = ""
-                                     For i As Integer = 1 To 200
-                                         Got = Text.Encoding.ASCII.GetString(File.ReadAllBytes(PrinterFile).Skip(CInt(Start)).ToArray)
-                                         If Got.Contains(Expected) Then Exit For
-                                         Threading.Thread.Sleep(200)
-                                     Next
+                                     Dim Got As String = Received(Start, Expected)
                                      Assert.Contains(Expected, Got)
                                  End Sub)
     End Sub
@@ -375,7 +339,7 @@ Public Class ReportUtilityJobsTests
                                     Assert.Equal(1, FirstRun.Messages(Sub() f.btnSaveLabel.PerformClick()))
                                     f = BarcodeWindow(Code)
                                     Assert.Equal({20, 200}, {f.Controls.Find("ItemName", True)(0).Left, f.Controls.Find("pl", True)(0).Width})
-                                    Dim Start As Long = New FileInfo(PrinterFile).Length
+                                    Dim Start As Long = PrinterEnd()
                                     Assert.Equal(0, FirstRun.Messages(Sub() f.btnPrint.PerformClick()))
                                     Printed(Start, Token)
                                     Dim Reader As New ZXing.BarcodeReader

@@ -297,23 +297,11 @@ Public Class SalesJobsTests
             Assert.Equal(New Point(300, 40), Find("CompanyLogo").Location)
             Assert.True(IO.File.Exists(Logo))
 
-            Dim Start As Long = New IO.FileInfo("/tmp/printer/POS.out").Length
+            Dim Start As Long = PrinterEnd()
             Assert.Equal(0, FirstRun.Answered(Sub() d.PrintToolStripButton.PerformClick()))
-            ' The printer's jobs from Start on, one at a time, until the one holding the bill's narration.
-            Dim Ps As String = IO.Path.GetTempFileName(), Png As String = IO.Path.GetTempFileName()
-            Dim Latin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)
-            Dim Found As Boolean
-            For i As Integer = 1 To 100
-                Dim All As Byte() = IO.File.ReadAllBytes("/tmp/printer/POS.out")
-                For Each Job As String In Latin1.GetString(All, CInt(Start), All.Length - CInt(Start)).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries)
-                    IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
-                    Found = Run("gs", "-q -sDEVICE=txtwrite -o - " & Ps).Contains(Token)
-                    If Found Then Exit For
-                Next
-                If Found Then Exit For
-                Threading.Thread.Sleep(300)
-            Next
-            Assert.True(Found)
+            ' The printer's job from Start on that holds the bill's narration.
+            Printed(Start, Token)
+            Dim Ps As String = Jobs(Start).First(Function(Job) Run("gs", "-q -sDEVICE=txtwrite -o - " & Job).Contains(Token)), Png As String = IO.Path.GetTempFileName()
             Run("gs", "-q -sDEVICE=png16m -r30 -o " & Png & " " & Ps)
             Using Page As New Bitmap(Png)
                 Assert.Contains(True, From x In Enumerable.Range(0, Page.Width) From y In Enumerable.Range(0, Page.Height) Let c = Page.GetPixel(x, y) Select c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
@@ -326,12 +314,4 @@ Public Class SalesJobsTests
             IO.File.Delete(Picture)
         End Try
     End Sub
-
-    Private Shared Function Run(Program As String, Args As String) As String
-        Using p As Process = Process.Start(New ProcessStartInfo(Program, Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim Out As String = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return Out
-        End Using
-    End Function
 End Class

@@ -93,25 +93,57 @@ Public Module UserActs
         Raise(g, "OnKeyUp", New KeyEventArgs(Keys.D0))
     End Sub
 
+    ''' <summary>Where the printer's output ends now: a job printed next starts there.</summary>
+    Public Function PrinterEnd() As Long
+        Return New IO.FileInfo(PrinterFile).Length
+    End Function
+
+    ''' <summary>The bytes the printer received from Start on, as text, once Expected shows in them.</summary>
+    Public Function Received(Start As Long, Expected As String) As String
+        Dim Got As String = ""
+        For i As Integer = 1 To 200
+            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
+            Got = System.Text.Encoding.GetEncoding(28591).GetString(All, CInt(Start), All.Length - CInt(Start))
+            If Got.Contains(Expected) Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Return Got
+    End Function
+
+    ''' <summary>The PostScript jobs the printer received from byte Start on, each in a file of its own (other runs may print to it too).</summary>
+    Public Function Jobs(Start As Long) As List(Of String)
+        Dim Latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
+        Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
+        Return Latin1.GetString(All, CInt(Start), All.Length - CInt(Start)).Split({"%!PS"}, StringSplitOptions.None).Skip(1).Select(
+            Function(Job)
+                Dim Ps As String = IO.Path.GetTempFileName()
+                IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
+                Return Ps
+            End Function).ToList
+    End Function
+
     ''' <summary>The text of the pages the printer received from byte Start on (as ghostscript's txtwrite
     ''' gives it in Format, e.g. -dTextFormat=1 with each text's place), once Expected shows in it.</summary>
     Public Function Printed(Start As Long, Expected As String, Optional Format As String = "") As String
         Dim Pages As String = ""
-        Dim Latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
-        For i As Integer = 1 To 100
-            Dim All As Byte() = IO.File.ReadAllBytes(PrinterFile)
+        For i As Integer = 1 To 200
             Pages = ""
-            For Each Job As String In Latin1.GetString(All, Start, All.Length - Start).Split({"%!PS"}, StringSplitOptions.RemoveEmptyEntries)
-                Dim Ps As String = IO.Path.GetTempFileName()
-                IO.File.WriteAllText(Ps, "%!PS" & Job, Latin1)
-                Dim gs As Process = Process.Start(New ProcessStartInfo("gs", "-q -sDEVICE=txtwrite " & Format & " -o - " & Ps) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                Pages &= gs.StandardOutput.ReadToEnd()
-                gs.WaitForExit()
+            For Each Ps As String In Jobs(Start)
+                Pages &= Run("gs", "-q -sDEVICE=txtwrite " & Format & " -o - " & Ps)
                 IO.File.Delete(Ps)
             Next
             If Pages.Contains(Expected) Then Exit For
             Threading.Thread.Sleep(300)
         Next
         Return Pages
+    End Function
+
+    ''' <summary>Runs Program with Args to its end; answers what it wrote.</summary>
+    Public Function Run(Program As String, Args As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo(Program, Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim Out As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return Out
+        End Using
     End Function
 End Module
