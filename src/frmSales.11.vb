@@ -110,6 +110,13 @@ Partial Public Class frmSales
             Application.DoEvents()
             POS.Dispose()
         End If
+        If cboPrintScheme.Text = "STD Print" Then
+            Dim STD As New frmNewSTDPrint
+            STD.LoadWindow(Me, "STDPrint", "")
+            STD.PrintPreview()
+            Application.DoEvents()
+            STD.Dispose()
+        End If
         If cboPrintScheme.Text = "Line Print" Then
             ' Line Print is the one scheme without a preview.
             MsgBox("Line Print has no Preview available")
@@ -161,6 +168,13 @@ Partial Public Class frmSales
             POS.Print()
             Application.DoEvents()
             POS.Dispose()
+        End If
+        If cboPrintScheme.Text = "STD Print" Then
+            Dim STD As New frmNewSTDPrint
+            STD.LoadWindow(Me, "STDPrint", "")
+            STD.Print()
+            Application.DoEvents()
+            STD.Dispose()
         End If
         If cboPrintScheme.Text = "Line Print" Then
             Dim First As New frmLinePrint

@@ -262,7 +262,9 @@ Public Class SalesJobsTests
 
     ' Sales > Print Design with the scheme "STD Print" opens the layout designer for the bill: with
     ' the company logo and the narration ticked, Browse picks a picture and Update places it, and
-    ' the bill prints with that layout (its narration, and the red picture on the page).
+    ' the bill prints with that layout (its narration, and the red picture on the page). Saved, the
+    ' layout is the one the sales window prints the bill with under that scheme when it is saved:
+    ' in its preview (printed from the preview window) and on the printer.
     <Fact>
     Public Sub STDPrintDesignerPlacesAPictureAndPrintsTheBill()
         Dim Was As String = GetSettings("Sales_CURRENT PRINTSCHEME")
@@ -272,8 +274,8 @@ Public Class SalesJobsTests
             g.Clear(Color.Red)
             b.Save(Picture, Imaging.ImageFormat.Jpeg)
         End Using
+        Dim f As frmSales = SavedBill("3")
         Try
-            Dim f As frmSales = SavedBill("3")
             f.btnPrev.PerformClick()
             f.cboPrinter.Items.Add("POS") : f.cboPrinter.Text = "POS"
             f.cboPrintScheme.SelectedIndex = f.cboPrintScheme.FindStringExact("STD Print")
@@ -299,19 +301,36 @@ Public Class SalesJobsTests
 
             Dim Start As Long = PrinterEnd()
             Assert.Equal(0, FirstRun.Answered(Sub() d.PrintToolStripButton.PerformClick()))
-            ' The printer's job from Start on that holds the bill's narration.
-            Printed(Start, Token)
-            Dim Ps As String = Jobs(Start).First(Function(Job) Run("gs", "-q -sDEVICE=txtwrite -o - " & Job).Contains(Token)), Png As String = IO.Path.GetTempFileName()
-            Run("gs", "-q -sDEVICE=png16m -r30 -o " & Png & " " & Ps)
-            Using Page As New Bitmap(Png)
-                Assert.Contains(True, From x In Enumerable.Range(0, Page.Width) From y In Enumerable.Range(0, Page.Height) Let c = Page.GetPixel(x, y) Select c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
-                ' Nothing runs off the page's right edge (the right-hand boxes, Tax Reg No, Authorised Signatory).
-                Assert.DoesNotContain(True, From x In Enumerable.Range(Page.Width - 3, 3) From y In Enumerable.Range(0, Page.Height) Select Page.GetPixel(x, y).GetBrightness < 0.5)
-            End Using
+            Assert.Equal(1, FirstRun.Answered(Sub() d.SaveToolStripButton.PerformClick()))
+            d.Close()
+            f.chkPrintPreview.Checked = True : f.chkAutoPrint.Checked = True : f.cboCopy.Text = "1"
+            Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick(),
+                     Sub(Preview)
+                         Dim Page As Printing.PrintDocument = CType(Preview, PrintPreviewDialog).Document
+                         Preview.Close()
+                         Page.PrintController = New Printing.StandardPrintController
+                         Page.Print()
+                     End Sub))
+            ' The printer's jobs from Start on that hold the bill's narration: the designer's, the preview's and the bill's.
+            Await(Function() Received(Start, "").Split({"%!PS"}, StringSplitOptions.None).Length > 3)
+            Dim Bill As List(Of String) = Jobs(Start).Where(Function(Job) Run("gs", "-q -sDEVICE=txtwrite -o - " & Job).Contains(Token)).ToList
+            Assert.Equal(3, Bill.Count)
+            For Each Ps As String In Bill
+                Dim Png As String = IO.Path.GetTempFileName()
+                Run("gs", "-q -sDEVICE=png16m -r30 -o " & Png & " " & Ps)
+                Using Page As New Bitmap(Png)
+                    Assert.Contains(True, From x In Enumerable.Range(0, Page.Width) From y In Enumerable.Range(0, Page.Height) Let c = Page.GetPixel(x, y) Select c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
+                    ' Nothing runs off the page's right edge (the right-hand boxes, Tax Reg No, Authorised Signatory).
+                    Assert.DoesNotContain(True, From x In Enumerable.Range(Page.Width - 3, 3) From y In Enumerable.Range(0, Page.Height) Select Page.GetPixel(x, y).GetBrightness < 0.5)
+                End Using
+            Next
         Finally
+            f.chkPrintPreview.Checked = False : f.chkAutoPrint.Checked = False
             SetSettings("Sales_CURRENT PRINTSCHEME", Was)
             IO.File.Delete(Logo)
             IO.File.Delete(Picture)
+            IO.File.Delete(Application.StartupPath & "\Resources\" & GCompanyCode & "\Sales_STDPrint.xml")
+            clsdbConnect.Command(cn, "DELETE FROM [tblPrintScheme] WHERE [VchType]='Sales' AND [Scheme]='STDPrint'").ExecuteNonQuery()
         End Try
     End Sub
 End Class
