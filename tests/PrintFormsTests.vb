@@ -36,15 +36,6 @@ Public Class PrintFormsTests
         FirstRun.Messages(Sub() Opened.ForEach(Sub(f) f.Close()))
     End Sub
 
-    ' Prints the document a preview window shows (on the printer again, not the preview), so what
-    ' it shows can be read back.
-    Private Shared Sub PrintPreviewed(f As Form)
-        If Not TypeOf f Is PrintPreviewDialog Then Exit Sub
-        Dim pd As Printing.PrintDocument = CType(f, PrintPreviewDialog).Document
-        pd.PrintController = New Printing.StandardPrintController
-        pd.Print()
-    End Sub
-
     ' A receipt of 1234.50 into CASH, numbered Token, saved in the database and opened in frmAccounts
     ' as the search window opens a saved voucher.
     Private Function SavedReceipt() As frmAccounts

@@ -306,10 +306,8 @@ Public Class SalesJobsTests
             f.chkPrintPreview.Checked = True : f.chkAutoPrint.Checked = True : f.cboCopy.Text = "1"
             Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick(),
                      Sub(Preview)
-                         Dim Page As Printing.PrintDocument = CType(Preview, PrintPreviewDialog).Document
+                         PrintPreviewed(Preview)
                          Preview.Close()
-                         Page.PrintController = New Printing.StandardPrintController
-                         Page.Print()
                      End Sub))
             ' The printer's jobs from Start on that hold the bill's narration: the designer's, the preview's and the bill's.
             Await(Function() Received(Start, "").Split({"%!PS"}, StringSplitOptions.None).Length > 3)

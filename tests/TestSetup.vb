@@ -138,6 +138,15 @@ Public Module UserActs
         Return Pages
     End Function
 
+    ''' <summary>Prints the document a preview window shows (on the printer again, not the preview), so what
+    ''' it shows can be read back.</summary>
+    Public Sub PrintPreviewed(f As Form)
+        If Not TypeOf f Is PrintPreviewDialog Then Exit Sub
+        Dim pd As Printing.PrintDocument = CType(f, PrintPreviewDialog).Document
+        pd.PrintController = New Printing.StandardPrintController
+        pd.Print()
+    End Sub
+
     ''' <summary>Runs Program with Args to its end; answers what it wrote.</summary>
     Public Function Run(Program As String, Args As String) As String
         Using p As Process = Process.Start(New ProcessStartInfo(Program, Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
