@@ -187,7 +187,7 @@ Partial Public Class frmAccountsDisplay
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
