@@ -80,7 +80,7 @@ Partial Public Class frmAccountsDisplay
                 "SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] " &
                 "FROM [tblAccounts] " &
                 "WHERE [CrLID]=" & Val(dr("LedgerID")) & DateString &
-                " AND [TrDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "'" &
+                " AND [TrDate] BETWEEN '" & dateFrom.ToString("dd-MMM-yyyy") & "' AND '" & dateTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'" &
                 " GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration]"
                 Else
                     sql = "SELECT [TrDate] AS Date,[TrType] AS [VchType]," &
@@ -88,7 +88,7 @@ Partial Public Class frmAccountsDisplay
                 "SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] " &
                 "FROM [tblAccounts] " &
                 "WHERE [DrLID]=" & Val(dr("LedgerID")) & DateString &
-                " AND [TrDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "'" &
+                " AND [TrDate] BETWEEN '" & dateFrom.ToString("dd-MMM-yyyy") & "' AND '" & dateTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'" &
                 " GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration]"
                 End If
                 ds = obj.ExcuteSelectQuery(sql, False)
