@@ -67,6 +67,7 @@ Partial Public Class frmAccountsDisplay
                 Me.grd.Cell(Me.grd.Rows - 1, 7).Text = dt.Tables(0).Rows(0)("Balance").ToString()
             Else
                 Dim Balc As Double = Convert.ToDouble(dt.Tables(0).Rows(0)("Balance"))
+                dbBalc = Balc
                 ' The opening balance seeds the running totals. A positive Balance starts dbDr and
                 ' a negative one starts dbCr, so every later closing row includes it.
                 If Balc > 0 Then
@@ -97,7 +98,7 @@ Partial Public Class frmAccountsDisplay
         System.Windows.Forms.Application.DoEvents()
 
         ' dtPrev starts at DFrom. When the first entry is dated after DFrom, a closing row is
-        ' written before any entry, showing the opening totals with a blank balance.
+        ' written before any entry, showing the opening totals and balance.
         Dim dtPrev As Date = DFrom
         For i As Integer = 0 To dt.Tables(0).Rows.Count - 1 Step 1
             ' ToShortDateString drops the time, so a closing row is written on each change of
