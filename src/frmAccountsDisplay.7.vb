@@ -73,8 +73,8 @@ Partial Public Class frmAccountsDisplay
         ' figure takes every movement before DFrom plus any opening voucher, whatever its date.
         Str = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock')  " & S & "  GROUP BY [ItemID]"
         If BarCode = True Then
-            Str = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DFrom & "' " & S & " GROUP BY [BatchCode],[MRP]"
-            Str = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DFrom & "' " & S & " GROUP BY [BatchCode],[MRP]"
+            Str = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<'" & DFrom & "' " & S & " GROUP BY [BatchCode],[MRP]"
+            Str = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<'" & DFrom & "' " & S & " GROUP BY [BatchCode],[MRP]"
         End If
         Dt = obj.GetDataTable(Str, False)
         For Each Dr As DataRow In Dt.Rows
