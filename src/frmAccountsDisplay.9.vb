@@ -86,7 +86,7 @@ Partial Public Class frmAccountsDisplay
         SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup]  " & _
               "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  " & _
               "AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Capital' " & _
-              ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " & _
+              ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & _
               "GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
 
         DTable = Obj.GetDataTable(SQL, False)
