@@ -5,6 +5,7 @@ Public Class frmAccountsReports
     End Sub
 
     Private Sub btnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShow.Click
+        Dim frmAccountsDisplay As frmAccountsDisplay = Nothing
         Try
             ' The permission check runs before any input is read or any window is opened.
             If Not CheckPermission("AccountsReport", 0) Then Exit Sub
@@ -38,7 +39,7 @@ Public Class frmAccountsReports
             ToDate = ToDate.AddSeconds(59)
             ' The display window is opened as an MDI child of frmMain before the report type is
             ' examined, so it already exists when a Load call runs.
-            Dim frmAccountsDisplay As New frmAccountsDisplay
+            frmAccountsDisplay = New frmAccountsDisplay
             frmAccountsDisplay.MdiParent = frmMain
             frmAccountsDisplay.Show()
             frmAccountsDisplay.Activate()
@@ -52,11 +53,11 @@ Public Class frmAccountsReports
                     SubTitle = "Accounts Report - Ledger [" + cboLedger.Text + "] From [" + dtpFrom.Text + "] To [" + dtpTo.Text + "]"
                     ' Opening balance: the same ledger and cost centres, strictly before FromDate,
                     ' so it does not overlap the period rows.
-                    HeaderString = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value & InClause & " AND [TrDate]<'" & FromDate & "'"
-                    Dim StrAccount As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value & InClause & " AND [TrDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
+                    HeaderString = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value & InClause & " AND [TrDate]<'" & FromDate.ToString("dd-MMM-yyyy") & "'"
+                    Dim StrAccount As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value & InClause & " AND [TrDate] BETWEEN '" & FromDate.ToString("dd-MMM-yyyy") & "' AND '" & ToDate.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
                     ' Summary omits [Particulars] from both the select and the GROUP BY. Rows that
                     ' differ only in particulars merge into one line per voucher.
-                    If rdoSummary.Checked Then StrAccount = "SELECT [TrDate] AS Date,[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value & InClause & " AND [TrDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "' GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration] ORDER BY [TrDate]"
+                    If rdoSummary.Checked Then StrAccount = "SELECT [TrDate] AS Date,[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value & InClause & " AND [TrDate] BETWEEN '" & FromDate.ToString("dd-MMM-yyyy") & "' AND '" & ToDate.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration] ORDER BY [TrDate]"
 
                     frmAccountsDisplay.LoadAccounts(StrAccount, HeaderString, SubTitle, "Ledger", FromDate, ToDate, "2", rdoSummary.Checked, CostCenterFilter)
                 Case "Group"
@@ -197,11 +198,13 @@ Public Class frmAccountsReports
                         frmAccountsDisplay.LoadWindow(StrAccount, SubTitle, "1", "")
                     End If
                 Case Else
+                    frmAccountsDisplay.Close()
                     Exit Sub
             End Select
         Catch ex As Exception
-            ' Any failure, including a bad combo selection, ends here as an information box. The
-            ' display window may already be open.
+            ' Any failure, including a bad combo selection, ends here as an information box. A
+            ' display window already opened for it is closed.
+            If frmAccountsDisplay IsNot Nothing Then frmAccountsDisplay.Close()
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
@@ -312,6 +315,7 @@ Public Class frmAccountsReports
                 cboSupplier.Visible = False
                 cboGroup.Visible = False
                 lblGroup.Visible = False
+                lblWise.Visible = True
                 lblWise.Text = "SalesMan :"
             Case "OutstandCustBillWise"
                 cboCustomer.Visible = True
