@@ -69,6 +69,7 @@ Public Class frmApplicationSettings
             SetSettings(set_key, val_key)
             frmMain.PointReportToolStripMenuItem.Visible = GLoyaltyCard
             frmMain.LoyaltyCardToolStripMenuItem.Visible = GLoyaltyCard
+            frmMain.OfferToolStripMenuItem.Visible = GOffer Or GScheme Or GLoyaltyCard
 
             set_key = "OrderProcessing"
             val_key = chkOrderProcessing.Checked.ToString
@@ -296,7 +297,7 @@ Public Class frmApplicationSettings
             GScheme = chkScheme.Checked
             SetSettings(set_key, val_key)
             frmMain.SchemeToolStripMenuItem.Visible = GScheme
-            If GOffer Or GScheme Then frmMain.OfferToolStripMenuItem.Visible = True
+            frmMain.OfferToolStripMenuItem.Visible = GOffer Or GScheme Or chkLoyaltyCard.Checked
 
             set_key = "LoyaltyCard"
             val_key = chkLoyaltyCard.Checked.ToString
@@ -696,9 +697,11 @@ Public Class frmApplicationSettings
                 Dim x As Integer = 1
                 Try
                     ' InputBox returns text. Cancel or non-numeric input throws when converted, so
-                    ' x stays 1 and renumbering still runs.
+                    ' renumbering is abandoned.
                     x = InputBox("Enter Starting Invoice No", "Invoice", 1)
                 Catch ex As Exception
+                    Authenticate = False
+                    Exit Sub
                 End Try
                 ' A start of 0 is treated as 1.
                 If x = 0 Then x = 1
@@ -721,6 +724,8 @@ Public Class frmApplicationSettings
                 Try
                     x = InputBox("Enter Starting Voucher No", "Voucher", 1)
                 Catch ex As Exception
+                    Authenticate = False
+                    Exit Sub
                 End Try
                 If x = 0 Then x = 1
                 Dim dt_inv As DataTable = obj.GetDataTable("SELECT [VchId],[VchNo],[AN] FROM [tblAccountsVoucher] WHERE [VchType]='" & Replace(cboVchType.Text, "'", "''") & "' ORDER BY [VchId]", False)
@@ -739,6 +744,8 @@ Public Class frmApplicationSettings
                 Try
                     x = InputBox("Enter Starting Voucher No", "Voucher", 1)
                 Catch ex As Exception
+                    Authenticate = False
+                    Exit Sub
                 End Try
                 If x = 0 Then x = 1
                 Dim dt_inv As DataTable = obj.GetDataTable("SELECT [VchId],[VchNo],[AN] FROM [tblJournal] WHERE [VchType]='" & Replace(cboVchType.Text, "'", "''") & "' ORDER BY [VchId]", False)
