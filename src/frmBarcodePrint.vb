@@ -254,7 +254,7 @@ Public Class frmBarcodePrint
             cboItemCode.SelectedIndex = 0
 
             For Each printername As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-                cboPrinter.Items.Add(printername)
+                If Not cboPrinter.Items.Contains(printername) Then cboPrinter.Items.Add(printername)
             Next
         End If
     End Sub
@@ -262,9 +262,9 @@ Public Class frmBarcodePrint
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
-            ' e.Error is Nothing after a successful run, and reading it then throws. The empty
-            ' catch absorbs both cases, so no message is ever shown.
-            Dim m As String = e.Error.Message
+            ' e.Error is Nothing after a successful run, so a message is shown only when the
+            ' fill failed.
+            If e.Error IsNot Nothing Then MsgBox(e.Error.Message)
         Catch ex As Exception
 
         End Try
@@ -353,6 +353,7 @@ Public Class frmBarcodePrint
         ' The output file is recreated on every call, so it holds only this run. When the template
         ' file is missing the file stays empty and is still sent to the printer.
         Dim sw1 As New IO.StreamWriter("C:\TELRIZO\Data\BarcodePrint.txt")
+        Try
         If IO.File.Exists(confiPath) Then
             Dim lines() As String = System.IO.File.ReadAllLines(confiPath)
             ' The grid always keeps one empty row after the data, so data rows run from 1 to Rows
@@ -422,8 +423,9 @@ Public Class frmBarcodePrint
                                 End If
                                 If a1 = "<BCODE" Then
                                     ' Unlike the other tags, BCODE and N cut Fulline to StartPos
-                                    ' without padding first. The text built before them must
-                                    ' already reach the tag's column, or Substring throws.
+                                    ' rather than StartPos + 1, padding it first when the text
+                                    ' built before them does not reach the tag's column.
+                                    Fulline = Fulline.PadRight(StartPos, " ")
                                     Fulline = Fulline.Substring(0, StartPos)
                                     Fulline = Fulline.Insert(StartPos, grd.Cell(r, 1).Text)
                                 End If
@@ -440,6 +442,7 @@ Public Class frmBarcodePrint
                                     Fulline = Fulline.Insert(StartPos, grd.Cell(r, 9).Text)
                                 End If
                                 If a1 = "<N" Then
+                                    Fulline = Fulline.PadRight(StartPos, " ")
                                     Fulline = Fulline.Substring(0, StartPos)
                                     Dim FulN As String = Val(grd.Cell(r, 5).Text).ToString
                                     If spflg Then
@@ -523,8 +526,10 @@ Public Class frmBarcodePrint
                 End If
             Next
         End If
-        sw1.Close()
-        sw1.Dispose()
+        Finally
+            sw1.Close()
+            sw1.Dispose()
+        End Try
         Dim lp As New clsLinePrinter
         lp.BillPrint(cboPrinter.Text, "C:\TELRIZO\Data\BarcodePrint.txt")
     End Sub
@@ -1013,63 +1018,77 @@ Public Class frmBarcodePrint
                 pt = New Point(CompanyX, CompanyY)
                 fnComp = New Font(CompanyName.Font.Name, CompanyName.Font.Size, FontStyle.Regular)
                 If CompanyName.Font.Bold Then
+                    fnComp.Dispose()
                     fnComp = New Font(CompanyName.Font.Name, CompanyName.Font.Size, FontStyle.Bold)
                 End If
                 ' Each field is drawn according to its check box, not the Visible state of its
                 ' layout label.
                 If chkCompany.Checked Then e.Graphics.DrawString(CompanyName.Text, fnComp, brush, pt)
+                fnComp.Dispose()
 
                 pt = New Point(ItemNameX, ItemNameY)
                 fnComp = New Font(ItemName.Font.Name, ItemName.Font.Size, FontStyle.Regular)
                 If ItemName.Font.Bold Then
+                    fnComp.Dispose()
                     fnComp = New Font(ItemName.Font.Name, ItemName.Font.Size, FontStyle.Bold)
                 End If
                 If chkItemName.Checked Then e.Graphics.DrawString(grd.Cell(r, 3).Text, fnComp, brush, pt)
+                fnComp.Dispose()
 
                 pt = New Point(BatchCodeX, BatchCodeY)
                 fnComp = New Font(BatchCode.Font.Name, BatchCode.Font.Size, FontStyle.Regular)
                 If BatchCode.Font.Bold Then
+                    fnComp.Dispose()
                     fnComp = New Font(BatchCode.Font.Name, BatchCode.Font.Size, FontStyle.Bold)
                 End If
                 If chkBatchCode.Checked Then e.Graphics.DrawString(grd.Cell(r, 1).Text, fnComp, brush, pt)
+                fnComp.Dispose()
 
                 ' The barcode is always drawn, as CODE39 of the batch code, whether or not the
                 ' BarCode box is visible. The encoded image also replaces the picture shown on
                 ' screen.
+                Dim oldImage As Image = BarCode.Image
                 BarCode.Image = DoEncode(BarcodeLib.TYPE.CODE39, grd.Cell(r, 1).Text)
+                If oldImage IsNot Nothing AndAlso oldImage IsNot BarCode.Image Then oldImage.Dispose()
                 pt = New Point(BarcodeX, BarcodeY)
                 e.Graphics.DrawImage(BarCode.Image, BarcodeX, BarcodeY, BarCode.Width, BarCode.Height)
 
                 pt = New Point(RateX, RateY)
                 fnComp = New Font(Rate.Font.Name, Rate.Font.Size, FontStyle.Regular)
                 If Rate.Font.Bold Then
+                    fnComp.Dispose()
                     fnComp = New Font(Rate.Font.Name, Rate.Font.Size, FontStyle.Bold)
                 End If
                 ' Rate prints the caption text, a space and the S.Rate column.
                 If chkRate.Checked Then e.Graphics.DrawString(Rate.Text & " " & grd.Cell(r, 8).Text, fnComp, brush, pt)
+                fnComp.Dispose()
 
                 pt = New Point(DescX, DescY)
                 fnComp = New Font(Description.Font.Name, Description.Font.Size, FontStyle.Regular)
                 If Description.Font.Bold Then
+                    fnComp.Dispose()
                     fnComp = New Font(Description.Font.Name, Description.Font.Size, FontStyle.Bold)
                 End If
                 If chkDescription.Checked Then e.Graphics.DrawString(grd.Cell(r, 13).Text, fnComp, brush, pt)
+                fnComp.Dispose()
 
                 pt = New Point(RateInArabX, RateInArabY)
                 fnComp = New Font(RateInArab.Font.Name, RateInArab.Font.Size, FontStyle.Regular)
                 If RateInArab.Font.Bold Then
+                    fnComp.Dispose()
                     fnComp = New Font(RateInArab.Font.Name, RateInArab.Font.Size, FontStyle.Bold)
                 End If
                 ' The S.Rate is rounded and then turned into a whole number by CInt, which rounds
                 ' halves to even, so 12.50 prints as 12. A rate under 0.5 prints only the caption.
                 If chkRateInArab.Checked Then e.Graphics.DrawString(RateInArab.Text & Arabic(CInt((Math.Round(CDbl(Val(grd.Cell(r, 8).Text)), mdlMain.GPriceRound)))), fnComp, brush, pt)
+                fnComp.Dispose()
 
                 Dim pstr As String = txtEncryptKey.Text
                 Dim JsonString As String = ""
 
-                ' Same letter code as the PRateENC template tag. It is built for every label even
-                ' when chkPRateENC is off, so a rate the key cannot encode stops printing either
-                ' way.
+                ' Same letter code as the PRateENC template tag. It is built only when
+                ' chkPRateENC is on.
+                If chkPRateENC.Checked Then
                 For i As Integer = 0 To grd.Cell(r, 6).Text.Length - 1
                     If grd.Cell(r, 6).Text.Substring(i, 1) = "." Then
                         JsonString = JsonString & "."
@@ -1078,13 +1097,16 @@ Public Class frmBarcodePrint
                         JsonString = JsonString & pstr.Substring(Pint, 1)
                     End If
                 Next
+                End If
 
                 pt = New Point(PRateENCX, PRateENCY)
                 fnComp = New Font(PRateENC.Font.Name, PRateENC.Font.Size, FontStyle.Regular)
                 If PRateENC.Font.Bold Then
+                    fnComp.Dispose()
                     fnComp = New Font(PRateENC.Font.Name, PRateENC.Font.Size, FontStyle.Bold)
                 End If
                 If chkPRateENC.Checked Then e.Graphics.DrawString(JsonString, fnComp, brush, pt)
+                fnComp.Dispose()
 
                 Dim LblPxWidth As Integer = CInt(Val(txtLabelWidth.Text) / 25.4 * 96)
                 Dim LblHeight As Integer = CInt(Val(txtLabelHeight.Text) / 25.4 * 96)
