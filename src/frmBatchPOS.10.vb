@@ -170,11 +170,12 @@ Partial Public Class frmBatchPOS
                     Arr = Str.Split(" ")
                     For Each Part As String In Arr
                         Str = Part
+                        If Str.Length < 12 Then Continue For
                         ' QR parts use a fixed 3-character prefix and 4-character batch code,
                         ' whatever the GWS length settings are.
                         If Str.Substring(0, 3) = GWeightPrefix Then BatchCode = Str.Substring(3, 4) : Qty = Str.Substring(7, 2) & "." & Str.Substring(9, 3)
                         If Str.Substring(0, 3) = GPcsPrefix Then BatchCode = Str.Substring(3, 4) : Qty = Str.Substring(7, 5)
-                        BachLoad(BatchCode, WBarcode, Qty)
+                        If Str.Substring(0, 3) = GWeightPrefix Or Str.Substring(0, 3) = GPcsPrefix Then BachLoad(BatchCode, WBarcode, Qty)
                     Next
                 End If
             End If
@@ -198,7 +199,7 @@ Partial Public Class frmBatchPOS
         dtCostCenter = SQL.GetDataTable("SELECT [CostCenterId],[CostCenter] FROM [tblCostCenter]")
         dtCounter = SQL.GetDataTable("SELECT [CounterID],[Counter] FROM [tblCounter]")
         For Each PrinterName As String In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(PrinterName)
+            cboPrinter.Invoke(New MethodInvoker(Sub() cboPrinter.Items.Add(PrinterName)))
         Next
     End Sub
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
@@ -227,7 +228,7 @@ Partial Public Class frmBatchPOS
                 cboSalesMan.Items.Add(New ValueDescriptionPair(dr("EmpID").ToString, dr("EmpCode").ToString))
             Next
         End If
-        If dtSalesMan.Rows.Count > 0 Then
+        If dtSalesMan.Rows.Count > 0 AndAlso Not flgSalesManLoad Then
             flgSalesManLoad = True
             If EditMode Then
                 Dim txt As String = cboSalesMan.Text
@@ -266,7 +267,7 @@ Partial Public Class frmBatchPOS
                 cboCounter.Items.Add(New ValueDescriptionPair(dr("CounterID").ToString, dr("Counter").ToString))
             Next
         End If
-        If dtCounter.Rows.Count > 0 Then
+        If dtCounter.Rows.Count > 0 AndAlso Not flgCounterLoad Then
             flgCounterLoad = True
             If EditMode Then
                 Dim txt As String = cboCounter.Text
