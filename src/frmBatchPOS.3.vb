@@ -30,6 +30,7 @@ Partial Public Class frmBatchPOS
         If Hold = True Then
             e.Cancel = True
             MsgBox("Window is on Hold")
+            Exit Sub
         End If
         ' Only a new invoice with more than two grid rows asks before closing; an invoice reopened
         ' for editing closes without asking.
