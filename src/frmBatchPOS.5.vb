@@ -68,7 +68,7 @@ Partial Public Class frmBatchPOS
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
     Public Sub ThirdParty(ByVal DisplayMember As String)
