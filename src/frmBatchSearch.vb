@@ -14,6 +14,7 @@ Public Class frmBatchSearch
     Dim dt As New DataTable
     Dim strCostCenterID As String = ""
     Dim ScanMode As Boolean
+    Dim SearchPending As Boolean
 
     ''' <summary>
     ''' Fills dt with up to 200 rows: up to 100 prefix matches and up to 100 rows that contain the
@@ -32,12 +33,12 @@ Public Class frmBatchSearch
                 strC = ",[tblBatch].[PRate],[tblBatch].[CRate]"
             End If
             Dim strItem As String = "ItemCode"
-            If rdoItemName.Checked Then
+            If CBool(If(InvokeRequired, Me.Invoke(New Func(Of Boolean)(Function() rdoItemName.Checked)), rdoItemName.Checked)) Then
                 strItem = "ItemName"
             End If
             ' Quotes are doubled for the SQL literal. % and _ typed by the user still act as LIKE
             ' wildcards.
-            Dim strText As String = txtItem.Text.Replace("'", "''")
+            Dim strText As String = CStr(If(InvokeRequired, Me.Invoke(New Func(Of String)(Function() txtItem.Text)), txtItem.Text)).Replace("'", "''")
             Dim q As String = ""
             ' SOH is the sum of QtyIN - QtyOut + FreeQtyIn - FreeQtyOut, e.g. 10 - 3 + 2 - 1 = 8.
             ' A batch with no history gets NULL, which the SOH column shows as "0".
@@ -78,6 +79,7 @@ Public Class frmBatchSearch
                 Next
             End If
         Catch ex As Exception
+            dt = New DataTable
         End Try
     End Sub
 
@@ -143,13 +145,19 @@ Public Class frmBatchSearch
             Me.Activate()
             If e.KeyCode = Keys.Enter Then
                 If Me.ActiveControl.Name = txtItem.Name Then
-                    ' Enter in the text box searches synchronously and submits the first row
-                    ' without waiting for the worker.
-                    BatchSearch()
-                    dgv.DataSource = dt
-                    Application.DoEvents()
-                    If dgv.Rows.Count > 0 Then
-                        Submit(0)
+                    ' Enter in the text box searches synchronously and submits the first row,
+                    ' once a running search has ended. In scan mode the KeyUp handler scans
+                    ' instead.
+                    If ScanMode = False Then
+                        Do While bw.IsBusy
+                            Application.DoEvents()
+                        Loop
+                        BatchSearch()
+                        dgv.DataSource = dt
+                        Application.DoEvents()
+                        If dgv.Rows.Count > 0 Then
+                            Submit(0)
+                        End If
                     End If
                 Else
                     Try
@@ -190,6 +198,7 @@ Public Class frmBatchSearch
                 frm.BachLoad(strBatch)
             Else
                 frm.BatchSearchLoad(strBatch)
+                NormalClosing = True
                 Me.Close()
             End If
             ' Must be set before Close so FormClosing skips the refocus.
@@ -269,6 +278,7 @@ Public Class frmBatchSearch
                 Else
 
                     If bw.IsBusy Then
+                        SearchPending = True
                     Else
                         bw.RunWorkerAsync()
                     End If
@@ -282,9 +292,8 @@ Public Class frmBatchSearch
     Public Sub BatchScan()
         Try
             Dim strC As String = ""
-            ' Only Sales hides rates here, while BatchSearch also hides them for BPOS and
-            ' StockJournal.
-            If Window = "Sales" And GHidePRate = True Then
+            ' Rates are hidden for the same windows as in BatchSearch.
+            If ((Window = "Sales" Or Window = "BPOS" Or Window = "StockJournal") And GHidePRate = True) Then
 
             Else
                 strC = ",[tblItemMaster].[PRate],[tblItemMaster].[CRate]"
@@ -308,6 +317,10 @@ Public Class frmBatchSearch
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
             dgv.DataSource = dt
+            If SearchPending Then
+                SearchPending = False
+                bw.RunWorkerAsync()
+            End If
         Catch ex As Exception
         End Try
         Me.Activate()
