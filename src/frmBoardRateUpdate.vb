@@ -170,7 +170,7 @@ Public Class frmBoardRateUpdate
                 If .Rows > 1 Then '.....Checking wheather rows are added in grid
 
                     If GPriceRangeLimit Then
-                        For k As Integer = 1 To .Rows - 2
+                        For k As Integer = 1 To .Rows - 1
                             If Val(.Cell(k, CRat).Text) > Val(.Cell(k, SRat).Text) Then
                                 MsgBox("Item Name : " & .Cell(k, INa).Text & "; S.Rate should be greater than or equal to C.Rate")
                                 Exit Sub
@@ -222,7 +222,7 @@ Public Class frmBoardRateUpdate
             With grd
                 If .Rows > 1 Then '.....Checking wheather rows are added in grid
                     ' Opening the writer with only a path replaces any existing file at that path.
-                    Dim s As StreamWriter = New StreamWriter(txtPath.Text)
+                    Using s As StreamWriter = New StreamWriter(txtPath.Text)
                     For row As Integer = 1 To .Rows - 1
                         Dim Ln As String = ""
                         Dim wigt As String = "2"
@@ -253,12 +253,13 @@ Public Class frmBoardRateUpdate
                             End If
                         Next
                         ' Every field adds a trailing comma, so the last character is dropped.
-                        Ln = Ln.Remove(Ln.Length - 1, 1)
+                        If Ln.Length > 0 Then Ln = Ln.Remove(Ln.Length - 1, 1)
 
                         s.WriteLine(Ln)
 
                     Next
                     s.Close()
+                    End Using
 
                 Else
                     MsgBox("No Item found")
