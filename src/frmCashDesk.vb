@@ -63,7 +63,7 @@ Public Class frmCashDesk
         Try
             ' Only underpayment is refused; overpaying is accepted and shows a negative balance as
             ' change, e.g. bill 100, cash 120 gives -20.00.
-            If Val(txtCashPay.Text) + Val(txtCardPay.Text) + Val(txtBankPay.Text) < Val(lblAmount.Text) Then
+            If CDec(Val(txtCashPay.Text)) + CDec(Val(txtCardPay.Text)) + CDec(Val(txtBankPay.Text)) < CDec(Val(lblAmount.Text)) Then
                 MsgBox("Please don't enter less Amount than Bill Amount")
                 Exit Sub
             Else
