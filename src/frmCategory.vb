@@ -9,6 +9,10 @@ Public Class frmCategory
         Try
             If EditMode Then
                 If CheckPermission("Category", 2) = False Then Exit Sub
+                If clsdbConnect.Command(cn, "SELECT [Category] FROM [tblCategories] WHERE [Category]=@p0 AND [CategoryID]<>@p1", txtCategory.Text, RefId).ExecuteScalar() IsNot Nothing Then
+                    MsgBox("Category already Exist")
+                    Exit Sub
+                End If
             Else
                 If CheckPermission("Category", 1) = False Then Exit Sub
                 If (obj.isExist("SELECT [Category] FROM [tblCategories] WHERE [Category] ='" & Replace(txtCategory.Text, "'", "''") & "'")) Then
@@ -42,13 +46,15 @@ Public Class frmCategory
                 If (obj.ExecuteQuery(sql) = 0) Then
                     isDone = True
                 End If
-                cboParent.Items.Add(New ValueDescriptionPair(RefId, txtCategory.Text))
+                If Not isDone AndAlso i = 0 Then
+                    cboParent.Items.Add(New ValueDescriptionPair(RefId, txtCategory.Text))
+                End If
             End If
             If Not isDone Then
                 If tp Then
                     If (objItem.IsDisposed = False) Then
                         ' Looked up by name, which relies on names being unique; the duplicate
-                        ' check runs only when adding.
+                        ' check runs when adding and when editing.
                         Dim newId As Integer = obj.GetID("SELECT [CategoryID] FROM [tblCategories] WHERE [Category]='" & Replace(txtCategory.Text, "'", "''") & "'")
                         AddItemData(objItem.cboCategory, newId, txtCategory.Text)
                     End If
