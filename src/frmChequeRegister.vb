@@ -59,7 +59,7 @@ Public Class frmChequeRegister
             Dim objDBL As New clsdbConnect("")
             ' An empty search text matches every cheque number.
             Dim sql As String = "SELECT [VchId],[VchNo],[Vchdate] AS [VchDate],[ChequeDate] AS [Cheque Date],[VchType],[ParentVoucher],[Ledger],[Amount],[ChequeNo],[BankName] AS [Bank Name],[ChequeStatus] AS [Status] " & _
-            "FROM [tblAccountsVoucher],[tblLedger]  WHERE [tblAccountsVoucher].[LID]=[tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]=16 AND [ChequeDate] BETWEEN '" & Me.dtpFrom.Value & "' AND '" & Me.dtpTo.Value & "'" & chqStatus & VchType & " AND [ChequeNo] Like '" & Me.txtSearch.Text.Replace("'", "''") & "%'"
+            "FROM [tblAccountsVoucher],[tblLedger]  WHERE [tblAccountsVoucher].[LID]=[tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]=16 AND [ChequeDate] BETWEEN '" & Me.dtpFrom.Value.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND '" & Me.dtpTo.Value.ToString("dd-MMM-yyyy HH:mm:ss") & "'" & chqStatus & VchType & " AND [ChequeNo] Like '" & Me.txtSearch.Text.Replace("'", "''") & "%'"
             Dim ds As DataSet = objDBL.ExcuteSelectQuery(sql, False)
             Me.grd.DataSource = ds.Tables(0)
             ' Column 0 is the grid's row header, so column 1 is VchId and column 6 is
