@@ -33,7 +33,7 @@ Public Class frmCompany
                 NewDBName = "TPV" + txtCompanyCode.Text
                 Dim ReturnValue As Object
                 ReturnValue = CreateNewDB(NewDBName)
-                If ReturnValue = False Then MsgBox("Database creation Problem", MsgBoxStyle.Information) : Return
+                If ReturnValue = False Then Me.Cursor = Cursors.Arrow : MsgBox("Database creation Problem", MsgBoxStyle.Information) : Return
                 UpdateDB(False, NewDBName, False)
                 If Not Flag Then
                     objServ = New clsdbConnect("TPVSETUP")
@@ -49,7 +49,7 @@ Public Class frmCompany
 
                     End Try
 
-                    Query = "INSERT INTO [tblCompanyMaster]([CompanyId],[CompanyCode],[CompanyName],[Address],[City],[State],[Country],[PinCode],[PhoneNo],[FaxNo],[FyStartDate],[FyEndDate],[TaxRegNo],[BatchCode],[ClientID]) VALUES (1,'" & txtCompanyCode.Text & "','" & Replace(txtCompanyName.Text, "'", "''") & "','" & Replace(txtAddress.Text, "'", "''") & "','','" & Replace(txtState.Text, "'", "''") & "','" & cboCountry.Text & "','','" & Replace(txtPhoneNo.Text, "'", "''") & "','','" & FySDate & "','" & FyEDate & "','" & Replace(txtTaxRegNo.Text, "'", "''") & "','False','" & ClientID & "')"
+                    Query = "INSERT INTO [tblCompanyMaster]([CompanyId],[CompanyCode],[CompanyName],[Address],[City],[State],[Country],[PinCode],[PhoneNo],[FaxNo],[FyStartDate],[FyEndDate],[TaxRegNo],[BatchCode],[ClientID]) VALUES (1,'" & txtCompanyCode.Text & "','" & Replace(txtCompanyName.Text, "'", "''") & "','" & Replace(txtAddress.Text, "'", "''") & "','','" & Replace(txtState.Text, "'", "''") & "','" & cboCountry.Text & "','','" & Replace(txtPhoneNo.Text, "'", "''") & "','','" & FySDate.ToString("dd-MMM-yyyy") & "','" & FyEDate.ToString("dd-MMM-yyyy HH:mm:ss") & "','" & Replace(txtTaxRegNo.Text, "'", "''") & "','False','" & ClientID & "')"
                     Dim [CObj] As New clsdbConnect("TPV" & txtCompanyCode.Text)
                     If Not Flag Then
                         If [CObj].ExecuteQuery(Query) = 0 Then Flag = True
