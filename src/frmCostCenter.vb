@@ -9,12 +9,16 @@ Public Class frmCostCenter
         Try
             If EditMode Then
                 If Not CheckPermission("CostCenter", SysPermissions.Update) Then Exit Sub
+                If clsdbConnect.Command(cn, "SELECT [CostCenter] FROM [tblCostCenter] WHERE [CostCenter]=@p0 AND [CostCenterID]<>@p1", txtCostCenter.Text, RefId).ExecuteScalar() IsNot Nothing Then
+                    MsgBox("CostCenter already Exist")
+                    Exit Sub
+                End If
             Else
                 If Not CheckPermission("CostCenter", SysPermissions.Add) Then Exit Sub
 
-                ' Duplicate codes are checked only when adding, and before the empty check.
-                ' Doubling apostrophes keeps a quote typed in the code inside the SQL string
-                ' literal.
+                ' Duplicate codes are checked before the empty check, when editing (other rows
+                ' only) as when adding. Doubling apostrophes keeps a quote typed in the code inside
+                ' the SQL string literal.
                 If obj.isExist("SELECT [CostCenter] FROM [tblCostCenter] WHERE [CostCenter] ='" & txtCostCenter.Text.Replace("'", "''") & "'") Then
                     MsgBox("CostCenter already Exist")
                     Exit Sub
