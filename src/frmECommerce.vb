@@ -60,10 +60,10 @@ Public Class frmECommerce
     End Sub
 
     Private Sub cboCategory_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboCategory.SelectedIndexChanged
-        LoadItem()
-        ' This runs after loading. If the box was ticked, its handler fires and sets every Cart
-        ' cell of the new rows to 0.
+        ' This runs before loading. If the box was ticked, its handler fires on the old rows only,
+        ' so the new rows keep their Cart values.
         chkApplyAll.Checked = False
+        LoadItem()
     End Sub
 
     Sub LoadItem()
@@ -194,6 +194,10 @@ Public Class frmECommerce
             ur.Add(New userdetails() With {.id = 1, .regular_price = "120", .sale_price = "140", .stock_quantity = 1000})
 
             Dim output = JsonConvert.SerializeObject(ur)
+
+            Using sw As New StreamWriter(httpRequest2.GetRequestStream())
+                sw.Write(output)
+            End Using
 
             Dim response As WebResponse = request.GetResponse()
             Dim dataStream As Stream = response.GetResponseStream()
