@@ -42,7 +42,7 @@ Partial Public Class frmEditWindow
                     If flgErr = False Then
                         MsgBox("Cancelled your sales Invoice", MsgBoxStyle.OkOnly)
                     End If
-                    If GTSLive Then
+                    If GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 Case "POS"
@@ -65,7 +65,7 @@ Partial Public Class frmEditWindow
                         MsgBox("Cancelled your sales Invoice", MsgBoxStyle.OkOnly)
                     End If
                     ' Sync starts whether or not flgErr is set.
-                    If GTSLive Then
+                    If GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 Case Else
