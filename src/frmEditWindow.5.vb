@@ -95,6 +95,7 @@ Partial Public Class frmEditWindow
                     If RefId = 0 Then Exit Sub
 
                     frmArea.LoadWindow(True, RefId, False, Nothing)
+                    frmArea.MdiParent = frmMain
                     frmArea.Show()
                     frmArea.Activate()
                 Case "Salesman"
