@@ -11,9 +11,13 @@ Public Class frmEmployee
         Try
             If EditMode = True Then
                 If Not CheckPermission("Employee", e_Operation.Edit) Then Exit Sub
+                If clsdbConnect.Command(cn, "SELECT [EmpCode] FROM [tblEmployeeMaster] WHERE [EmpCode]=@p0 AND [EmpID]<>@p1", txtEmpCode.Text, RefId).ExecuteScalar() IsNot Nothing Then
+                    MsgBox("Employee Code already Exist")
+                    Exit Sub
+                End If
             Else
                 If Not CheckPermission("Employee", e_Operation.Save) Then Exit Sub
-                ' Add mode only: refuse a code already in tblEmployeeMaster. txtEmpCode forces
+                ' Add mode: refuse a code already in tblEmployeeMaster. txtEmpCode forces
                 ' upper case, so the stored and compared codes are always upper case.
                 If obj.isExist("SELECT [EmpCode] FROM [tblEmployeeMaster] WHERE [EmpCode] ='" & SqlText(txtEmpCode.Text) & "'") = True Then
                     MsgBox("Employee Code already Exist")
