@@ -15,6 +15,7 @@ Public Class frmItemSearch
     Dim dt As New DataTable
     Dim frm As Object       ' parent from
     Dim strCostCenterID As String = ""
+    Dim SearchPending As Boolean = False     ' a search was asked for while another was running
 #End Region
 
 #Region " Text Boxes "
@@ -87,7 +88,11 @@ Public Class frmItemSearch
 
 #Region " Buttons "
     Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearch.Click
-        ItemSearch()
+        If bw.IsBusy Then
+            SearchPending = True
+        Else
+            bw.RunWorkerAsync()
+        End If
     End Sub
 #End Region
 
@@ -265,9 +270,10 @@ Public Class frmItemSearch
         ' code for background worker
         Try
             ' Up and Down move through the rows and do not start a search; a key released while a
-            ' search runs is dropped.
+            ' search runs starts another search when that one ends.
             bw.RunWorkerAsync()                          ' for checking KeyUp if any textis changed then background thread will start
         Catch ex As Exception
+            SearchPending = True
         End Try
     End Sub
 #End Region
@@ -279,13 +285,22 @@ Public Class frmItemSearch
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
-            dgv.DataSource = dt
+            If e.Error Is Nothing Then
+                dgv.DataSource = dt
+            Else
+                dgv.DataSource = Nothing
+                Dim msg As String = e.Error.Message
+                MsgBox(msg)
+            End If
             txtItem.Focus()
             txtItem.SelectionStart = txtItem.Text.Length
-            Dim msg As String = e.Error.Message
         Catch ex As Exception
         End Try
         Activate()
+        If SearchPending Then
+            SearchPending = False
+            bw.RunWorkerAsync()
+        End If
     End Sub
 #End Region
 
