@@ -63,6 +63,7 @@ Partial Public Class frmJobCard
                     MsgBox("Network failure !!!; Check your network cable or Wi-Fi", MsgBoxStyle.Exclamation)
                     Me.Close()
                     Me.Dispose()
+                    Exit Sub
                 End If
                 Dim objCT As New CT
                 Dim flag As Boolean = objCT.ServerTest
@@ -73,6 +74,7 @@ Partial Public Class frmJobCard
                            "3.Make sure SQL Server is running", MsgBoxStyle.Information)
                     Me.Close()
                     Me.Dispose()
+                    Exit Sub
                 End If
             End If
         Catch ex As Exception
