@@ -346,10 +346,9 @@ Partial Public Class frmJobCard
         grd.Cell(i, 16).Text = Math.Round(Val(grd.Cell(i, groAmt).Text) * (Val(grd.Cell(i, DisPer).Text) / 100), GCurrencyRound).ToString("0.00")
     End Sub
     Public Sub CalculateRevDis(ByVal i As Integer)
-        ' This is the inverse of CalculateDisPer: 25.00 * 100 / 250.00 gives 10.00. Val returns
-        ' Double, so a zero gross amount raises no error here and the result is not a finite
-        ' number.
-        grd.Cell(i, DisPer).Text = Math.Round(Val(grd.Cell(i, 16).Text) * 100 / Val(grd.Cell(i, groAmt).Text), GCurrencyRound).ToString("0.00")
+        ' This is the inverse of CalculateDisPer: 25.00 * 100 / 250.00 gives 10.00. With a zero
+        ' gross amount no percent can be worked out, so the percent cell is left as it is.
+        If Val(grd.Cell(i, groAmt).Text) <> 0 Then grd.Cell(i, DisPer).Text = Math.Round(Val(grd.Cell(i, 16).Text) * 100 / Val(grd.Cell(i, groAmt).Text), GCurrencyRound).ToString("0.00")
     End Sub
     Public Sub Calculation(ByVal i As Integer)
         Try
