@@ -328,7 +328,7 @@ Partial Public Class frmJobCard
             If strTemp <> "" Then chkPrintPreview.Checked = strTemp
             strTemp = GetRegValue("SalesWindow_" & VchType, "Printer")
             If strTemp <> "" Then cboPrinter.Text = strTemp
-            strTemp = GetRegValue("SalesWindow", "SalesMan")
+            strTemp = GetRegValue("SalesWindow_" & GCompanyCode, "SalesMan")
             If strTemp <> "" Then cboServiceAdvisor.Text = strTemp
 
             ' A stored width that is missing or not a number throws on conversion, and the catch
