@@ -198,7 +198,7 @@ Partial Public Class frmJobCard
             Dim MBR As String = ""
             ' Stock is counted per MRP only for MNF batches while multi-batch rates are on.
             If MultiBatchRate And dr("BatchType").ToString = "MNF" Then
-                MBR = " AND [MRP]=" & dr("MRP").ToString
+                MBR = " AND [MRP]=" & Convert.ToString(dr("MRP"), Globalization.CultureInfo.InvariantCulture)
             End If
             Dim Size As String = ""
             If GSize Then
@@ -383,7 +383,7 @@ Partial Public Class frmJobCard
         AccessControl()
         For Each Printers In PrinterSettings.InstalledPrinters
             Dim fPrinter As String = CType(Printers, String)
-            cboPrinter.Items.Add(fPrinter)
+            Me.Invoke(Sub() cboPrinter.Items.Add(fPrinter))
         Next
 
     End Sub
@@ -464,6 +464,7 @@ Partial Public Class frmJobCard
 
     Private Sub cboParty_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboParty.SelectedIndexChanged
         If iLoad Then Exit Sub
+        If cboParty.SelectedItem Is Nothing Then Exit Sub
         Dim Query As String = "SELECT [LedgerName],[AliasName],[AccountGroupID],[AccountGroup],[Type],[OpBalance],[CreditLimit],[CreditDays],[DiscountPer],[Address],[MobileNo],[TaxRegNo],[State],[PriceList]  FROM [tblLedger] WHERE [LedgerID]=" & CType(cboParty.SelectedItem, ValueDescriptionPair).Value
         Dim ds As DataSet = obj.ExcuteSelectQuery(Query, False)
 
