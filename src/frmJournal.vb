@@ -157,12 +157,12 @@ Public Class frmJournal
                 If ID = Nothing Then Savings = False : Trans.Rollback() : Exit Sub
                 Dim ANx As Integer = obj.GetVchID("AN", "tblJournal", VchType)
                 If ANx = Nothing Then Savings = False : Trans.Rollback() : Exit Sub
-                qry = "INSERT INTO [tblJournal]([VchId],[VchNo],[AN],[VchDate],[VchTypeID],[VchType],[ParentVoucher],[SalesManId],[SalesMan],[Amount],[Narration],[CostCenterId],[CostCenter],[UserId],[Date]) VALUES  (" & ID & ",'" & Replace(txtVchNo.Text, "'", "''") & "'," & ANx & ",'" & dtpDate.Value.Date & "'," & VchTypeID & ",'" & Replace(VchType, "'", "''") & "','" & Replace(ParentVoucher, "'", "''") & "'," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboSalesMan.Text, "'", "''") & "'," & Val(lblAmount.Text) & ",'" & Replace(txtNarration.Text, "'", "''") & "'," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboCostCenter.Text, "'", "''") & "'," & UserID & ",'" & Now & "')"
+                qry = "INSERT INTO [tblJournal]([VchId],[VchNo],[AN],[VchDate],[VchTypeID],[VchType],[ParentVoucher],[SalesManId],[SalesMan],[Amount],[Narration],[CostCenterId],[CostCenter],[UserId],[Date]) VALUES  (" & ID & ",'" & Replace(txtVchNo.Text, "'", "''") & "'," & ANx & ",'" & dtpDate.Value.Date.ToString("dd-MMM-yyyy") & "'," & VchTypeID & ",'" & Replace(VchType, "'", "''") & "','" & Replace(ParentVoucher, "'", "''") & "'," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboSalesMan.Text, "'", "''") & "'," & Val(lblAmount.Text) & ",'" & Replace(txtNarration.Text, "'", "''") & "'," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboCostCenter.Text, "'", "''") & "'," & UserID & ",'" & Now.ToString("dd-MMM-yyyy HH:mm:ss") & "')"
             End If
             ' All statements build up in strSql, including those VoucherInsert appends, and
-            ' nothing reaches the database until SQLBulkQuery sends them together. NewEntry is
-            ' what empties strSql.
-            strSql &= qry & vbCrLf
+            ' nothing reaches the database until SQLBulkQuery sends them together. Each save
+            ' starts strSql afresh with this statement.
+            strSql = qry & vbCrLf
             If EditMode = True Then
                 ' On edit, the voucher's detail rows and its tblAccounts postings for this TrType
                 ' are deleted and then rewritten from the grid. SLNo is renumbered from 1.
@@ -264,6 +264,7 @@ Public Class frmJournal
         End If
     End Sub
     Private Sub NewButton(sender As Object, e As EventArgs) Handles NewToolStripButton.Click
+        EditMode = False
         NewEntry()
     End Sub
     Private Sub SF_KeyDown(sender As Object, e As KeyEventArgs) Handles txtNarration.KeyDown, cboSalesMan.KeyDown, cboDrCr.KeyDown, dtpDate.KeyDown, txtVchNo.KeyDown
