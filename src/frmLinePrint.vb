@@ -7,6 +7,7 @@ Public Class frmLinePrint
     ''' </summary>
     Dim frm
     Dim obj As New clsdbConnect("")
+    Dim SaveOK As Boolean = False
     ''' <summary>
     ''' The path is fixed when the form is created, using the company code at that moment.
     ''' </summary>
@@ -28,8 +29,9 @@ Public Class frmLinePrint
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         Save()
         ' This reads back the file Save has just written, so the database copy is that text
-        ' compressed as UTF-8. Save catches its own errors, so this read still runs after a failed
-        ' save and picks up whatever file is on disk.
+        ' compressed as UTF-8. Save catches its own errors, so the upload below is skipped when
+        ' the file could not be written.
+        If Not SaveOK Then Exit Sub
         Dim _FilePath As String = Path + "\" & frm.VchType & "_LinePrint.txt"
         Dim sampleReader As New StreamReader(_FilePath)
         Dim allText As String = sampleReader.ReadToEnd()
@@ -48,6 +50,7 @@ Public Class frmLinePrint
         End Try
     End Sub
     Sub Save()
+        SaveOK = False
         Try
             If Not IO.Directory.Exists(Path) Then
                 IO.Directory.CreateDirectory(Path)
@@ -60,6 +63,7 @@ Public Class frmLinePrint
             Next
             sw1.Close()
             sw1.Dispose()
+            SaveOK = True
             ' All keys are prefixed with the voucher type, so each voucher type keeps its own
             ' margins, font and lengths.
             SetSettings(frm.VchType & "_Reverse", Val(txtReverse.Text))
@@ -171,6 +175,7 @@ Public Class frmLinePrint
         Print()
     End Sub
     Sub Print()
+        Dim _sw As StreamWriter = Nothing
         Try
             If Not IO.Directory.Exists("C:/TSDATA/Temp") Then
                 IO.Directory.CreateDirectory("C:/TSDATA/Temp")
@@ -198,7 +203,7 @@ Public Class frmLinePrint
                 LP.PrintLine(frm.cboPrinter.Text, Font)
             End If
             ' Every print overwrites this one fixed file, and only then is it handed to BillPrint.
-            Dim _sw As StreamWriter = New StreamWriter("C:\TSDATA\Temp\LinePrint.txt")
+            _sw = New StreamWriter("C:\TSDATA\Temp\LinePrint.txt")
             Dim PrintItem As Boolean = False
             For Each line As String In txt.Lines
                 Dim FinalLine As String = ""
@@ -267,7 +272,6 @@ Public Class frmLinePrint
                             If t = "Gros" Then Tag &= frm.grd.Cell(i, frm.groAmt).Text
                             If t = "DPer" Then Tag &= frm.grd.Cell(i, frm.DisPer).Text
                             If t = "DAmt" Then Tag &= frm.grd.Cell(i, frm.DisAmt).Text
-                            If t = "Exp" Then Tag &= frm.grd.Cell(i, frm.EXD).Text
                             If t = "Des" Then Tag &= frm.grd.Cell(i, frm.Des).Text
                             If t = "Amt" Then Tag &= frm.grd.Cell(i, frm.Amt).Text
                             If t = "Txb" Then Tag &= frm.grd.Cell(i, frm.txbl).Text
@@ -282,10 +286,10 @@ Public Class frmLinePrint
                         _sw.WriteLine(Tag)
                     Next
                     If rdoFix.Checked Then
-                        ' This runs UD.Value - Rows + 1 times. With NOI 10 and Rows 6, four items
-                        ' print, followed by 5 blank lines. When the item count reaches NOI, no
+                        ' This runs UD.Value - Rows + 2 times. With NOI 10 and Rows 6, four items
+                        ' print, followed by 6 blank lines. When the item count reaches NOI, no
                         ' blank lines are added.
-                        For j As Integer = 0 To UD.Value - frm.grd.Rows
+                        For j As Integer = 0 To UD.Value - frm.grd.Rows + 1
                             _sw.WriteLine("")
                         Next
                     End If
@@ -530,7 +534,7 @@ Public Class frmLinePrint
                             If Tag = "</Condens" Then
                                 FinalLine = FinalLine.PadRight(StartTagPos + 1, " ")
                                 FinalLine = FinalLine.Substring(0, StartTagPos + 1)
-                                Dim BigFont As String = Chr(27) & Chr(16)
+                                Dim BigFont As String = Chr(18)
                                 FinalLine = FinalLine.Insert(StartTagPos, BigFont)
                             End If
                             If Tag = "<Outstanding" Then
@@ -595,6 +599,7 @@ Public Class frmLinePrint
             Dim _ESC As String = Convert.ToChar(27).ToString & "i"
             LP.AutoCut(frm.cboPrinter.Text, _ESC)
         Catch ex As Exception
+            If _sw IsNot Nothing Then _sw.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
