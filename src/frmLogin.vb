@@ -222,6 +222,7 @@ Public Class frmLogin
     End Sub
 
     Public Function LoginCheck() As Boolean
+        If cboCompany.SelectedItem Is Nothing Then Return False
         Dim CC As String = CType(cboCompany.SelectedItem, ValueDescriptionPair).Value
         Dim obj As New clsdbConnect("TPV" & CC)
         Dim bcheck As Boolean = obj.isExist("SELECT [UserID] FROM [tblUser] WHERE [UserName]='" & txtUserName.Text.Replace("'", "''") & "' AND [Password]='" & txtPassword.Text.Replace("'", "''") & "' AND [Active]='True'")
