@@ -321,12 +321,13 @@ Partial Public Class frmMain
             ' OpenSubKey returns Nothing if the key is absent, and the resulting exception is
             ' swallowed. These values change the regional formats for every program of the current
             ' user, not just this one.
-            Dim ReadKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Control Panel\International", True)
-            ReadKey.SetValue("sShortDate", "dd-MMM-yyyy")
-            ReadKey.SetValue("sLongDate", "dddd,dd,MMMM,yyyy")
-            ReadKey.SetValue("sTimeFormat", "hh:mm:ss tt")
-            ReadKey.SetValue("sShortTime", "hh:mm tt")
-            ReadKey.SetValue("sLongTime", "hh:mm:ss tt")
+            Using ReadKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Control Panel\International", True)
+                ReadKey.SetValue("sShortDate", "dd-MMM-yyyy")
+                ReadKey.SetValue("sLongDate", "dddd,dd,MMMM,yyyy")
+                ReadKey.SetValue("sTimeFormat", "hh:mm:ss tt")
+                ReadKey.SetValue("sShortTime", "hh:mm tt")
+                ReadKey.SetValue("sLongTime", "hh:mm:ss tt")
+            End Using
         Catch ex As Exception
 
         End Try
