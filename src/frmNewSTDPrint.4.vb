@@ -19,12 +19,14 @@ Partial Public Class frmNewSTDPrint
     ''' file already there. Any failure is shown to the user as a message box and is not rethrown.
     ''' </summary>
     Private Sub Save(sender As System.Object, e As System.EventArgs)
+        Dim TemplatePath As String = ""
+        Dim writer As Xml.XmlTextWriter = Nothing
         Try
             If Not Directory.Exists(Path) Then Directory.CreateDirectory(Path)
             ' frm is declared as Object, so VchType is resolved at run time. A form without that
             ' member fails here, before any file is opened.
-            Dim TemplatePath As String = Path & "\" & frm.VchType & "_" & PrintScheme & ".xml"
-            Dim writer As New Xml.XmlTextWriter(TemplatePath, System.Text.Encoding.UTF8)
+            TemplatePath = Path & "\" & frm.VchType & "_" & PrintScheme & ".xml"
+            writer = New Xml.XmlTextWriter(TemplatePath, System.Text.Encoding.UTF8)
             writer.WriteStartDocument(True)
             writer.Formatting = Xml.Formatting.Indented
             writer.Indentation = 2
@@ -284,6 +286,10 @@ Partial Public Class frmNewSTDPrint
             writer.Close()
             MessageBox.Show("The template has been Saved")
         Catch ex As Exception
+            If writer IsNot Nothing Then
+                writer.Close()
+                File.Delete(TemplatePath)
+            End If
             MessageBox.Show(ex.Message)
         End Try
     End Sub
