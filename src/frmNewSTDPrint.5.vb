@@ -43,8 +43,9 @@ Partial Public Class frmNewSTDPrint
                         HeaderFont = New System.Drawing.Font(C.Font.Name, C.Font.Size, FontStyle.Regular)
                         ' Only bold carries over from the designer label; other styles print as
                         ' regular.
-                        If C.Font.Bold = True Then HeaderFont = New System.Drawing.Font(C.Font.Name, C.Font.Size, FontStyle.Bold)
+                        If C.Font.Bold = True Then HeaderFont.Dispose() : HeaderFont = New System.Drawing.Font(C.Font.Name, C.Font.Size, FontStyle.Bold)
                         e.Graphics.DrawString(C.Text, HeaderFont, sbHeader, pf)
+                        HeaderFont.Dispose()
                     End If
                 End If
             End If
@@ -139,6 +140,7 @@ Partial Public Class frmNewSTDPrint
                         format.Alignment = StringAlignment.Center
                         format.LineAlignment = StringAlignment.Center
                         e.Graphics.DrawString(s, HeaderFont, Brushes.Black, MRect, format)
+                        format.Dispose()
                     Else
                         pf = New Point(MLeft, Y)
                         e.Graphics.DrawString(s, HeaderFont, Brushes.Black, pf)
@@ -444,7 +446,7 @@ Partial Public Class frmNewSTDPrint
                         ' ARate is the taxable value divided by quantity, rounded to GPriceRound
                         ' places but always shown with two decimals. For example, 250 / 3 prints
                         ' as 83.33.
-                        q = Math.Round(q / Val(frm.grd.Cell(LineCount, frm.Qty).Text), GPriceRound)
+                        If Val(frm.grd.Cell(LineCount, frm.Qty).Text) <> 0 Then q = Math.Round(q / Val(frm.grd.Cell(LineCount, frm.Qty).Text), GPriceRound) Else q = 0
                         Dim s As String = q.ToString("0.00")
 
                         If Alignment = "Right" Then
@@ -685,6 +687,8 @@ Partial Public Class frmNewSTDPrint
                         End If
                     End If
 
+                    format.Dispose()
+
                     ' The column's width is added whether or not anything was drawn, so blank
                     ' cells keep the columns aligned.
                     Left = Left + dgv.Columns.Item(BoxItem).Width
@@ -709,7 +713,7 @@ Partial Public Class frmNewSTDPrint
             ' against 900 - 300 = 600, so the break comes at Lines = 15. The test runs only after
             ' a whole row, wrapped lines included.
             If rdoFix.Checked = True Then
-                If Lines + 1 > Convert.ToInt32(UD.Value) Then PageChange = True
+                If Lines + 1 > Convert.ToInt32(UD.Value) AndAlso LineCount < frm.grd.Rows - 2 Then PageChange = True
             Else
                 Dim ItemBottom As Integer = OrginalTop + Lines * (HeaderFont.Height + HeaderMargin)
 
@@ -756,6 +760,9 @@ Partial Public Class frmNewSTDPrint
                     e.Graphics.DrawLine(oPen, e.MarginBounds.Left, Y, e.MarginBounds.Right, Y)
                 End If
 
+                HeaderFont.Dispose()
+                oPen.Dispose()
+                sbHeader.Dispose()
                 e.HasMorePages = True
                 Exit Sub
             End If
@@ -811,7 +818,7 @@ Partial Public Class frmNewSTDPrint
 
                             If dgv.Columns.Item(BoxItem).Name = GridColumn Then
                                 Dim s As String = "0.00"
-                                Dim Data As Boolean
+                                Dim Data As Boolean = False
 
                                 If GridColumn = "Qty" Then
                                     s = frm.lblQty.Text
@@ -886,6 +893,7 @@ Partial Public Class frmNewSTDPrint
                                     If Data = True Then
                                         e.Graphics.DrawString(s, HeaderFont, Brushes.Black, MRect, format)
                                     End If
+                                    format.Dispose()
                                 Else
                                     pf = New Point(MLeft1, Y)
 
@@ -953,6 +961,8 @@ Partial Public Class frmNewSTDPrint
             End If
         End If
 
+        HeaderFont.Dispose()
+
         Dim shwFoot As Boolean
         Dim fprintFoot As Boolean
 
@@ -970,8 +980,9 @@ Partial Public Class frmNewSTDPrint
                     If shwFoot = True Then
                         pf = New Point(C.Location.X, C.Location.Y)
                         HeaderFont = New System.Drawing.Font(C.Font.Name, C.Font.Size, FontStyle.Regular)
-                        If C.Font.Bold = True Then HeaderFont = New System.Drawing.Font(C.Font.Name, C.Font.Size, FontStyle.Bold)
+                        If C.Font.Bold = True Then HeaderFont.Dispose() : HeaderFont = New System.Drawing.Font(C.Font.Name, C.Font.Size, FontStyle.Bold)
                         e.Graphics.DrawString(C.Text, HeaderFont, sbHeader, pf)
+                        HeaderFont.Dispose()
                     End If
                 End If
             End If
@@ -998,5 +1009,8 @@ Partial Public Class frmNewSTDPrint
                 End If
             End If
         Next
+
+        oPen.Dispose()
+        sbHeader.Dispose()
     End Sub
 End Class
