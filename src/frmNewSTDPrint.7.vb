@@ -16,12 +16,9 @@ Partial Public Class frmNewSTDPrint
 
     Sub Print()
         Try
-            Dim Pdoc As New PrintDocument
-
-            Pdoc = PreparePrintDocument()
-
-            Pdoc.Print()
-            Pdoc.Dispose()
+            Using Pdoc As PrintDocument = PreparePrintDocument()
+                Pdoc.Print()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -63,7 +60,9 @@ Partial Public Class frmNewSTDPrint
 
             Q = Application.StartupPath & "//Resources//" & GCompanyCode & "//Logo.jpg"
             If File.Exists(Q) Then
+                Dim OldLogo As Image = CompanyLogo.BackgroundImage
                 CompanyLogo.BackgroundImage = Image.FromFile(Q)
+                If OldLogo IsNot Nothing Then OldLogo.Dispose()
             End If
 
             ' The footer logo follows the same order: the shared file first, then the company
@@ -461,21 +460,25 @@ Partial Public Class frmNewSTDPrint
 
     Private Sub pl_Paint(sender As Object, e As PaintEventArgs) Handles pl.Paint
         ' Create pen.
-        Dim blackPen As New Pen(Color.Black)
+        Using blackPen As New Pen(Color.Black)
+            Try
+                ' These values are read from the text boxes on every repaint. Non-numeric text there
+                ' makes Convert.ToInt32 throw, and the frame is then skipped for that repaint.
+                Dim x1 = Convert.ToInt32(txtMarginL.Text)
+                Dim y1 = Convert.ToInt32(txtMarginT.Text)
 
-        ' These values are read from the text boxes on every repaint. Non-numeric text there makes
-        ' Convert.ToInt32 throw during painting.
-        Dim x1 = Convert.ToInt32(txtMarginL.Text)
-        Dim y1 = Convert.ToInt32(txtMarginT.Text)
+                Dim w = Convert.ToInt32(txtMarginWidth.Text)
+                Dim H = Convert.ToInt32(txtMarginHeight.Text)
 
-        Dim w = Convert.ToInt32(txtMarginWidth.Text)
-        Dim H = Convert.ToInt32(txtMarginHeight.Text)
+                Dim h1 = y1 + Convert.ToInt32(txtHeaderHeight.Text)
+                Dim h2 = h1 + Convert.ToInt32(txtFooterHeight.Text)
 
-        Dim h1 = y1 + Convert.ToInt32(txtHeaderHeight.Text)
-        Dim h2 = h1 + Convert.ToInt32(txtFooterHeight.Text)
-
-        ' Draw rectangle to screen.
-        e.Graphics.DrawRectangle(blackPen, x1, y1, w, H)
+                ' Draw rectangle to screen.
+                e.Graphics.DrawRectangle(blackPen, x1, y1, w, H)
+            Catch ex As FormatException
+            Catch ex As OverflowException
+            End Try
+        End Using
     End Sub
 
     Private Sub btnPageUpdate_Click(sender As Object, e As EventArgs) Handles btnPageHeight.Click
