@@ -201,7 +201,7 @@ Public Class frmOffer
                 grd.Cell(grd.ActiveCell.Row, 4).SetFocus()
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
    
@@ -317,9 +317,7 @@ Public Class frmOffer
             If EditMode Then
                 'Deleting Details of Item Offer
                 strSQL = "DELETE FROM [tblItemOfferDetails] WHERE [VchId]=" & MVchId
-                If obj.ExecuteQuery(strSQL) = 0 Then
-                    blnError = True
-                End If
+                obj.ExecuteQuery(strSQL)
             End If
 
             For i As Integer = 1 To grd.Rows - 2
@@ -347,6 +345,8 @@ Public Class frmOffer
 
             Cursor = Cursors.Default
         Catch ex As Exception
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
+            Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
@@ -381,6 +381,7 @@ Public Class frmOffer
     Private Sub cboItem_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboItem.SelectedIndexChanged
 
         If cboItem.SelectedIndex = 0 Then txtItemName.Text = ""
+        If cboItem.SelectedIndex < 0 Then Exit Sub
         ' This runs for index 0 as well, looking up ItemID 0.
         Dim dt As DataTable = obj.GetDataTable("SELECT [ItemName] FROM [tblItemMaster] WHERE [ItemID]=" & CType(cboItem.SelectedItem, ValueDescriptionPair).Value, False)
         For Each dr As DataRow In dt.Rows
