@@ -130,10 +130,9 @@ Partial Public Class frmOpeningStock
                     m_Party = "<GENERAL SUPPLIER>"
 
                 Else
-                    ' The name must match a ledger, but the ID is taken from the selected combo
-                    ' item.
+                    ' The name must match a ledger, and the ID is taken from that ledger.
                     If obj.isExist("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & cboParty.Text.Replace("'", "''") & "'") = True Then
-                        m_LedID = DirectCast(cboParty.SelectedItem, ValueDescriptionPair).Value
+                        m_LedID = obj.getLedgerID(cboParty.Text)
                         m_Party = cboParty.Text
                     Else
                         MsgBox("Supplier does not exist;Create new supplier Press F3")
@@ -357,11 +356,15 @@ Partial Public Class frmOpeningStock
                     Call Bind()
                 Else
                     Trans.Rollback()
+                    Me.Cursor = Cursors.Default
+                    MsgBox("Voucher was not saved", MsgBoxStyle.Information)
                 End If
-                ' The background worker runs after both a commit and a rollback.
-                If GTSLive Then bwTSL.RunWorkerAsync()
+                ' The background worker runs after both a commit and a rollback, unless it is
+                ' still busy.
+                If GTSLive AndAlso Not bwTSL.IsBusy Then bwTSL.RunWorkerAsync()
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
+                If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
                 Me.Cursor = Cursors.Default
                 MsgBox(ex.Message, MsgBoxStyle.Information)
             End Try
