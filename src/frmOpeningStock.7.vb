@@ -16,6 +16,7 @@ Partial Public Class frmOpeningStock
         ' The output file is overwritten on each print. If the template file is missing, an empty
         ' file is still sent to the printer.
         Dim sOPStream As New StreamWriter("C:\TELRIZO\Data\BarcodePrint.txt")
+        Try
 
         If File.Exists(sTemplatepath) Then
             Dim StrMLine As String() = File.ReadAllLines(sTemplatepath)
@@ -82,6 +83,7 @@ Partial Public Class frmOpeningStock
                                 If Command = "<BCODE" Then
                                     '---END---
                                     'Replace Command With Value
+                                    LineData = LineData.PadRight(CmStartPos, " ")
                                     LineData = LineData.Substring(0, CmStartPos)
                                     LineData = LineData.Insert(CmStartPos, grd.Cell(k, 5).Text)
                                 End If
@@ -187,8 +189,10 @@ Partial Public Class frmOpeningStock
         End If
         ' The file is closed before printing so that all lines are flushed to disk when the
         ' printer reads it.
-        sOPStream.Close()
-        sOPStream.Dispose()
+        Finally
+            sOPStream.Close()
+            sOPStream.Dispose()
+        End Try
 
         Dim lp As New clsLinePrinter
         lp.BillPrint(cboPrinter.Text, "C:\TELRIZO\Data\BarcodePrint.txt")
@@ -250,7 +254,7 @@ Partial Public Class frmOpeningStock
         Catch ex As Exception
 
         End Try
-        lblTotal.Text = Val(lblNetAmt.Text) + Val(txtOtherExpense.Text) - Val(txtDiscount.Text)
+        lblTotal.Text = Val(lblNetAmt.Text) - Val(txtDiscount.Text) + Val(txtRoundOff.Text)
     End Sub
     Private Sub txtFrieghtCharge_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFreightCharge.KeyDown
         SetFocus(e)
@@ -465,7 +469,7 @@ Partial Public Class frmOpeningStock
         dtLedger = SQL.GetDataTable("SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER' OR [CS]='True'")
         dtCostCenter = SQL.GetDataTable("SELECT [CostCenterId],[CostCenter] FROM [tblCostCenter]")
         For Each Printer As String In PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(Printer)
+            cboPrinter.Invoke(Sub() cboPrinter.Items.Add(Printer))
         Next
     End Sub
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
