@@ -25,7 +25,7 @@ Public Class frmOrderReport
                         ' ValueDescriptionPair. The text test above must come first, or this cast
                         ' would fail on that entry.
                         contraFilter = " AND [LedgerID] =" & CType(cboParty.SelectedItem, ValueDescriptionPair).Value
-                        subTitle = "Order Report - Party Wise From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
+                        subTitle = "Order Report - Party Wise [" & cboParty.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     End If
                     ' cboStatus holds "<ALL>", "Processed" and "Pending". "<ALL>" leaves
                     ' processedFilter empty, so orders in both states are returned.
@@ -39,10 +39,10 @@ Public Class frmOrderReport
                         ' one cost center selected.
                         Dim costCenterFilter As String = " AND [tblSales].[CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                         vchtypeFilter = " AND [VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
-                        ' dtFrom and dtTo go into the SQL text through Date-to-String conversion
-                        ' in the current culture, so the database has to accept that date format.
+                        ' dtFrom and dtTo go into the SQL text as dd-MMM-yyyy HH:mm:ss
+                        ' text, which does not depend on the machine's day/month order.
                         StrSql = "SELECT [InvId],[InvDate] AS [Date],[InvNo],[MOP],[Party] AS [Customer],[Qty],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[NonTaxableAmt] AS [Non Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] " & _
-                                  " FROM  [tblSales] WHERE [Cancelled]='False' AND [InvDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & "' " & contraFilter & vchtypeFilter & costCenterFilter & processedFilter & " ORDER BY  [InvDate] DESC,[InvNo] DESC"
+                                  " FROM  [tblSales] WHERE [Cancelled]='False' AND [InvDate] BETWEEN '" & dtFrom.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND '" & dtTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & contraFilter & vchtypeFilter & costCenterFilter & processedFilter & " ORDER BY  [InvDate] DESC,[InvNo] DESC"
                     Else
                         Dim costCenterFilter As String = " AND [tblPurchase].[CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                         vchtypeFilter = " AND [VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
@@ -132,11 +132,11 @@ Public Class frmOrderReport
                     If CType(cboOrderType.SelectedItem, VTListItem3).ParentVoucher = "SalesOrder" Then
                         Dim costCenterFilter As String = " AND [tblSales].[CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                         vchtypeFilter = " AND [tblSales].[VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
-                        ' Rate is an unweighted AVG over lines, and Amount is SUM(Qty) times that
-                        ' average. For example, lines of 10 at 5 and 1 at 20 give Rate 12.5 and
-                        ' Amount 11 × 12.5 = 137.5, while the line totals add up to 70.
-                        StrSql = "SELECT [tblCategories].[Category],sum([tblSalesDetails].[Qty]) as Qty,avg([tblSalesDetails].[Rate]) as Rate,(sum([tblSalesDetails].[Qty]) * avg([tblSalesDetails].[Rate])) as Amount" & _
-                                    " FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblCategories] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].CategoryId=tblCategories.CategoryId and [tblSales].[InvDate] between '" & dtFrom & "' and '" & dtTo & "' and  [tblCategories].[CategoryID]=" & CType(cboCategory.SelectedItem, ValueDescriptionPair).Value & vchtypeFilter & costCenterFilter & " group by tblCategories.Category"
+                        ' Rate is an unweighted AVG over lines, and Amount is the sum of Qty times
+                        ' Rate per line. For example, lines of 10 at 5 and 1 at 20 give Rate 12.5
+                        ' and Amount 70.
+                        StrSql = "SELECT [tblCategories].[Category],sum([tblSalesDetails].[Qty]) as Qty,avg([tblSalesDetails].[Rate]) as Rate,sum([tblSalesDetails].[Qty] * [tblSalesDetails].[Rate]) as Amount" & _
+                                    " FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblCategories] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSales].[Cancelled]='False' and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].CategoryId=tblCategories.CategoryId and [tblSales].[InvDate] between '" & dtFrom & "' and '" & dtTo & "' and  [tblCategories].[CategoryID]=" & CType(cboCategory.SelectedItem, ValueDescriptionPair).Value & vchtypeFilter & costCenterFilter & " group by tblCategories.Category"
                     Else
                         Dim costCenterFilter As String = " AND [tblPurchase].[CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                         vchtypeFilter = " AND [tblPurchase].[VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
@@ -156,13 +156,15 @@ Public Class frmOrderReport
                         vchtypeFilter = " AND [tblSales].[VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
                         ' As with Category, a manufacturer must be picked from the list. Typed
                         ' text that matches no entry ends in the Catch.
-                        StrSql = "SELECT [tblMnf].[Mnf] as Manufacturer,sum([tblSalesDetails].[Qty]) as Qty,avg([tblSalesDetails].[Rate]) as Rate,(sum([tblSalesDetails].[Qty]) * avg([tblSalesDetails].[Rate])) as Amount FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblMnf] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].MnfId=tblMnf.MnfId and [tblSales].[InvDate] between '" & dtFrom & "' and '" & dtTo & "' and  [tblMnf].[MnfID]=" & CType(cboMnf.SelectedItem, ValueDescriptionPair).Value & vchtypeFilter & costCenterFilter & " group by tblMnf.Mnf"
+                        StrSql = "SELECT [tblMnf].[Mnf] as Manufacturer,sum([tblSalesDetails].[Qty]) as Qty,avg([tblSalesDetails].[Rate]) as Rate,sum([tblSalesDetails].[Qty] * [tblSalesDetails].[Rate]) as Amount FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblMnf] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSales].[Cancelled]='False' and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].MnfId=tblMnf.MnfId and [tblSales].[InvDate] between '" & dtFrom & "' and '" & dtTo & "' and  [tblMnf].[MnfID]=" & CType(cboMnf.SelectedItem, ValueDescriptionPair).Value & vchtypeFilter & costCenterFilter & " group by tblMnf.Mnf"
                     Else
                         Dim costCenterFilter As String = " AND [tblPurchase].[CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                         vchtypeFilter = " AND [tblPurchase].[VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
                         StrSql = "SELECT [tblMnf].[Mnf] as Manufacturer,sum([tblPurchaseDetails].[Qty]) as Qty,avg([tblPurchaseDetails].[PRate]) as Rate,(sum([tblPurchaseDetails].[Qty]) * avg([tblPurchaseDetails].[PRate])) as Amount FROM [tblPurchase],[tblPurchaseDetails],[tblItemMaster],[tblMnf] WHERE [tblPurchase].[VchID]=[tblPurchaseDetails].[VchID] and [tblPurchaseDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].MnfId=tblMnf.MnfId and [tblPurchase].[VchDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & "'" & vchtypeFilter & costCenterFilter & " AND [tblMnf].[MnfID]=" & CType(cboMnf.SelectedItem, ValueDescriptionPair).Value & " group by tblMnf.Mnf"
                     End If
                     rptWindow.LoadWindow(StrSql, subTitle, "1", "")
+                Case Else
+                    Exit Sub
             End Select
 
             ' The report opens as an MDI child of frmMain. Any failure above, whether a cast or a
@@ -172,6 +174,8 @@ Public Class frmOrderReport
             rptWindow.Activate()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Information)
+        Finally
+            If Not rptWindow.Visible Then rptWindow.Dispose()
         End Try
     End Sub
 
@@ -388,7 +392,7 @@ Public Class frmOrderReport
 
     Private Sub bw_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
-            Dim bwErr As String = e.Error.Message
+            If e.Error IsNot Nothing Then MsgBox(e.Error.Message, MsgBoxStyle.Information)
         Catch ex As Exception
         End Try
 
