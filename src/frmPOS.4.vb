@@ -269,10 +269,10 @@ Partial Public Class frmPOS
                     grd.Cell(grd.Rows - 1, Qty).Text = "1"
                     grd.Cell(grd.Rows - 1, Qty).SetFocus()
                     Windows.Forms.Application.DoEvents()
-                    ' A new blank entry row is appended only if focus is still on the last row
+                    ' A new blank entry row is appended if the item's row is still the last row
                     ' after pending events have run.
-                    If grd.ActiveCell.Row = grd.Rows - 1 Then grd.Rows = grd.Rows + 1
-                    Calculation(grd.Rows - 2)
+                    If ir = grd.Rows - 1 Then grd.Rows = grd.Rows + 1
+                    Calculation(ir)
                     ' Stock on hand is everything in minus everything out, free quantities
                     ' included, for the selected cost center only.
                     lblSOH.Text = Math.Round(obj.QOH("SELECT SUM([QtyIN]- [QtyOut]+[FreeQtyIN]- [FreeQtyOut]) AS Balance FROM [tblStockHistory] WHERE [CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & " AND [ItemId]=" & ItemID), GQtyRound).ToString(FixQFormat)
@@ -296,7 +296,7 @@ Partial Public Class frmPOS
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
     ''' <summary>
@@ -355,7 +355,7 @@ Partial Public Class frmPOS
             grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
             ItemLoad(_ID)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
     ''' <summary>
