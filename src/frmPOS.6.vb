@@ -126,10 +126,11 @@ Partial Public Class frmPOS
                             LedgerId = 100
                             Party = "<GENERAL CUSTOMER>"
                         Else
-                            ' The name is looked up in the ledger table, but the id is taken from
-                            ' the selected combo item, so both must refer to the same ledger.
-                            If obj.isExist("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & Replace(cboParty.Text, "'", "''") & "'") = True Then
-                                LedgerId = CType(cboParty.SelectedItem, ValueDescriptionPair).Value
+                            ' The name is looked up in the ledger table, and the id is taken from
+                            ' the combo item whose text matches that name.
+                            Dim PartyIndex As Integer = cboParty.FindStringExact(cboParty.Text)
+                            If obj.isExist("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & Replace(cboParty.Text, "'", "''") & "'") = True AndAlso PartyIndex >= 0 Then
+                                LedgerId = CType(cboParty.Items(PartyIndex), ValueDescriptionPair).Value
                                 Party = cboParty.Text
                             Else
                                 If cboMOP.Text = "Credit" Then
@@ -222,7 +223,7 @@ Partial Public Class frmPOS
                         "',[TaxableAmt] =" & Val(lblTaxableAmt.Text) & " ,[NonTaxableAmt] = " & Val(lblNonTaxAmt.Text) & _
                         ",[ItemDiscount] =" & Val(lblItemDiscount.Text) & ",[Narration] ='" & Replace(txtNarration.Text, "'", "''") & "'" & _
                         ",[RoundOff] =" & Val(txtRoundOff.Text) & ",[Amount] =" & Val(lblAmount.Text) & ",[Cash]=" & Val(lblCash.Text) &
-                        ",[CardAmount]=" & Val(lblCardAmount.Text) & ",[Balance]=" & Val(lblBalance.Text) &
+                        ",[CardAmount]=" & Val(lblCardAmount.Text) & ",[UPIAmount]=" & Val(lblUPIAmount.Text) & ",[Balance]=" & Val(lblBalance.Text) &
                         ",[BankLedgerId]=" & Val(lblBankLedger.Tag) & ",[BankLedger]='" & Replace(lblBankLedger.Text, "'", "''") &
                         "',[PayMethod]='" & Replace(lblPayMethod.Text, "'", "''") & "'" & ",[Address]='" & Replace(txtAddress.Text, "'", "''") & "',[MobileNo]='" & Replace(txtMobileNo.Text, "'", "''") & "',[CardScheme]='" & Replace(cboCardScheme.Text, "'", "''") & "',[Sync]='False' WHERE [InvId]=" & RefId
                             strSql = strSql & detail & vbCrLf
@@ -276,7 +277,7 @@ Partial Public Class frmPOS
                         "[CostCenterId],[CostCenter],[CounterId],[Counter],[TaxableAmt],[NonTaxableAmt],[ReceiptId],[ReceiptAmt],[Narration]," &
                         "[Cash],[CardAmount],[Balance],[BankLedgerId],[BankLedger],[UPIAmount],[PayMethod],[Address],[MobileNo],[CardScheme],[Sync],[UserId],[Date],[Processed])" &
                         " VALUES (" & RefId & ",'" & Replace(txtInvNo.Text, "'", "''") & "'," & Vchno & ",'" & vchDate & "'," & VchTypeID & ",'" & Replace(VchType, "'", "''") & "','" & Replace(ParentVoucher, "'", "''") & "','" & Replace(cboMOP.Text, "'", "''") & "','" & Replace(cboTaxType.Text, "'", "''") & "','<NA>'," & LedgerId & ",'" & Replace(Party, "'", "''") & "'," &
-                        "0,'None',0,'<NONE>'," & Val(lblQty.Text) & "," & Val(lblFree.Text) & "," & Val(txtDisPer.Text) & "," & Val(txtDiscount.Text) & "," & Val(lblTaxAmt.Text) & "," & Val(lblGrossAmt.Text) & "," &
+                        "0,'None'," & PriceListId & ",'" & Replace(PriceList, "'", "''") & "'," & Val(lblQty.Text) & "," & Val(lblFree.Text) & "," & Val(txtDisPer.Text) & "," & Val(txtDiscount.Text) & "," & Val(lblTaxAmt.Text) & "," & Val(lblGrossAmt.Text) & "," &
                         Val(lblItemDiscount.Text) & "," & Val(lblNetAmt.Text) & "," & Val(lblTotal.Text) & "," & Val(txtRoundOff.Text) & "," & Val(lblAmount.Text) & ",'False'," & Val(txtOtherExpense.Text) & ",'" & Replace(cboSalesMan.Text, "'", "''") & "'," &
                         CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboCostCenter.Text, "'", "''") & "'," & CType(cboCounter.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboCounter.Text, "'", "''") & "'," &
                         Val(lblTaxableAmt.Text) & "," & Val(lblNonTaxAmt.Text) & ",0,0,'" & Replace(txtNarration.Text, "'", "''") & "'," & Val(lblCash.Text) & "," & Val(lblCardAmount.Text) & "," & Val(lblBalance.Text) &
@@ -393,6 +394,7 @@ Partial Public Class frmPOS
 
                             End If
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Information)
 
                         End Try
 
@@ -411,6 +413,7 @@ Partial Public Class frmPOS
                         End If
                         Me.Cursor = Cursors.Default
                     Catch ex As Exception
+                        Me.Cursor = Cursors.Default
                         MsgBox(ex.Message, MsgBoxStyle.Information)
                     End Try
                     ' This line is reached after both a success and a caught exception, so Savings
