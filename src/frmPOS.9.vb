@@ -228,16 +228,20 @@ Partial Public Class frmPOS
                     Dim BCList() As String = BCode.Split(" ")
                     For Each codStr As String In BCList
                         BCode = codStr
+                        If BCode.Length < groAmt Then Continue For
+                        Dim SegMatched As Boolean = False
                         If BCode.Substring(0, 3) = GWeightPrefix Then  'Weighing Machine code
                             FinalCode = BCode.Substring(3, 4)
                             Wt = BCode.Substring(7, 2) & "." & BCode.Substring(9, 3)
+                            SegMatched = True
                         End If
 
                         If BCode.Substring(0, 3) = GPcsPrefix Then  'Item Production Info Code
                             FinalCode = BCode.Substring(3, 4)
                             Wt = BCode.Substring(7, 5)
+                            SegMatched = True
                         End If
-                        BachLoad(FinalCode, WFlag, Wt)
+                        If SegMatched Then BachLoad(FinalCode, WFlag, Wt)
                     Next
                 End If
             End If
@@ -330,7 +334,7 @@ Partial Public Class frmPOS
         AccessControl()  'Set All Access Control
 
         For Each PName As String In PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(PName)
+            Me.Invoke(New MethodInvoker(Sub() cboPrinter.Items.Add(PName)))
         Next
 
     End Sub
