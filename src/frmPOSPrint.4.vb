@@ -109,7 +109,7 @@ Partial Public Class frmPOSPrint
             pl.Size = New Size(intPaperWidth, intPageHeight)
             Dim LctnPoint As New Point(0, intHeaderH)
             dgv.Location = LctnPoint
-            dgv.Width = Me.Right - 3
+            dgv.Width = Me.Width - 3
 
             ' Val returns 0 for bad text, and a zero font size throws.
             dgv.ColumnHeadersDefaultCellStyle.Font = New Font(cboItemFont.Text, Val(txtItemSize.Text))
