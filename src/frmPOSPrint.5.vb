@@ -44,9 +44,11 @@ Partial Public Class frmPOSPrint
                             ' are dropped.
                             Dim fn As New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Regular)
                             If ctl.Font.Bold = True Then
+                                fn.Dispose()
                                 fn = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Bold)
                             End If
                             e.Graphics.DrawString(ctl.Text, fn, Bm, pt)
+                            fn.Dispose()
                         End If
                     End If
                 End If
@@ -138,6 +140,7 @@ Partial Public Class frmPOSPrint
                             stringFomat.Alignment = StringAlignment.Center
                             stringFomat.LineAlignment = StringAlignment.Center
                             e.Graphics.DrawString(Txt, df, Brushes.Black, rect, stringFomat)
+                            stringFomat.Dispose()
                         Else
                             Dim pt As New Point(Width1, Y)
                             e.Graphics.DrawString(Txt, df, Brushes.Black, pt)
@@ -479,6 +482,7 @@ Partial Public Class frmPOSPrint
                                 e.Graphics.DrawString(CellValue1, df, Brushes.Black, pt)
                             End If
                         End If
+                        stringFomat.Dispose()
                         xColumn = xColumn + dgv.Columns(CellValue).Width
                     End If
                 Next
@@ -569,6 +573,7 @@ Partial Public Class frmPOSPrint
                                         stringFomat.Alignment = StringAlignment.Center
                                         stringFomat.LineAlignment = StringAlignment.Center
                                         e.Graphics.DrawString(formatedValue, df, Brushes.Black, rect, stringFomat)
+                                        stringFomat.Dispose()
                                     Else
                                         Dim pt As New Point(Width1, Y)
                                         e.Graphics.DrawString(formatedValue, df, Brushes.Black, pt)
@@ -639,9 +644,11 @@ Partial Public Class frmPOSPrint
                             Dim pt = New Point(loc.X, Y + mVariableYPos)
                             Dim fn As New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Regular)
                             If ctl.Font.Bold = True Then
+                                fn.Dispose()
                                 fn = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Bold)
                             End If
                             e.Graphics.DrawString(ctl.Text, fn, Bm, pt)
+                            fn.Dispose()
                         End If
                     End If
                 End If
@@ -675,6 +682,9 @@ Partial Public Class frmPOSPrint
                     End If
                 End If
             Next
+            p.Dispose()
+            Bm.Dispose()
+            df.Dispose()
         Catch ex As Exception
             ' Any exception stops drawing where it happened. What was already drawn stays on the
             ' page, and only the message is shown.
