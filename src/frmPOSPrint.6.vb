@@ -215,13 +215,16 @@ Partial Public Class frmPOSPrint
         Try
             ' The shared logo is loaded first, and the company-specific logo then replaces it when
             ' present. Image.FromFile keeps the file locked while the image is in use.
+            Dim SharedLogo As Image = Nothing
             Dim LogoPath As String = Application.StartupPath + "//Resources//Logo.jpg"
             If File.Exists(LogoPath) Then
-                Me.CompanyLogo.BackgroundImage = Image.FromFile(LogoPath)
+                SharedLogo = Image.FromFile(LogoPath)
+                Me.CompanyLogo.BackgroundImage = SharedLogo
             End If
             LogoPath = Application.StartupPath + "//Resources//" + GCompanyCode + "//Logo.jpg"
             If File.Exists(LogoPath) Then
                 Me.CompanyLogo.BackgroundImage = Image.FromFile(LogoPath)
+                If SharedLogo IsNot Nothing Then SharedLogo.Dispose()
             End If
 
         Catch ex As Exception
