@@ -470,6 +470,7 @@ Partial Public Class frmPOSPrint
                     ' logo is released first and File.Copy below can overwrite Logo.jpg. Any
                     ' failure here, such as no image being set yet, is ignored.
                     CompanyLogo.BackgroundImage.Dispose()
+                    CompanyLogo.BackgroundImage = Nothing
                 Catch ex As Exception
                 End Try
                 Dim logoFileName As String = System.IO.Path.GetFileName(txtPath.Text)
