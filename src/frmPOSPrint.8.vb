@@ -14,15 +14,16 @@ Partial Public Class frmPOSPrint
     ''' that order. Any error is shown in a message box and is not rethrown.
     ''' </summary>
     Public Sub Save()
+        Dim wr As Xml.XmlTextWriter = Nothing
+        Dim doc As String = ""
         Try
-            Dim doc As String
 
             If Not IO.Directory.Exists(Path) Then IO.Directory.CreateDirectory(Path)
             ' There is one file per voucher type and print scheme, and XmlTextWriter truncates an
             ' existing file, so saving again replaces it.
             doc = Path & "\" & frm.VchType & "_" & PrintScheme & ".xml"
 
-            Dim wr As New Xml.XmlTextWriter(doc, System.Text.Encoding.UTF8) With {.Formatting = Xml.Formatting.Indented, .Indentation = 2}
+            wr = New Xml.XmlTextWriter(doc, System.Text.Encoding.UTF8) With {.Formatting = Xml.Formatting.Indented, .Indentation = 2}
             ' True adds standalone="yes" to the XML declaration.
             wr.WriteStartDocument(True)
             wr.WriteStartElement("WindowsPrint")
@@ -272,6 +273,10 @@ Partial Public Class frmPOSPrint
             MessageBox.Show("The template has been Saved")
 
         Catch ex As Exception
+            If wr IsNot Nothing Then
+                wr.Close()
+                IO.File.Delete(doc)
+            End If
             MessageBox.Show(ex.Message)
         End Try
     End Sub
