@@ -84,7 +84,7 @@ Public Class frmPacking
         Else
             If CheckPermission("Pack", 1) = False Then Exit Sub
         End If
-        Dim Error_Find As Boolean, IsZero As Boolean, IsItemAvail As Boolean
+        Dim Error_Find As Boolean, IsZero As Boolean, IsItemAvail As Boolean, InTrans As Boolean
         ' Row 0 is the header and the last row is always left blank for entry, so fewer than 3
         ' rows means no component rows exist.
         If grd.Rows < 3 Then
@@ -105,13 +105,14 @@ Public Class frmPacking
             MsgBox("Select Items Propertly", MsgBoxStyle.OkOnly)
             Exit Sub
         End If
-        If CStr(cboItemCode.Text) = "-- Select --" Then
+        If CStr(cboItemCode.Text) = "-- Select --" OrElse cboItemCode.SelectedItem Is Nothing Then
             MsgBox("Please Choose Packed Item", MsgBoxStyle.OkOnly)
             Exit Sub
         End If
         Try
             Me.Cursor = Cursors.WaitCursor
             Trans = cn.BeginTransaction()
+            InTrans = True
 
             Dim index As Integer, sSQL As String
             If EditMode = True Then
@@ -147,16 +148,21 @@ Public Class frmPacking
             Next
             If Error_Find = False Then
                 Trans.Commit()
+                InTrans = False
                 ' After a successful save the form goes back to new-entry mode, so the next save
                 ' inserts a new pack.
                 EditMode = False
                 NewEntry()
             Else
                 Trans.Rollback()
+                InTrans = False
+                MsgBox("Pack was not saved", MsgBoxStyle.Information)
             End If
-            Me.Cursor = Cursors.Default
         Catch ex As Exception
+            If InTrans Then Trans.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Information)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     '-------------------------------------------------------------------
