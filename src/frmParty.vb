@@ -325,7 +325,7 @@ Public Class frmParty
                 VoucherInsertOPD(LId, VchDate, CostCenterNo, SManId, Val(grd.Cell(i, Dr).Text), Val(grd.Cell(i, Cr).Text))
             Next
             ' A zero or negative single amount posts no voucher.
-            If Val(txtOpBalance.Text) > 0 Then
+            If Val(txtOpBalance.Text) > 0 And chkCOP.Checked = False Then
                 If Ret <> 0 Then VoucherInsert(LId)
             End If
             If Ret <> 0 Then
@@ -543,6 +543,12 @@ Public Class frmParty
             ' loaded.
             cboPriceList.Items.Insert(0, "<NONE>")
             cboPriceList.SelectedIndex = 0
+            If EditMode Then
+                ' In edit mode the stored price list is selected again once the list is filled,
+                ' where the list holds it.
+                Dim PriceList As String = clsdbConnect.Command(cn, "SELECT [PriceList] FROM [tblLedger] WHERE [LedgerID]=@p0", RefId).ExecuteScalar().ToString
+                If cboPriceList.FindStringExact(PriceList) >= 0 Then cboPriceList.SelectedIndex = cboPriceList.FindStringExact(PriceList)
+            End If
             cboPriceList.Enabled = GPriceList
             txtName.AutoCompleteCustomSource = acsLM
         End If
