@@ -62,7 +62,7 @@ Public Class frmPayrollStatement
             Dim adp As New clsdbConnect("")
             ' The from date is cut to midnight, while the to date keeps the picker's time of day;
             ' BETWEEN includes both bounds.
-            Dim SqlStr As String = "SELECT [VchDate] AS [Salary Date],[EmpName] AS [Employee],[Salary],[WorkingDays],[Incentive],[Allowance],[ExtraLeave],[SalaryAdvance],[DeductedSalary],[BalanceSalary]  FROM [tblPayroll],[tblPayrollVoucher] WHERE [tblPayroll].[VchId]=[tblPayrollVoucher].[VchId] AND [VchDate] BETWEEN '" & Me.dtpFromDate.Value.Date & "' AND '" & Me.dtpToDate.Value & "' ORDER BY [VchDate]"
+            Dim SqlStr As String = "SELECT [VchDate] AS [Salary Date],[EmpName] AS [Employee],[Salary],[WorkingDays],[Incentive],[Allowance],[ExtraLeave],[SalaryAdvance],[DeductedSalary],[BalanceSalary]  FROM [tblPayroll],[tblPayrollVoucher] WHERE [tblPayroll].[VchId]=[tblPayrollVoucher].[VchId] AND [VchDate] BETWEEN '" & Me.dtpFromDate.Value.Date.ToString("dd-MMM-yyyy") & "' AND '" & Me.dtpToDate.Value.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchDate]"
             Dim dt As DataTable
             dt = adp.GetDataTable(SqlStr, False)
             Me.grd.DataSource = dt
