@@ -22,7 +22,7 @@ Public Class frmPointReport
                                 " GROUP BY [VchId],[VchDate],[VchNo] ORDER BY [VchDate],[VchId]"
             Dim ds As DataSet = db.ExcuteSelectQuery(sql, False)
             grd.DataSource = ds.Tables(0)
-            For intCol As Integer = 1 To ds.Tables(0).Columns.Count - 1
+            For intCol As Integer = 1 To ds.Tables(0).Columns.Count
                 grd.Column(intCol).Locked = True
             Next
             ' Grid column 1 holds VchId, so columns 4 to 6 are Credit Point, Debit Point and
@@ -92,7 +92,7 @@ Public Class frmPointReport
         grd.PageSetup.CenterHorizontally = True
         grd.PageSetup.PrintFixedRow = True
         grd.PageSetup.PrintGridLines = True
-        Dim pSiae As New System.Drawing.Printing.PaperSize("A4", 595, 842)
+        Dim pSiae As New System.Drawing.Printing.PaperSize("A4", 827, 1169)
         grd.PageSetup.PaperSize = pSiae
 
     End Sub
