@@ -288,7 +288,7 @@ Public Class frmProduction
     End Sub
     Public Sub GroupItemLoad(ByVal ItemId As Integer, ByVal SRow As Integer)
         Dim strText As String = "SELECT [GroupItemId] FROM [tblGroupItem] WHERE [ItemId]=" & ItemId
-        dt = obj.GetDataTable(strText, False)
+        Dim dt As DataTable = obj.GetDataTable(strText, False)
         Dim vGroupItemId As Integer = 0, Gflag As Boolean = False
         For Each dr As DataRow In dt.Rows
             vGroupItemId = dr("GroupItemId").ToString
@@ -378,6 +378,7 @@ Public Class frmProduction
                 For row As Integer = 1 To grdRM.Rows - 2
                     If Val(grdRM.Cell(row, PId).Text) = RQ Then
                         grdRM.Cell(row, Qty).Text = Val(grdRM.Cell(row, fPId).Text) * Val(grdFG.Cell(e, Qty).Text)
+                        CalculationP(row)
                     End If
                 Next
             End If
@@ -515,13 +516,13 @@ Public Class frmProduction
                 If EditMode Then
                     vchid = RefId
                     strQuery = "UPDATE [tblProduction]SET [VchNo] ='" &
-                        txtVchNo.Text & "',[VchDate] = '" & dtpDate.Value.Date & "',[QtyIN]=" & Val(lblQtyIn.Text) & ",[QtyOut]=" & Val(lblQtyOut.Text) & ",[Amount] = " & Val(lblTotal.Text) & ",[Narration] = '" & Replace(txtNarration.Text, "'", "''") & "',[SalesMan] ='" & cboSalesMan.Text & "',[SalesManId] =" & CType(cboSalesMan.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",[CostCenterId]=" & CType(cboCostCenter.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",[CostCenter]='" & cboCostCenter.Text & "'" & " WHERE [VchId] = " & RefId
+                        Replace(txtVchNo.Text, "'", "''") & "',[VchDate] = '" & dtpDate.Value.Date & "',[QtyIN]=" & Val(lblQtyIn.Text) & ",[QtyOut]=" & Val(lblQtyOut.Text) & ",[Amount] = " & Val(lblTotal.Text) & ",[Narration] = '" & Replace(txtNarration.Text, "'", "''") & "',[SalesMan] ='" & Replace(cboSalesMan.Text, "'", "''") & "',[SalesManId] =" & CType(cboSalesMan.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",[CostCenterId]=" & CType(cboCostCenter.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",[CostCenter]='" & Replace(cboCostCenter.Text, "'", "''") & "'" & " WHERE [VchId] = " & RefId
 
                 Else
                     vchid = obj.GetMaxID("VchId", "tblProduction")
                     AN = obj.GetVchID("AN", "tblProduction", VchType)
                     strQuery = "INSERT INTO [tblProduction] ([VchId],[VchNo],[AN],[VchDate],[VchTypeID],[VchType],[ParentVoucher],[QtyIN],[QtyOut],[Amount],[Narration],[SalesManId],[SalesMan],[CostCenterId],[CostCenter],[UserId],[Date]) VALUES  (" &
-                            vchid & ",'" & txtVchNo.Text & "'," & AN & ",'" & dtpDate.Value.Date & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "'," & Val(lblQtyIn.Text) & "," & Val(lblQtyOut.Text) & "," & Val(lblTotal.Text) & ",'" & Replace(txtNarration.Text, "'", "''") & "'," & CType(cboSalesMan.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",'" & cboSalesMan.Text & "'," & CType(cboCostCenter.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",'" & cboCostCenter.Text & "'," & UserId & ",'" & Date.Now & "')"
+                            vchid & ",'" & Replace(txtVchNo.Text, "'", "''") & "'," & AN & ",'" & dtpDate.Value.Date & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "'," & Val(lblQtyIn.Text) & "," & Val(lblQtyOut.Text) & "," & Val(lblTotal.Text) & ",'" & Replace(txtNarration.Text, "'", "''") & "'," & CType(cboSalesMan.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",'" & Replace(cboSalesMan.Text, "'", "''") & "'," & CType(cboCostCenter.SelectedItem, mdlMain.ValueDescriptionPair).Value & ",'" & Replace(cboCostCenter.Text, "'", "''") & "'," & UserId & ",'" & Date.Now & "')"
 
                 End If
                 If obj.ExecuteQuery(strQuery) = 0 Then blnFlag = True
@@ -585,6 +586,7 @@ Public Class frmProduction
                 Cursor = Cursors.Default
             Catch ex As Exception
                 Cursor = Cursors.Default
+                If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
                 MsgBox(ex.Message, MsgBoxStyle.Information)
             End Try
         End If
@@ -647,8 +649,8 @@ Public Class frmProduction
     End Sub
     Public Sub SaveWindow()
         Try
-            SaveSetting("TPV", "Production", "ICo", grdFG.Column(ICo).Width)
-            SaveSetting("TPV", "Production", "INa", grdFG.Column(INa).Width)
+            SaveSetting("TPV", "Production", "ICo", grdFG.Column(fICo).Width)
+            SaveSetting("TPV", "Production", "INa", grdFG.Column(fINa).Width)
             SaveSetting("TPV", "Production", "Qty", grdFG.Column(Qty).Width)
             SaveSetting("TPV", "Production", "MRP", grdFG.Column(MRP).Width)
             SaveSetting("TPV", "Production", "Amt", grdFG.Column(Amt).Width)
@@ -689,6 +691,7 @@ Public Class frmProduction
         Dim TemplateTxt As String = Application.StartupPath & "\Resources\BarcodeTemplate.ini"
         If Not Directory.Exists("C:/TSDATA/Data") Then Directory.CreateDirectory("C:/TSDATA/Data")
         Dim sw As New StreamWriter("C:\TSDATA\Data\BarcodePrint.txt")
+        Try
         If File.Exists(TemplateTxt) Then
             Dim strTxt() As String = File.ReadAllLines(TemplateTxt)
             For row As Integer = 1 To grdFG.Rows - 2
@@ -711,6 +714,7 @@ Public Class frmProduction
                                 template = template.Insert(sPos, grdFG.Cell(row, fINa).Text)
                             End If
                             If spl = "<BCODE" Then
+                                template = template.PadRight(sPos, " ")
                                 template = template.Substring(0, sPos)
                                 template = template.Insert(sPos, grdFG.Cell(row, fBCo).Text)
                             End If
@@ -750,7 +754,9 @@ Public Class frmProduction
                 Next
             Next
         End If
+        Finally
         sw.Close() : sw.Dispose()
+        End Try
         Dim oLPT As New clsLinePrinter
         oLPT.BillPrint(cboPrinter.Text, "C:\TSDATA\Data\BarcodePrint.txt")
     End Sub
@@ -774,9 +780,9 @@ Public Class frmProduction
     Private Sub ResetMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetMenuItem.Click
         Try
             SaveSetting("TPV", "Production", "ICo", 200)
-            grdFG.Column(ICo).Width = 200
+            grdFG.Column(fICo).Width = 200
             SaveSetting("TPV", "Production", "INa", 150)
-            grdFG.Column(INa).Width = 150
+            grdFG.Column(fINa).Width = 150
             SaveSetting("TPV", "Production", "Qty", 80)
             grdFG.Column(Qty).Width = 80
             SaveSetting("TPV", "Production", "MRP", 80)
