@@ -18,8 +18,10 @@ Partial Public Class frmPurchase
         ' the empty Catch skips it, and the outstanding amount stays 0.
         For Each dr As DataRow In dt.Rows
             Try
-                ' The absolute value counts a debit-side balance as outstanding as well.
-                dblOSAmt += Math.Abs(Val(dr("Balance")))
+                ' These are the rows whose contra ledger is the supplier, so the Balance is
+                ' negative while money is owed. A debit-side balance (an advance) lowers the
+                ' outstanding amount.
+                dblOSAmt -= Val(dr("Balance"))
             Catch ex As Exception
             End Try
         Next
@@ -176,8 +178,8 @@ Partial Public Class frmPurchase
                     Dim fc As Double = (Val(txtFreightCharge.Text) / dblGross) * Val(grd.Cell(i, PRat).Text)
                     Dim cd As Double = (Val(txtCustomsDuty.Text) / dblGross) * Val(grd.Cell(i, PRat).Text)
                     Dim co As Double = (Val(txtCostFactor.Text) / dblGross) * Val(grd.Cell(i, PRat).Text)
-                    ' This path also adds the row's TaxAmt divided by column 8 to the cost rate.
-                    grd.Cell(i, CRat).Text = Math.Round(Val(grd.Cell(i, PRat).Text) + (Val(grd.Cell(i, TaxAmt).Text) / Val(grd.Cell(i, 8).Text)) + ot + fc + cd - od + co, GPriceRound).ToString("0.00")
+                    ' The cost rate is worked out the same way as in the other expense handler.
+                    grd.Cell(i, CRat).Text = Math.Round(Val(grd.Cell(i, PRat).Text) + ot + fc + cd - od + co, GPriceRound).ToString("0.00")
                 Else
                     ' With no positive gross amount there is nothing to share by, so every cost
                     ' rate is set to 0.
