@@ -81,6 +81,7 @@ Partial Public Class frmPurchase
         ' created empty and sent to the printer.
         Dim FileWrite As New StreamWriter("C:\TSDATA\Data\BarcodePrint.txt")
         Dim BarLine As clsLinePrinter
+        Try
         If File.Exists(strTxt) Then
             Dim Strarray() = File.ReadAllLines(strTxt)
             ' Item rows run from 1 to Rows - 2, so row 0 and the last grid row are skipped.
@@ -135,9 +136,9 @@ Partial Public Class frmPurchase
                                     strL = strL.Insert(valStart, grd.Cell(i, 3).Text)
                                 End If
                                 If strER = "<BCODE" Then
-                                    ' Unlike the other tags, there is no padding or trailing space
-                                    ' here, so strL must already be at least valStart characters
-                                    ' long or Substring throws.
+                                    ' Unlike the other tags, no trailing space is kept here: strL
+                                    ' is padded and cut to valStart characters.
+                                    strL = strL.PadRight(valStart, " ")
                                     strL = strL.Substring(0, valStart)
                                     strL = strL.Insert(valStart, grd.Cell(i, 6).Text)
                                 End If
@@ -236,9 +237,11 @@ Partial Public Class frmPurchase
                 End If
             Next
         End If
+        Finally
         ' The file must be closed before BillPrint reads it.
         FileWrite.Close()
         FileWrite.Dispose()
+        End Try
         BarLine = New clsLinePrinter()
         BarLine.BillPrint(cboBarcodePrinter.Text, "C:\TSDATA\Data\BarcodePrint.txt")
 
@@ -296,9 +299,10 @@ Partial Public Class frmPurchase
                     Dim tmpD As Double = Val(txtDiscount.Text) / tmr * Val(grd.Cell(i, PRat).Text)
                     Dim tmpR As Double = Val(txtFreightCharge.Text) / tmr * Val(grd.Cell(i, PRat).Text)
                     Dim tmpC As Double = Val(txtCustomsDuty.Text) / tmr * Val(grd.Cell(i, PRat).Text)
+                    Dim tmpF As Double = Val(txtCostFactor.Text) / tmr * Val(grd.Cell(i, PRat).Text)
 
-                    ' The cost factor share is not added in this handler.
-                    grd.Cell(i, CRat).Text = (Math.Round(Val(grd.Cell(i, PRat).Text) + Val(grd.Cell(i, TaxAmt).Text) / Val(grd.Cell(i, 8).Text) + tmpO + tmpR + tmpC - tmpD, GPriceRound)).ToString("0.00")
+                    ' The cost rate is worked out the same way as in the other handlers.
+                    grd.Cell(i, CRat).Text = (Math.Round(Val(grd.Cell(i, PRat).Text) + tmpO + tmpR + tmpC - tmpD + tmpF, GPriceRound)).ToString("0.00")
                 Else
                     grd.Cell(i, CRat).Text = 0
                 End If
@@ -306,8 +310,10 @@ Partial Public Class frmPurchase
         Catch ex As Exception
 
         End Try
-        ' This total adds other expense unconditionally and skips round-off and rounding.
-        lblTotal.Text = Val(lblNetAmt.Text) + Val(txtOtherExpense.Text) - Val(txtDiscount.Text)
+        ' This total is computed the same way as in the freight handler.
+        lblTotal.Text = Val(lblNetAmt.Text) - Val(txtDiscount.Text) + Val(txtRoundOff.Text)
+        If GIncludeExpense Then lblTotal.Text = Val(lblTotal.Text) + Val(txtOtherExpense.Text) + Val(txtFreightCharge.Text)
+        lblTotal.Text = Math.Round(Val(lblTotal.Text), GBillAmountRound).ToString(FixBFormat)
     End Sub
     Private Sub txtFrieghtCharge_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFreightCharge.KeyDown
         SetFocus(e)
@@ -317,6 +323,7 @@ Partial Public Class frmPurchase
     End Sub
     Private Sub btnNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNext.Click
         ' dtVoucher column 0 holds the id used for loading, and column 1 holds the text shown.
+        If RowIndex = dtVoucher.Rows.Count - 1 Then Exit Sub
         If RowIndex < dtVoucher.Rows.Count - 1 Then
             RowIndex = RowIndex + 1
             txt.Text = dtVoucher.Rows(RowIndex).Item(1).ToString
