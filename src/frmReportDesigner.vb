@@ -191,7 +191,7 @@ Public Class frmReportDesigner
         grd.PageSetup.CenterHorizontally = True
         grd.PageSetup.PrintFixedRow = True
         grd.PageSetup.PrintGridLines = True
-        Dim paperSize As New PaperSize("A4", 595, 842)
+        Dim paperSize As New PaperSize("A4", 827, 1169)
         grd.PageSetup.PaperSize = paperSize
     End Sub
 
