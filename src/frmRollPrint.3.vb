@@ -8,10 +8,9 @@ Partial Public Class frmRollPrint
     ''' </summary>
     Public Sub Print()
         Try
-            Dim pd As New PrintDocument
-            pd = PreparePrintDocument()
-            pd.Print()
-            pd.Dispose()
+            Using pd As PrintDocument = PreparePrintDocument()
+                pd.Print()
+            End Using
 
             If chkCashDrawer.Checked Then
                 Dim lp As New clsLinePrinter
@@ -91,7 +90,7 @@ Partial Public Class frmRollPrint
 
             Dim p As New Point(0, Margin + HeaderHeight)
             dgv.Location = p
-            dgv.Width = Me.Right - 3
+            dgv.Width = pl.Width - 3
 
             ' Item
             dgv.ColumnHeadersDefaultCellStyle.Font = New Font(cboItemFont.Text, CSng(Val(txtItemSize.Text)))
