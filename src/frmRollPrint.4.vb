@@ -276,6 +276,7 @@ Partial Public Class frmRollPrint
                                     ' description line.
                                     Y = Y + fn.Height + fontspacing
                                     Lines = Lines + 1
+                                    rect.Y = Y
                                     If (strHAlignment = "Right") Then
                                         Dim HeaderSiz As SizeF
                                         HeaderSiz = e.Graphics.MeasureString(sDisplayText, fn)
@@ -593,7 +594,7 @@ Partial Public Class frmRollPrint
                                     If SCol = "Amount" Then
                                         Tot = frm.lblAmount.Text
                                     End If
-                                    If SCol = "Taxable" Then
+                                    If SCol = "TaxableAmt" Then
                                         Tot = frm.lblTaxableAmt.Text
                                     End If
                                     If SCol = "NonTaxable" Then
