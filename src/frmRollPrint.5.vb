@@ -179,7 +179,9 @@ Partial Public Class frmRollPrint
             ' exist.
             Path = Application.StartupPath & "//Resources//" & GCompanyCode & "//Logo.jpg"
             If System.IO.File.Exists(Path) Then
+                Dim OldLogo As System.Drawing.Image = CompanyLogo.BackgroundImage
                 CompanyLogo.BackgroundImage = System.Drawing.Image.FromFile(Path)
+                If OldLogo IsNot Nothing Then OldLogo.Dispose()
             End If
         Catch ex As Exception
 
