@@ -265,6 +265,7 @@ Partial Public Class frmRollPrint
                     ' loaded yet, BackgroundImage is Nothing and the empty Catch swallows the
                     ' error.
                     CompanyLogo.BackgroundImage.Dispose()
+                    CompanyLogo.BackgroundImage = Nothing
                 Catch ex As Exception
                 End Try
                 Dim FileName = System.IO.Path.GetFileName(txtPath.Text)
