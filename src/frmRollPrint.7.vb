@@ -15,13 +15,14 @@ Partial Public Class frmRollPrint
 #Region "Save"
 
     Public Sub Save()
+        Dim xml As XmlTextWriter = Nothing
         Try
             ' Each voucher type and print scheme gets its own template file, e.g. a VchType of
             ' "Sales" with scheme "A4" is saved as "Sales_A4.xml" in Path, and a later save
             ' overwrites it.
             If Directory.Exists(Me.Path) = False Then Directory.CreateDirectory(Me.Path)
             Dim File As String = Me.Path & "\" & frm.VchType & "_" & Me.PrintScheme & ".xml"
-            Dim xml As New XmlTextWriter(File, System.Text.Encoding.UTF8)
+            xml = New XmlTextWriter(File, System.Text.Encoding.UTF8)
             ' Passing True writes standalone="yes" in the XML declaration.
             xml.WriteStartDocument(True)
             xml.Formatting = Formatting.Indented
@@ -235,6 +236,8 @@ Partial Public Class frmRollPrint
             MessageBox.Show("The template has been Saved")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            If xml IsNot Nothing Then xml.Close()
         End Try
     End Sub
 
