@@ -12,6 +12,7 @@ Partial Public Class frmSTDPrint
 
 
     Private Sub Save(sender As System.Object, e As System.EventArgs)
+        Dim writer As XmlTextWriter = Nothing
         Try
             ' Creates the template folder on the first save for a new Path.
             If Not System.IO.Directory.Exists(Path) Then
@@ -22,7 +23,7 @@ Partial Public Class frmSTDPrint
             ' gives Path\SI_A.xml. Saving again replaces that file. Path, PrintScheme and frm must
             ' be set before Save runs, and VchType is read late-bound from frm.
             File = Path & "\" & frm.VchType & "_" & PrintScheme & ".xml"
-            Dim writer As New XmlTextWriter(File, System.Text.Encoding.UTF8)
+            writer = New XmlTextWriter(File, System.Text.Encoding.UTF8)
             ' Writes the XML declaration with standalone="yes".
             writer.WriteStartDocument(True)
             writer.Formatting = Formatting.Indented
@@ -273,6 +274,10 @@ Partial Public Class frmSTDPrint
             ' Any failure, such as an unwritable folder or a late-bound VchType error, is only
             ' shown to the user and is not rethrown.
             MessageBox.Show(ex.Message)
+        Finally
+            If writer IsNot Nothing Then
+                writer.Close()
+            End If
         End Try
     End Sub
 
