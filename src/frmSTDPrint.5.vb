@@ -37,8 +37,9 @@ Partial Public Class frmSTDPrint
                         ' The font is rebuilt as either regular or bold, so other styles on the
                         ' label, such as italic or underline, do not reach the page.
                         txtFont = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Regular)
-                        If ctl.Font.Bold = True Then txtFont = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Bold)
+                        If ctl.Font.Bold = True Then txtFont.Dispose() : txtFont = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Bold)
                         e.Graphics.DrawString(ctl.Text, txtFont, ItemBrush, TPoint)
+                        txtFont.Dispose()
                     End If
                 End If
             End If
@@ -112,6 +113,7 @@ Partial Public Class frmSTDPrint
                         sf.Alignment = StringAlignment.Center
                         sf.LineAlignment = StringAlignment.Center
                         e.Graphics.DrawString(HW, txtFont, Brushes.Black, r, sf)
+                        sf.Dispose()
                     Else
                         TPoint = New Point(HL, Y)
                         e.Graphics.DrawString(HW, txtFont, Brushes.Black, TPoint)
@@ -388,7 +390,9 @@ Partial Public Class frmSTDPrint
                         ' The average rate is the taxable amount divided by the quantity. For
                         ' example, 250 / 4 gives 62.50. It is always shown with two decimals
                         ' rather than FixPFormat.
-                        Dim Ara As Double = Math.Round(Val(frm.grd.Cell(LineCount, frm.txbl).Text) / Val(frm.grd.Cell(LineCount, frm.Qty).Text), GPriceRound)
+                        Dim AQty As Double = Val(frm.grd.Cell(LineCount, frm.Qty).Text)
+                        Dim Ara As Double = 0
+                        If AQty <> 0 Then Ara = Math.Round(Val(frm.grd.Cell(LineCount, frm.txbl).Text) / AQty, GPriceRound)
                         Dim Aras As String = Ara.ToString("0.00")
                         If Al = "Right" Then
                             Dim ArasWS As SizeF = e.Graphics.MeasureString(Aras, txtFont)
@@ -615,6 +619,7 @@ Partial Public Class frmSTDPrint
                             e.Graphics.DrawString(Exd, txtFont, Brushes.Black, TPoint)
                         End If
                     End If
+                    sf.Dispose()
                     X1 = X1 + dgv.Columns(H).Width
                 End If
             Next
@@ -673,6 +678,9 @@ Partial Public Class frmSTDPrint
                 If chkPreprint.Checked = False Then e.Graphics.DrawLine(ps, e.MarginBounds.Left, Y, e.MarginBounds.Right, Y) 'Bottom
 
                 e.HasMorePages = True
+                txtFont.Dispose()
+                ps.Dispose()
+                ItemBrush.Dispose()
                 Exit Sub
             End If
         End While
@@ -717,7 +725,7 @@ Partial Public Class frmSTDPrint
                                 ' The totals are copied from the voucher form's summary labels,
                                 ' not summed from the printed rows.
                                 Dim TtlTxt As String = "0.00"
-                                Dim DRaw As Boolean
+                                Dim DRaw As Boolean = False
                                 If Fld = "Qty" Then
                                     TtlTxt = frm.lblQty.Text
                                     DRaw = True
@@ -774,6 +782,7 @@ Partial Public Class frmSTDPrint
                                     sf.Alignment = StringAlignment.Center
                                     sf.LineAlignment = StringAlignment.Center
                                     If DRaw = True Then e.Graphics.DrawString(TtlTxt, txtFont, Brushes.Black, r, sf)
+                                    sf.Dispose()
                                 Else
                                     TPoint = New Point(HL, Y)
                                     If DRaw = True Then e.Graphics.DrawString(TtlTxt, txtFont, Brushes.Black, TPoint)
@@ -819,6 +828,7 @@ Partial Public Class frmSTDPrint
             Dim PageH As Integer = (Convert.ToInt32(txtMarginT.Text) + Convert.ToInt32(txtHeaderHeight.Text) + Convert.ToInt32(txtFooterHeight.Text))
             If chkPreprint.Checked = False Then e.Graphics.DrawLine(ps, e.MarginBounds.Left, PageH, e.MarginBounds.Right, PageH)
         End If
+        txtFont.Dispose()
         ' Footer controls, with a label TabIndex of 4, are drawn at their fixed panel positions
         ' and do not follow Y. They print only when the Footer node with the same name is checked.
         For Each ctl As Control In Me.pl.Controls
@@ -833,8 +843,9 @@ Partial Public Class frmSTDPrint
                         ' txtFont is replaced here with the footer label's font. This is after the
                         ' totals, so the item font is no longer needed.
                         txtFont = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Regular)
-                        If ctl.Font.Bold = True Then txtFont = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Bold)
+                        If ctl.Font.Bold = True Then txtFont.Dispose() : txtFont = New Font(ctl.Font.Name, ctl.Font.Size, FontStyle.Bold)
                         e.Graphics.DrawString(ctl.Text, txtFont, ItemBrush, TPoint)
+                        txtFont.Dispose()
                     End If
                 End If
             End If
@@ -854,6 +865,8 @@ Partial Public Class frmSTDPrint
                 End If
             End If
         Next
+        ps.Dispose()
+        ItemBrush.Dispose()
 
     End Sub
 End Class
