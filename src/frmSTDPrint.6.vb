@@ -65,7 +65,7 @@ Partial Public Class frmSTDPrint
         Try
             Dim Location As New Point(Convert.ToInt32(txtX.Text), Convert.ToInt32(txtY.Text))
             Dim Fnt As New Font(cboFont.Text, Convert.ToSingle(txtSize.Text), FontStyle.Regular)
-            If chkBold.Checked Then Fnt = New Font(cboFont.Text, Convert.ToSingle(txtSize.Text), FontStyle.Bold)
+            If chkBold.Checked Then Fnt.Dispose() : Fnt = New Font(cboFont.Text, Convert.ToSingle(txtSize.Text), FontStyle.Bold)
 
             Ctrl.Text = txtCaption.Text
             Ctrl.Location = Location
@@ -142,7 +142,7 @@ Partial Public Class frmSTDPrint
                                 Dim location As New Point(Location_X, Location_Y)
                                 lbl.Location = location
                                 Dim Fnt As New Font(fName, fSize, FontStyle.Regular)
-                                If bold Then Fnt = New Font(fName, fSize, FontStyle.Bold)
+                                If bold Then Fnt.Dispose() : Fnt = New Font(fName, fSize, FontStyle.Bold)
                                 lbl.Font = Fnt
                             Catch ex As NullReferenceException
                             End Try
@@ -226,7 +226,7 @@ Partial Public Class frmSTDPrint
                                 Dim location As New Point(Location_X, Location_Y)
                                 lbl.Location = location
                                 Dim Fnt As New Font(fName, fSize, FontStyle.Regular)
-                                If bold Then Fnt = New Font(fName, fSize, FontStyle.Bold)
+                                If bold Then Fnt.Dispose() : Fnt = New Font(fName, fSize, FontStyle.Bold)
                                 lbl.Font = Fnt
                             Catch ex As NullReferenceException
                             End Try
