@@ -49,7 +49,9 @@ Partial Public Class frmSTDPrint
             End If
             strLogoPath = Application.StartupPath & "//Resources//" & GCompanyCode & "//Logo.jpg"
             If System.IO.File.Exists(strLogoPath) Then
+                Dim oldLogo As Image = CompanyLogo.BackgroundImage
                 CompanyLogo.BackgroundImage = Image.FromFile(strLogoPath)
+                If oldLogo IsNot Nothing Then oldLogo.Dispose()
             End If
 
             strLogoPath = Application.StartupPath & "//Resources//FLogo.jpg"
@@ -422,18 +424,22 @@ Partial Public Class frmSTDPrint
     End Sub
     ''' <summary>
     ''' The page frame is drawn from the margin boxes. For example, left 20, top 30, width 750 and
-    ''' height 1050 give a frame from (20,30) to (770,1080). Text that is not an integer throws
-    ''' here, during painting.
+    ''' height 1050 give a frame from (20,30) to (770,1080). Text that is not an integer leaves
+    ''' the frame undrawn.
     ''' </summary>
     Private Sub pl_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pl.Paint
-        Dim framePen As New Pen(Color.Black)
-        Dim x As Integer = Convert.ToInt32(txtMarginL.Text)
-        Dim marginTop As Integer = Convert.ToInt32(txtMarginT.Text)
-        Dim a As Integer = Convert.ToInt32(txtMarginWidth.Text)
-        Dim b As Integer = Convert.ToInt32(txtMarginHeight.Text)
-        Dim hh As Integer = marginTop + Convert.ToInt32(txtHeaderHeight.Text)
-        Dim fh As Integer = hh + Convert.ToInt32(txtFooterHeight.Text)
-        e.Graphics.DrawRectangle(framePen, x, marginTop, a, b)
+        Using framePen As New Pen(Color.Black)
+            Try
+                Dim x As Integer = Convert.ToInt32(txtMarginL.Text)
+                Dim marginTop As Integer = Convert.ToInt32(txtMarginT.Text)
+                Dim a As Integer = Convert.ToInt32(txtMarginWidth.Text)
+                Dim b As Integer = Convert.ToInt32(txtMarginHeight.Text)
+                Dim hh As Integer = marginTop + Convert.ToInt32(txtHeaderHeight.Text)
+                Dim fh As Integer = hh + Convert.ToInt32(txtFooterHeight.Text)
+                e.Graphics.DrawRectangle(framePen, x, marginTop, a, b)
+            Catch ex As FormatException
+            End Try
+        End Using
     End Sub
 
     Private Sub btnPageUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPageHeight.Click
