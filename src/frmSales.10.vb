@@ -6,6 +6,7 @@ Partial Public Class frmSales
         TrDate = TrDate.AddHours(Now.Hour)
         TrDate = TrDate.AddMinutes(Now.Minute)
         TrDate = TrDate.AddSeconds(Now.Second)
+        Dim TrDateText As String = TrDate.ToString("dd-MMM-yyyy HH:mm:ss")
         Dim blErr As Boolean
         Dim TrID, LID As Integer
         Dim MOP As Short = 0
@@ -45,7 +46,7 @@ Partial Public Class frmSales
                 Particulars1 = "INSERT INTO [tblAccounts] " _
                            & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                            & "[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                           & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "',"
+                           & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "',"
 
                 Particulars1 = Particulars1 & TrID & ",'Dr'," & LID & ",'To Sales','" & LPar & "'," & CashAmount & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," _
                                             & ID & "," & MOP & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," & ID _
@@ -55,7 +56,7 @@ Partial Public Class frmSales
                 Particulars1 = "INSERT INTO [tblAccounts] " _
                           & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                           & "[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                          & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "'," & LID & ",'Cr'," _
+                          & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "'," & LID & ",'Cr'," _
                           & TrID & ",'To Sales','" & Particulars3 & "'," & CashAmount & "," _
                           & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," & ID & ",1," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                           & ID & ",'To Sales','False'" & ")"
@@ -70,7 +71,7 @@ Partial Public Class frmSales
                     Particulars1 = "INSERT INTO [tblAccounts] " _
                        & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                        & "[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                       & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "'," & BankLID & ",'Dr'," _
+                       & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "'," & BankLID & ",'Dr'," _
                        & LID & ",'To Sales','" & BankLedger & "'," & CreditCardAmount & "," _
                        & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," & ID & ",0," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                        & ID & ",'To Sales','False'" & ")"
@@ -79,7 +80,7 @@ Partial Public Class frmSales
                     Particulars1 = "INSERT INTO [tblAccounts] " _
                                 & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                                 & "[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                                & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "'," & LID & ",'Cr'," _
+                                & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "'," & LID & ",'Cr'," _
                                 & BankLID & ",'To Sales','" & BankLedger & "'," & CreditCardAmount & "," _
                                 & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," & ID & ",1," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                                 & ID & ",'To Sales','False'" & ")"
@@ -90,7 +91,7 @@ Partial Public Class frmSales
             If Val(txtOtherExpense.Text) > 0 Then
                 LID = taxInc
                 Particulars3 = "OTHER EXPENSE"
-                If cboMOP.Text = "Cash" Or cboMOP.Text = "Mixed" Then
+                If cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
                     LPar = Particulars3
                 Else
                     LPar = cboParty.Text.Replace("'", "''")
@@ -98,7 +99,7 @@ Partial Public Class frmSales
                 Particulars1 = "INSERT INTO [tblAccounts] " _
                         & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                         & "[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                        & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "'," & TrID & ",'Dr'," _
+                        & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "'," & TrID & ",'Dr'," _
                         & LID & ",'To Sales,Other Expense','" & LPar & "'," & Val(txtOtherExpense.Text) & "," _
                         & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," & ID & "," & MOP & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                         & ID & ",'To Sales','False'" & ")"
@@ -107,7 +108,7 @@ Partial Public Class frmSales
                 Particulars1 = "INSERT INTO [tblAccounts] " _
                     & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                     & "[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                    & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "'," & LID & ",'Cr'," _
+                    & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "'," & LID & ",'Cr'," _
                     & TrID & ",'To Sales,Other Expense','" & Particulars3 & "'," & Val(txtOtherExpense.Text) & "," _
                     & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," & ID & ",1," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                     & ID & ",'To Sales','False'" & ")"
@@ -115,10 +116,11 @@ Partial Public Class frmSales
                 AccId = AccId + 1
             End If
             If Val(txtQuickReceipt.Text) > 0 And cboMOP.Text = "Credit" Then
+                LID = 3
                 Particulars1 = "INSERT INTO [tblAccounts] " _
                         & "([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                         & "[Particulars1],[AmountD],[SalesManID],[Narration],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                        & "VALUES(" & AccId & "," & ID & ",'" & InvNo & "','" & VchType & "','" & TrDate & "'," & LID & ",'Dr'," _
+                        & "VALUES(" & AccId & "," & ID & ",'" & InvNo & "','" & VchType & "','" & TrDateText & "'," & LID & ",'Dr'," _
                         & TrID & ",'Quick Receipt','" & LPar & "'," & Val(txtQuickReceipt.Text) & "," _
                         & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "',0," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                         & ID & ",'To Sales','False'" & ")"
@@ -127,7 +129,7 @@ Partial Public Class frmSales
                 Particulars1 = "INSERT INTO [tblAccounts] " _
                         & "([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                         & "[Particulars1],[AmountC],[SalesManID],[Narration],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                        & "VALUES(" & AccId & "," & ID & ",'" & InvNo & "','" & VchType & "','" & TrDate & "'," & TrID & ",'Cr'," _
+                        & "VALUES(" & AccId & "," & ID & ",'" & InvNo & "','" & VchType & "','" & TrDateText & "'," & TrID & ",'Cr'," _
                         & LID & ",'Quick Receipt','" & Particulars3 & "'," & Val(txtQuickReceipt.Text) & "," _
                         & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "',1," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                         & ID & ",'To Sales','False'" & ")"
@@ -138,7 +140,7 @@ Partial Public Class frmSales
                 If Val(lblTaxAmt.Text) > 0 Then
                     Particulars3 = "VAT COLLECTED"
                     LPar = ""
-                    If cboMOP.Text = "Cash" Or cboMOP.Text = "Mixed" Then
+                    If cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
                         LPar = Particulars3
                     Else
                         LPar = cboParty.Text.Replace("'", "''")
@@ -147,7 +149,7 @@ Partial Public Class frmSales
                     Particulars1 = "INSERT INTO [tblAccounts] " _
                             & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                             & "[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                            & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "'," & TrID & ",'Dr'," _
+                            & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "'," & TrID & ",'Dr'," _
                             & LID & ",'" & Particulars2 & "','" & LPar & "'," & Val(lblTaxAmt.Text) & "," _
                             & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," & ID & "," & MOP & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                             & ID & ",'To Sales','False'" & ")"
@@ -156,7 +158,7 @@ Partial Public Class frmSales
                     Particulars1 = "INSERT INTO [tblAccounts] " _
                             & "([AccountID],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars]," _
                             & "[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) " _
-                            & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDate & "'," & LID & ",'Cr'," _
+                            & "VALUES(" & AccId & ",'" & InvNo & "'," & VchTypeID & ",'" & VchType & "','" & ParentVoucher & "','" & TrDateText & "'," & LID & ",'Cr'," _
                             & TrID & ",'" & Particulars2 & "','" & Particulars3 & "'," & Val(lblTaxAmt.Text) & "," _
                             & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narr & "'," & ID & ",1," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," _
                             & ID & ",'To Sales','False'" & ")"
