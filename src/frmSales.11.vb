@@ -414,6 +414,7 @@ Partial Public Class frmSales
         ' gross of 1000 gives 5.00. The rounding happens before the percentage is spread, so each
         ' line is recalculated from the rounded figure, not the typed amount. ExpRatio is a
         ' Double, so the "0.00" format is lost and 5.00 shows as 5.
+        If Val(lblGrossAmt.Text) = 0 Then Exit Sub
         Dim ExpRatio As Double = Math.Round((Val(txtInvDiscount.Text) * 100) / Val(lblGrossAmt.Text), 2).ToString("0.00")
         txtInvDisPer.Text = ExpRatio
         ' The same percentage goes into every line's DisPer and each line is recalculated, which
