@@ -130,6 +130,8 @@ Partial Public Class frmSales
                 For Each dr In dtPDet.Rows
                     BatchCode = dr("BatchCode").ToString
                     BatchDetailLoad(BatchCode, Index, WMFlag, Wt)
+                    ' A member that was not loaded leaves the last row empty, so it is skipped.
+                    If Index = grd.Rows - 1 Then Continue For
                     ' The pack quantity replaces the 1 or the scanned weight that BatchDetailLoad
                     ' put in column 8.
                     grd.Cell(Index, 8).Text = dr("Qty").ToString
