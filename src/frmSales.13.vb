@@ -163,13 +163,12 @@ Partial Public Class frmSales
         dtCostCenter = SQL.GetDataTable("SELECT [CostCenterId],[CostCenter] FROM [tblCostCenter]")
         dtCounter = SQL.GetDataTable("SELECT [CounterID],[Counter] FROM [tblCounter]")
         dtBankList = SQL.GetDataTable("SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroupID]=16")
-        For Each Printer As String In PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(Printer)
-        Next
     End Sub
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
-
+        For Each Printer As String In PrinterSettings.InstalledPrinters
+            cboPrinter.Items.Add(Printer)
+        Next
     End Sub
 
     Public Sub LedgerLoad()
