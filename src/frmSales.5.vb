@@ -320,7 +320,7 @@ Partial Public Class frmSales
                 Calculation(grd.ActiveCell.Row)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
     ''' <summary>
@@ -419,7 +419,7 @@ Partial Public Class frmSales
                 ' places.
                 lblSOH.Text = Math.Round(obj.QOH("SELECT SUM([QtyIN]- [QtyOut]+[FreeQtyIN]- [FreeQtyOut]) AS Balance FROM [tblStockHistory] WHERE [CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & " AND [ItemId]=" & ItemID & ""), GQtyRound).ToString(FixQFormat)
                 grd.Cell(index, SOH).Text = lblSOH.Text
-                If GPriceList Then PriceListLoad(grd.ActiveCell.Row, ItemID)
+                If GPriceList Then PriceListLoad(index, ItemID)
                 If GSerialNo Then
                     Dim ds As DataSet = obj.ExcuteSelectQuery("SELECT [SID],[SerialNo] FROM [tblSerialNo] WHERE [ItemID]=" & ItemID & " ORDER BY [SerialNo]", False)
                     grd.ComboBox(6).Items.Clear()
@@ -466,7 +466,7 @@ Partial Public Class frmSales
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 
