@@ -108,7 +108,7 @@ Partial Public Class frmSales
     Public Sub ThirdParty(ByVal DisplayMember As String)
         Try
             ' Single quotes in the item code are doubled for the SQL literal. Any exception stops
-            ' the remaining steps without a message.
+            ' the remaining steps and its message is shown.
             Dim id As Integer = obj.GetID("SELECT [ItemID] FROM [tblItemMaster] WHERE [ItemCode]='" & Replace(DisplayMember, "'", "''") & "'")
             ' The code is added to the item list only when advanced search is off.
             If AdvancedSearch = False Then
@@ -117,6 +117,7 @@ Partial Public Class frmSales
             grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
             ItemLoad(id)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Public Sub CalculateDisPer(ByVal e As Integer)
@@ -125,9 +126,9 @@ Partial Public Class frmSales
         Call Calculation(e)
     End Sub
     Public Sub CalculateRevDis(ByVal e As Integer)
-        ' Needs a nonzero gross amount in the row. For example, a discount of 5 on a gross of 200
+        ' A zero gross amount gives 0.00. For example, a discount of 5 on a gross of 200
         ' gives 2.50%.
-        grd.Cell(e, 16).Text = Math.Round(((Val(grd.Cell(e, DisAmt).Text) * 100) / Val(grd.Cell(e, groAmt).Text)), GCurrencyRound).ToString("0.00")
+        grd.Cell(e, 16).Text = If(Val(grd.Cell(e, groAmt).Text) = 0, "0.00", Math.Round(((Val(grd.Cell(e, DisAmt).Text) * 100) / Val(grd.Cell(e, groAmt).Text)), GCurrencyRound).ToString("0.00"))
     End Sub
     Public Sub Calculation(ByVal e As Integer)
         grd.Cell(e, groAmt).Text = Math.Round((Val(grd.Cell(e, 8).Text) * Val(grd.Cell(e, Rat).Text)), GCurrencyRound).ToString(FixCFormat)
