@@ -531,7 +531,7 @@ Partial Public Class frmSales
                                           Val(drLoose.Item("MRP")) & "," & _
                                         CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," & _
                                         "'','False'," & _
-                                        QtyOut * Val(drLoose.Item("PRate")) & ")"
+                                        QtyOut / Val(grd.Cell(i, PCs).Text) * Val(drLoose.Item("PRate")) & ")"
                                     strSql = strSql + strTmp & vbNewLine
                                     StockHisID += 1
                                     ''inwards
