@@ -212,7 +212,7 @@ Partial Public Class frmSales
     Public Sub Scheme()
         Dim SQL As String
 
-        SQL = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & dtpDate.Value.Date & "' AND [ToDate]>='" & dtpDate.Value & "'"
+        SQL = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & dtpDate.Value.Date & "' AND [ToDate]>='" & dtpDate.Value.Date & "'"
         Dim dt As DataTable = obj.GetDataTable(SQL, False)
         Dim Found As Boolean = False
         Dim BillAmt As Double, DiscountPer As Double
