@@ -128,7 +128,7 @@ Public Class frmSalesReport
                         LedgerCondition = ""
                         Caption = "Sales Report - Customer Wise Item Detail [<ALL>] " & "From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     Else
-                        LedgerCondition = " AND [LedgerID] =" & CType(cboCustomer.SelectedItem, KeyValuePair(Of String, String)).Key
+                        LedgerCondition = " AND [LedgerID] =" & CType(cboCustomer.SelectedItem, ValueDescriptionPair).Value
                         Caption = "Sales Report - Customer Wise Item Detail " & "From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     End If
                     If cboMOP.Text <> "<ALL>" Then
@@ -143,8 +143,8 @@ Public Class frmSalesReport
                         VchTypeCondition = " AND [VchType]='" & cboVchType.Text.Replace("'", "''") & "'"
                     End If
                     Query = "SELECT [tblSales].[InvID],[tblSales].[VchType],[tblSales].[InvNo],[tblSales].[InvDate] AS [Date],[tblSales].[MOP],[tblSales].[Party] AS [Customer],[tblSales].[OtherExpense] AS [Other Expense],[tblSales].[Discount] AS [Cash Discount],[tblSales].[RoundOff],[tblSales].[BillAmt] AS [Bill Amount],[tblSalesDetails].[ItemCode] AS [Item Code],[tblSalesDetails].[ItemName] AS [Item Name],[tblSalesDetails].[Qty],[tblSalesDetails].[Rate],([tblSalesDetails].[TaxableAmt]-[tblSalesDetails].[NonTaxable]) AS [Taxable],[tblSalesDetails].[NonTaxable] AS [NonTaxable],[tblSalesDetails].[TaxPer] AS [Tax(%)],[tblSalesDetails].[TaxAmount] AS [Tax Amount],[tblSalesDetails].[NetAmt] AS [Net Amount]" & _
-                           " FROM [tblSales],[tblSalesDetails] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID]" & _
-                           " AND [tblSales].[InvDate] BETWEEN '" & Dt1 & "' AND '" & Dt2 & "'" & LedgerCondition & VchTypeCondition & Condition2 & _
+                           " FROM [tblSales],[tblSalesDetails] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] AND [tblSales].[Cancelled]='False'" & _
+                           " AND [tblSales].[InvDate] BETWEEN '" & Dt1 & "' AND '" & Dt2 & "'" & MOPCondition & LedgerCondition & VchTypeCondition & Condition2 & _
                            " ORDER BY [tblSales].[InvID]"
                     Rpt.grd.Column(1).Visible = False
                     Rpt.SetWindow("Sales", cboVchType.Text)
@@ -170,11 +170,11 @@ Public Class frmSalesReport
                     If cboVchType.Text <> "<ALL>" Then
                         VchTypeCondition = " AND [VchType]='" & cboVchType.Text.Replace("'", "''") & "'"
                     End If
-                    Query = "SELECT [InvDate] AS [Date],SUM([GrossAmt]) AS [Gross Amount],SUM([ItemDiscount]) AS [Item Discount],SUM([TaxableAmt]) AS [Taxable Amount],SUM([NonTaxableAmt]) AS [Non Taxable],SUM([TaxAmt])AS [Tax Amount],SUM([NetAmt])AS [Net Amount],SUM([BillAmt]) AS [Bill Amount] " & _
+                    Query = "SELECT CONVERT(DATETIME, CONVERT(VARCHAR(10),[InvDate],101),101) AS [Date],SUM([GrossAmt]) AS [Gross Amount],SUM([ItemDiscount]) AS [Item Discount],SUM([TaxableAmt]) AS [Taxable Amount],SUM([NonTaxableAmt]) AS [Non Taxable],SUM([TaxAmt])AS [Tax Amount],SUM([NetAmt])AS [Net Amount],SUM([BillAmt]) AS [Bill Amount] " & _
                             " FROM  [tblSales] WHERE [Cancelled]='False'" & _
                             " AND [InvDate] BETWEEN '" & Dt1 & "' AND '" & Dt2 & "' " & MOPCondition & LedgerCondition & VchTypeCondition & Condition2 & _
-                            " GROUP BY [InvDate] ORDER BY " & _
-                            " [InvDate]"
+                            " GROUP BY CONVERT(DATETIME, CONVERT(VARCHAR(10),[InvDate],101),101) ORDER BY " & _
+                            " CONVERT(DATETIME, CONVERT(VARCHAR(10),[InvDate],101),101)"
                     Rpt.MdiParent = frmMain
                     Rpt.Show()
                     Rpt.Activate()
@@ -326,6 +326,9 @@ Public Class frmSalesReport
                     If cboCustomer.Text <> "<ALL>" Then
                         Condition = " AND [tblSales].[LedgerID]=" & CType(cboCustomer.SelectedItem, ValueDescriptionPair).Value
                     End If
+                    If cboMOP.Text <> "<ALL>" Then
+                        Condition &= " AND [tblSales].[MOP]='" & cboMOP.Text.Replace("'", "''") & "' "
+                    End If
                     Caption = "Sales Report - Customer [" & cboCustomer.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     Query = "SELECT [tblSalesDetails].[ItemCode],[tblSalesDetails].[ItemName],SUM([tblSalesDetails].[Qty]) AS Qty,AVG([tblSalesDetails].[Rate]) AS Rate,SUM([tblSalesDetails].[GrossAmt]) AS [Gross Amount],SUM([tblSalesDetails].[ItemDiscount]) AS [Item Discount],SUM([tblSalesDetails].[TaxableAmt]-[tblSalesDetails].[NonTaxable]) AS [Taxable],SUM([tblSalesDetails].[NonTaxable]) AS [Non Taxable],SUM([tblSalesDetails].[TaxAmount]) AS [Tax Amount],SUM([tblSalesDetails].[NetAmt]) AS [Net Amount]" & _
                             " FROM [tblSales],[tblSalesDetails]" & _
@@ -361,6 +364,7 @@ Public Class frmSalesReport
                     Query = "SELECT [tblSales].[InvId],[tblSales].[InvDate] AS [Date],[tblSales].[InvNo],[tblSales].[Party] AS [Customer],SUM([tblSalesDetails].[Qty]) AS Qty,AVG([tblSalesDetails].[PRate]) AS [Rate],[tblSales].[GrossAmt] AS [Gross Amount],[tblSales].[ItemDiscount] AS [Item Discount],[tblSales].[TaxAmt] AS [Tax Amount],[tblSales].[NetAmt] AS [Net Amount],[tblSales].[BillAmt] As [Bill Amount]" & _
                             " FROM [tblSales],[tblSalesDetails]" & _
                             " WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] " & _
+                            " AND [tblSales].[Cancelled]='False'" & _
                             " AND [tblSales].[InvDate] BETWEEN '" & Dt1 & "' AND '" & Dt2 & "' " & Condition & VchTypeCondition & Condition2 & _
                             " GROUP BY  [tblSales].[InvID],[tblSales].[InvNo],[tblSales].[InvDate],[tblSales].[Party],[tblSales].[GrossAmt],[tblSales].[ItemDiscount],[tblSales].[TaxAmt],[tblSales].[NetAmt],[tblSales].[BillAmt]" & _
                             " ORDER BY [tblSales].[InvDate]"
@@ -409,7 +413,7 @@ Public Class frmSalesReport
                     Caption = "Sales Report - Category " & "[" & cboCategory.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     Query = "SELECT [tblCategories].[Category],SUM([tblSalesDetails].[Qty]) AS Qty,AVG([tblSalesDetails].[Rate]) AS Rate,SUM([tblSalesDetails].[GrossAmt]) AS [Gross Amount],SUM([tblSalesDetails].[ItemDiscount]) AS [Item Discount],SUM([tblSalesDetails].[TaxableAmt]-[tblSalesDetails].[NonTaxable]) AS [Taxable],SUM([tblSalesDetails].[NonTaxable]) AS [Non Taxable],SUM([tblSalesDetails].[TaxAmount]) AS [Tax Amount],SUM([tblSalesDetails].[NetAmt]) AS [Net Amount]" & _
                     " FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblCategories]" & _
-                    " WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].CategoryId=tblCategories.CategoryId " & _
+                    " WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].CategoryId=tblCategories.CategoryId AND [tblSales].[Cancelled]='False' " & _
                     " AND [tblSales].[InvDate] BETWEEN '" & Dt1 & "' AND '" & Dt2 & "'" & Condition & VchTypeCondition & Condition2 & _
                     " group by tblCategories.Category"
 
@@ -435,7 +439,7 @@ Public Class frmSalesReport
                     Caption = "Sales Report - Manufacturer " & "[" & cboMnf.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     Query = "SELECT [tblMnf].[Mnf] as Manufacturer,sum([tblSalesDetails].[Qty]) as Qty,avg([tblSalesDetails].[Rate]) AS Rate,SUM([tblSalesDetails].[GrossAmt]) AS [Gross Amount],SUM([tblSalesDetails].[ItemDiscount]) AS [Item Discount],SUM([tblSalesDetails].[TaxableAmt]-[tblSalesDetails].[NonTaxable]) AS [Taxable],SUM([tblSalesDetails].[NonTaxable]) AS [Non Taxable],SUM([tblSalesDetails].[TaxAmount]) AS [Tax Amount],SUM([tblSalesDetails].[NetAmt]) AS [Net Amount]" & _
                             " FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblMnf]" & _
-                            " WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] AND [tblItemMaster].[MnfId]=[tblMnf].[MnfId] " & _
+                            " WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] AND [tblItemMaster].[MnfId]=[tblMnf].[MnfId] AND [tblSales].[Cancelled]='False' " & _
                             " AND [tblSales].[InvDate] BETWEEN '" & Dt1 & "' AND '" & Dt2 & "'" & Condition & VchTypeCondition & Condition2 & _
                             "  GROUP BY [tblMnf].[Mnf]"
 
@@ -444,8 +448,8 @@ Public Class frmSalesReport
                     Rpt.Activate()
                     Rpt.LoadWindow(Query, Caption, "1", "")
 
-                ' This branch has no Cancelled filter and no MOP filter. Only voucher type, cost
-                ' centre and dates apply.
+                ' This branch has no MOP filter. Only bills that are not cancelled are read, limited
+                ' by voucher type, cost centre and dates.
                 Case "BillWiseProfit"
                     Caption = "Sales Report - VchType [" & cboVchType.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     If cboVchType.Text = "<ALL>" Then
@@ -458,7 +462,7 @@ Public Class frmSalesReport
                     ' BillAmt. Example: Qty 3, Rate 100, PRate 70, ItemDiscount 10 gives
                     ' 300-210-10 = 80, and a BillAmt of 500 gives 16%. cboRate is a DropDownList,
                     ' so the column name is PRate or CRate.
-                    Query = "SELECT [tblSales].[InvID],[tblSales].[InvDate] AS [Date],[tblSales].[InvNo],[tblSales].[VchType],[tblSales].[BillAmt] AS [Bill Amount],SUM(([tblSalesDetails].[Qty]*[tblSalesDetails].[Rate]) - ([tblSalesDetails].[" & cboRate.Text & "]*[tblSalesDetails].[Qty])-[tblSalesDetails].[ItemDiscount])  AS [Gross Profit],(SUM(([tblSalesDetails].[Qty]*[tblSalesDetails].[Rate]) - ([tblSalesDetails].[" & cboRate.Text & "]*[tblSalesDetails].[Qty])-[tblSalesDetails].[ItemDiscount])*100)/([tblSales].[BillAmt])  AS [Gross Profit(%)] FROM [tblSales],[tblSalesDetails] WHERE [tblSales].[InvId]=[tblSalesDetails].[InvID] " & VchTypeCondition & Condition2 & " AND [tblSales].[InvDate] between '" & Dt1 & "' and '" & Dt2 & "'" & " GROUP BY [tblSales].[InvID],[tblSales].[InvNo],[tblSales].[InvDate],[tblSales].[VchType],[tblSales].[BillAmt] ORDER BY [InvId]"
+                    Query = "SELECT [tblSales].[InvID],[tblSales].[InvDate] AS [Date],[tblSales].[InvNo],[tblSales].[VchType],[tblSales].[BillAmt] AS [Bill Amount],SUM(([tblSalesDetails].[Qty]*[tblSalesDetails].[Rate]) - ([tblSalesDetails].[" & cboRate.Text & "]*[tblSalesDetails].[Qty])-[tblSalesDetails].[ItemDiscount])  AS [Gross Profit],(SUM(([tblSalesDetails].[Qty]*[tblSalesDetails].[Rate]) - ([tblSalesDetails].[" & cboRate.Text & "]*[tblSalesDetails].[Qty])-[tblSalesDetails].[ItemDiscount])*100)/([tblSales].[BillAmt])  AS [Gross Profit(%)] FROM [tblSales],[tblSalesDetails] WHERE [tblSales].[InvId]=[tblSalesDetails].[InvID] AND [tblSales].[Cancelled]='False' " & VchTypeCondition & Condition2 & " AND [tblSales].[InvDate] between '" & Dt1 & "' and '" & Dt2 & "'" & " GROUP BY [tblSales].[InvID],[tblSales].[InvNo],[tblSales].[InvDate],[tblSales].[VchType],[tblSales].[BillAmt] ORDER BY [InvId]"
                     Rpt.grd.Column(1).Visible = False
                     Rpt.SetWindow("Sales", cboVchType.Text)
                     Rpt.MdiParent = frmMain
@@ -1032,6 +1036,9 @@ Public Class frmSalesReport
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
+            If e.Error IsNot Nothing Then
+                MsgBox(e.Error.Message, MsgBoxStyle.Information)
+            End If
             ' Binding the dictionary makes each cboItem entry a KeyValuePair(Of String, String).
             ' That is why the item branches cast SelectedItem to that type and read Key as ItemID.
             ' RunWorkerCompleted is raised back on the UI thread, after comboSource is filled.
@@ -1040,7 +1047,6 @@ Public Class frmSalesReport
             cboItem.ValueMember = "Key"
             cboItem.SelectedIndex = 0
 
-            Dim s As String = e.Error.Message
         Catch ex As Exception
 
         End Try
