@@ -37,9 +37,13 @@ Public Class frmScheme
             txtVchNo.Text = r("VchNo").ToString
             txtScheme.Text = r("Scheme").ToString
             ' The pickers are limited to the financial year, so a stored date outside FyStartDate
-            ' to FyEndDate raises ArgumentOutOfRangeException here.
-            dtpStartDate.Value = CDate(r("FromDate").ToString)
-            dtpEndDate.Value = CDate(r("ToDate").ToString)
+            ' to FyEndDate raises ArgumentOutOfRangeException here, which the Catch below reports.
+            Try
+                dtpStartDate.Value = CDate(r("FromDate").ToString)
+                dtpEndDate.Value = CDate(r("ToDate").ToString)
+            Catch ex As ArgumentOutOfRangeException
+                MsgBox(ex.Message, MsgBoxStyle.Information)
+            End Try
             txtBillAmt.Text = r("BillAmt").ToString
             txtDiscountPer.Text = r("DiscountPer").ToString
             chkActive.Checked = CBool(r("Active").ToString)
@@ -107,6 +111,8 @@ Public Class frmScheme
             End If
             Cursor = Cursors.Default
         Catch Ex As Exception
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
+            Cursor = Cursors.Default
             MsgBox(Ex.Message, MsgBoxStyle.Information)
         End Try
 
