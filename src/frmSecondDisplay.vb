@@ -125,7 +125,7 @@ Public Class frmSecondDisplay
 
     Private Sub frmSecondDisplay_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
-        Me.Size = New Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height - 30)
+        Me.Size = New Size(System.Windows.Forms.Screen.FromControl(Me).Bounds.Width, System.Windows.Forms.Screen.FromControl(Me).Bounds.Height - 30)
         grd.Size = New Size(Me.Width - 40, grd.Size.Height)
         ' Adds up the column widths in the same order as the grid, then places the totals boxes
         ' from right to left with a 2 pixel gap. For example, lblTotal.Left = x - 250 and
@@ -138,7 +138,7 @@ Public Class frmSecondDisplay
             If GFree = True Then x = x + .Column(Free).Width
             x = x + .Column(Rat).Width
             If GItemDiscount = True Then x = x + .Column(DisAmt).Width
-            x = x + .Column(txbl).Width
+            If .Column(txbl).Visible Then x = x + .Column(txbl).Width
             x = x + .Column(TaxAmt).Width
             x = x + .Column(NetAmt).Width
         End With
@@ -165,14 +165,16 @@ Public Class frmSecondDisplay
             ' With no .jpg files, PathList is empty, so this throws and the empty Catch hides it.
             ' The picture tab stays blank.
             Dim path As String = PathList(i)
-            If System.IO.File.Exists(path) Then
-                pb.BackgroundImage = System.Drawing.Image.FromFile(path)
-            End If
-
             i = i + 1
             ' Wraps back to the first picture after the last, even if some files were skipped
             ' because they no longer exist.
             If i = PathList.Count Then i = 0
+            If System.IO.File.Exists(path) Then
+                Dim oldImage As System.Drawing.Image = pb.BackgroundImage
+                pb.BackgroundImage = System.Drawing.Image.FromFile(path)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
+            End If
+
         Catch ex As Exception
 
         End Try
