@@ -3,7 +3,10 @@ Public Class frmSerialNo
     Dim index As Integer
     Dim frm As New frmPurchase
     Private Sub btnOK_Click(sender As System.Object, e As System.EventArgs) Handles btnOK.Click
-        If txtSerialNo.Text = "" Then Me.Close()
+        If txtSerialNo.Text = "" Then
+            Me.Close()
+            Return
+        End If
 
         Dim m As Integer = 0
         index = frm.grd.ActiveCell.Row
