@@ -340,9 +340,9 @@ Partial Public Class frmStockJournal
                 .Column(9).MaxLength = FreeOut
                 .Column(9).Mask = FlexCell.MaskEnum.Numeric
                 .Column(9).DecimalLength = GQtyRound
-                .Column(9).MaxLength = FreeOut
-                .Column(9).Mask = FlexCell.MaskEnum.Numeric
-                .Column(9).DecimalLength = GQtyRound
+                .Column(FreeOut).MaxLength = FreeOut
+                .Column(FreeOut).Mask = FlexCell.MaskEnum.Numeric
+                .Column(FreeOut).DecimalLength = GQtyRound
                 .Column(PRat).MaxLength = FreeOut
                 .Column(PRat).Mask = FlexCell.MaskEnum.Numeric
                 ' Rate columns use GPriceRound decimals, the same as PRate and SRate in LoadData.
