@@ -140,7 +140,7 @@ Partial Public Class frmStockJournal
         End If
     End Sub
     Public Sub ItemLoad(ByVal ItemID As Integer)
-        ' Any exception is swallowed, so a failure can leave the row partly filled.
+        ' Any exception is reported, but a failure can leave the row partly filled.
         Try
 
             Dim R As Integer = grd.ActiveCell.Row
@@ -219,7 +219,7 @@ Partial Public Class frmStockJournal
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Public Sub ThirdParty(ByVal DisplayMember As String)
@@ -234,7 +234,7 @@ Partial Public Class frmStockJournal
             grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
             ItemLoad(ID)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Public Sub AutoPerCal(ByVal R As Integer)
@@ -256,7 +256,9 @@ Partial Public Class frmStockJournal
     Public Sub CalculateRevDis(ByVal R As Integer)
         ' Reverse of the discount calculation. For example, 10 off 250 gives 4.00. This sub does
         ' not call Calculation.
-        grd.Cell(R, DisPer).Text = Math.Round((Val(grd.Cell(R, DisAmt).Text) * 100) / Val(grd.Cell(R, GroAmt).Text), GCurrencyRound).ToString("0.00")
+        If Val(grd.Cell(R, GroAmt).Text) <> 0 Then
+            grd.Cell(R, DisPer).Text = Math.Round((Val(grd.Cell(R, DisAmt).Text) * 100) / Val(grd.Cell(R, GroAmt).Text), GCurrencyRound).ToString("0.00")
+        End If
     End Sub
     Public Sub Calculation(ByVal R As Integer)
         grd.Cell(R, GroAmt).Text = Math.Round(Val(grd.Cell(R, Qty).Text) * Val(grd.Cell(R, Rat).Text), GCurrencyRound).ToString(FixCFormat)
