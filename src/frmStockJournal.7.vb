@@ -257,7 +257,10 @@ Partial Public Class frmStockJournal
             grd.Cell(grd.ActiveCell.Row, Qty).Text = 1
             If WMFlag = True Then
                 grd.Cell(grd.ActiveCell.Row, Qty).Text = Val(Wt)
+                Dim wasLoading As Boolean = flgLoad
+                flgLoad = True
                 grd.Cell(grd.ActiveCell.Row, 2).Text = BatchCode
+                flgLoad = wasLoading
             End If
             ' The tax percent stays 0 unless the tax type is VAT. Purchase returns then use the
             ' purchase VAT (PVAT) and all other vouchers use VAT.
