@@ -180,13 +180,16 @@ Partial Public Class frmStockJournal
         End If
 
         For Each sPrinter As String In Printing.PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(sPrinter)
+            cboPrinter.Invoke(Sub() cboPrinter.Items.Add(sPrinter))
         Next
     End Sub
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
-            Dim strErr As String = e.Error.Message
+            If e.Error IsNot Nothing Then
+                Dim strErr As String = e.Error.Message
+                MsgBox(strErr)
+            End If
         Catch ex As Exception
         End Try
     End Sub
@@ -460,7 +463,8 @@ Partial Public Class frmStockJournal
     Private Sub txtInvDiscount_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtInvDiscount.KeyUp
         ' Percentage = discount × 100 / gross. For example, 50 off a gross of 1000 gives 5.00.
         ' Every item row then receives that same percentage.
-        Dim dblDisPer As Double = Math.Round(((Val(txtInvDiscount.Text) * 100) / Val(lblGrossAmt.Text)), 2).ToString("0.00")
+        Dim dblDisPer As Double = 0
+        If Val(lblGrossAmt.Text) <> 0 Then dblDisPer = Math.Round(((Val(txtInvDiscount.Text) * 100) / Val(lblGrossAmt.Text)), 2).ToString("0.00")
         txtInvDisPer.Text = dblDisPer
         For r As Integer = 1 To grd.Rows - 2
             grd.Cell(r, DisPer).Text = dblDisPer
