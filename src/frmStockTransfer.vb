@@ -432,6 +432,10 @@ Public Class frmStockTransfer
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then
+                Trans.Rollback()
+                Trans.Dispose()
+            End If
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
@@ -575,7 +579,7 @@ Public Class frmStockTransfer
                 ' The trailing blank row is kept: filling the last row adds a new one, and focus
                 ' moves there for the next scan.
                 If .ActiveCell.Row = .Rows - 1 Then .Rows = .Rows + 1
-                .Cell(.Rows - 1, 0).SetFocus()
+                .Cell(.Rows - 1, BCo).SetFocus()
             End With
         Next
     End Sub
