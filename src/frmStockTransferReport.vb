@@ -62,9 +62,9 @@ Public Class frmStockTransferReport
                         ' string literal.
                         strVchType = " AND [VchType]='" & Replace(cboVchType.Text, "'", "''") & "'"
                     End If
-                    strReportQuery = "SELECT [VchId],[VchNo],[VchDate] AS [Date],[VchType],[FromCostCenter] AS [CostCenter (IN)],[ToCostCenter] AS [CostCenter (OUT)],[Qty],[Amount],[SalesMan],[Narration] " _
+                    strReportQuery = "SELECT [VchId],[VchNo],[VchDate] AS [Date],[VchType],[FromCostCenter] AS [CostCenter (OUT)],[ToCostCenter] AS [CostCenter (IN)],[Qty],[Amount],[SalesMan],[Narration] " _
                     & "FROM [tblStockTransfer] " _
-                    & "WHERE [VchDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "' " & strSalesMan & strVchType _
+                    & "WHERE [VchDate] BETWEEN '" & dateFrom.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' " & strSalesMan & strVchType _
                     & strCostCenterId & strDestCostCenter _
                     & " ORDER BY [VchDate],[VchID]"
                     frmRep.grd.Column(1).Visible = False
@@ -85,6 +85,10 @@ Public Class frmStockTransferReport
                     Dim strItem As String = ""
                     strSubTitle = "Stock Transfer Report - Item [" & cboItem.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     If cboItem.Text <> "<ALL>" Then
+                        If cboItem.SelectedItem Is Nothing Then
+                            MsgBox("Please enter Item", MsgBoxStyle.Information)
+                            Exit Sub
+                        End If
                         ' cboItem is bound to a Dictionary through a BindingSource, so its items
                         ' are KeyValuePair(Of String, String) with the ItemID as Key. This is
                         ' unlike the other combos.
@@ -96,7 +100,7 @@ Public Class frmStockTransferReport
                     strReportQuery = "SELECT [tblStockTransferDetails].[ItemCode] AS [Item Code],[tblStockTransferDetails].[ItemName] AS [Item Name],SUM([tblStockTransferDetails].[Qty]) AS Qty,AVG([tblStockTransferDetails].[PRate]) AS Rate,SUM([tblStockTransferDetails].[Qty]*[tblStockTransferDetails].[PRate]) AS Amount " _
                     & " FROM [tblStockTransfer],[tblStockTransferDetails] " _
                     & "WHERE [tblStockTransfer].[VchId]=[tblStockTransferDetails].[VchId] " _
-                    & "AND [tblStockTransfer].[VchDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "' " & strItem & strVchType _
+                    & "AND [tblStockTransfer].[VchDate] BETWEEN '" & dateFrom.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' " & strItem & strVchType _
                     & strCostCenterId & strDestCostCenter _
                     & " GROUP BY [tblStockTransferDetails].[ItemCode],[tblStockTransferDetails].[ItemName]" _
                     & " ORDER BY [tblStockTransferDetails].[ItemCode]"
@@ -123,7 +127,7 @@ Public Class frmStockTransferReport
                     & " FROM [tblStockTransfer],[tblStockTransferDetails],[tblItemMaster]" _
                     & " WHERE [tblStockTransfer].[VchId]=[tblStockTransferDetails].[VchId]" _
                     & " AND [tblStockTransferDetails].[ItemId]=[tblItemMaster].[ItemId]" _
-                    & " AND [tblStockTransfer].[VchDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "' " & strCategory & strVchType _
+                    & " AND [tblStockTransfer].[VchDate] BETWEEN '" & dateFrom.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' " & strCategory & strVchType _
                     & strCostCenterId & strDestCostCenter _
                     & " GROUP BY [tblItemMaster].[Category]"
                     frmRep.LoadWindow(strReportQuery, strSubTitle, "1", "")
@@ -147,10 +151,12 @@ Public Class frmStockTransferReport
                     & " FROM [tblStockTransfer],[tblStockTransferDetails],[tblItemMaster] " _
                     & "WHERE [tblStockTransfer].[VchId]=[tblStockTransferDetails].[VchId] " _
                     & "AND [tblStockTransferDetails].[ItemId]=[tblItemMaster].[ItemId] " _
-                    & "AND [tblStockTransfer].[VchDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "' " & strMnf & strVchType _
+                    & "AND [tblStockTransfer].[VchDate] BETWEEN '" & dateFrom.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' " & strMnf & strVchType _
                     & strCostCenterId & strDestCostCenter _
                     & " GROUP BY [tblItemMaster].[Mnf]"
                     frmRep.LoadWindow(strReportQuery, strSubTitle, "1", "")
+                Case Else
+                    Exit Sub
             End Select
 
             ' The report is shown as an MDI child only after a branch has built and loaded its
