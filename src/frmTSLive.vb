@@ -26,12 +26,13 @@ Public Class frmTSLive
             l_nID = l_dr("UserId")
             l_bActive = l_dr("Active")
         Next l_dr
-        If l_bActive = False Then Exit Sub
+        If l_bActive = False Then Throw New Exception("Invalid user name or password, or the account is inactive")
 
         l_dt = db.GetDataTable("SELECT [VchID],[VchType] FROM [tblDeleteTransHistory] WHERE ([VchType]='Sales' OR [VchType]='POS') AND [Sync]='False' ORDER BY [VchId]", False)
         For Each l_dr In l_dt.Rows
             If Not IsDBNull(l_dr("VchID")) Then
                 dbLive.ExecuteQuery("DELETE FROM [VATLive].[dbo].[tblSales] WHERE [UserId]=" & l_nID & " AND [InvId]=" & l_dr("VchID"))
+                dbLive.ExecuteQuery("DELETE FROM [VATLive].[dbo].[tblSalesItem] WHERE [UserId]=" & l_nID & " AND [InvID]=" & l_dr("VchID"))
 
                 db.Execute("UPDATE [tblDeleteTransHistory] SET [Sync] ='True' WHERE ([VchType]='Sales' OR [VchType]='POS') AND [VchId] =" & l_dr("VchID"), True)
             End If
@@ -48,7 +49,7 @@ Public Class frmTSLive
                 dbLive.ExecuteQuery("INSERT INTO [VATLive].[dbo].[tblSales] ([InvId],[InvNo],[InvDate],[Party],[Qty],[BillAmt],[UserID]) VALUES (" & l_dr("InvID") & ",'" & Replace(l_dr("InvNo").ToString, "'", "''") & "','" & l_dr("InvDate").ToString & "','" & Replace(l_dr("Party").ToString, "'", "''") & "'," & Val(l_dr("Qty")) & "," & Val(l_dr("BillAmt")) & "," & l_nID & ")")
             End If
 
-            dbLive.ExecuteQuery("DELETE FROM [VATLive].[dbo].[tblSalesItem] WHERE [InvID]=" & l_dr("InvID").ToString)
+            dbLive.ExecuteQuery("DELETE FROM [VATLive].[dbo].[tblSalesItem] WHERE [UserId]=" & l_nID & " AND [InvID]=" & l_dr("InvID").ToString)
             Dim l_dt1 As DataTable = db.GetDataTable("SELECT [InvID],[ItemId],[ItemCode],[ItemName],[Qty],[Rate],[Amount] FROM [tblSalesDetails] WHERE [InvID]=" & l_dr("InvID").ToString, False)
             Dim l_dr1 As DataRow
             For Each l_dr1 In l_dt1.Rows
