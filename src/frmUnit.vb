@@ -6,6 +6,10 @@ Public Class frmUnit
         Try
             If EditMode Then
                 If CheckPermission("Unit", 2) = False Then Exit Sub
+                If clsdbConnect.Command(cn, "SELECT [Unit] FROM [tblUnit] WHERE [Unit]=@p0 AND [UnitID]<>@p1", txtUnit.Text, RefId).ExecuteScalar() IsNot Nothing Then
+                    MsgBox("Unit already Exist")
+                    Exit Sub
+                End If
             Else
                 If CheckPermission("Unit", 1) = False Then Exit Sub
                 If obj.isExist("SELECT [Unit] FROM [tblUnit] WHERE [Unit] ='" & txtUnit.Text.Replace("'", "''") & "'") Then
