@@ -52,7 +52,7 @@ Public Class frmVchType
 
             ' Existing records keep their own copy of the type text, keyed by VchTypeID. A rename
             ' must rewrite each of these tables, or old records would show the old type.
-            If EditMode = True Then
+            If EditMode = True AndAlso chk = False Then
                 obj.Execute("UPDATE [tblSales] SET [VchType]='" + SqlText(txtVchType.Text) + "' WHERE [VchTypeID]=" & RefId.ToString, False)
                 obj.Execute("UPDATE [tblPurchase] SET [VchType]='" + SqlText(txtVchType.Text) + "' WHERE [VchTypeID]=" & RefId.ToString, False)
                 obj.Execute("UPDATE [tblStockJournal] SET [VchType]='" + SqlText(txtVchType.Text) + "' WHERE [VchTypeID]=" & RefId.ToString, False)
