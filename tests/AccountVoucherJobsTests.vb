@@ -106,6 +106,18 @@ Public Class AccountVoucherJobsTests
             Assert.Equal(0, FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick()))
         Next
         Assert.Equal({75.0, 40.0, 115.0}, {Posted("AmountD", "[TrType]='Journal' AND [DrLID]=25"), Posted("AmountD", "[TrType]='Contra' AND [DrLID]=4"), Posted("AmountC", "[DrLID]=3")})
+        ' The journal browsed back with Prev, then New: a journal of 20.00 saves beside it.
+        Dim j As New frmJournal
+        j.LoadWindow("Journal", "Journal", False)
+        Open(j, j.cboCostCenter)
+        j.btnPrev.PerformClick()
+        j.NewToolStripButton.PerformClick()
+        j.txtVchNo.Text = Token
+        Picked(j.grd, 1, frmJournal.DLr, "OTHER EXPENSES")
+        Picked(j.grd, 1, frmJournal.CLr, "CASH")
+        Typed(j.grd, 1, frmJournal.Amt, "20")
+        Assert.Equal(0, FirstRun.Messages(Sub() j.SaveToolStripButton.PerformClick()))
+        Assert.Equal({2.0, 95.0}, {obj.GetAmount("SELECT COUNT(*) FROM [tblJournal] WHERE [VchType]='Journal' AND [VchNo]='" & Token & "'"), Posted("AmountD", "[TrType]='Journal' AND [DrLID]=25")})
     End Sub
 
     ' 4 RICE 5KG moved from MAIN to a cost centre of its own: out of one, into the other.
