@@ -871,6 +871,7 @@ Public Class frmAccounts
     End Sub
 
     Private Sub NewButton(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click
+        EditMode = False
         NewEntry()
     End Sub
 
