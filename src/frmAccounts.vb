@@ -331,7 +331,7 @@ Public Class frmAccounts
                                          Val(lblPrevBalance.Text) & ")"
             End If
 
-            strSql = strSql & sqlstr & vbNewLine
+            strSql = sqlstr & vbNewLine
 
             If EditMode = True Then
                 sqlstr = "DELETE FROM [tblAccountsVoucherDetails] WHERE  [VchId]=" & VchId
