@@ -117,7 +117,7 @@ Partial Public Class frmBatchPOS
         End If
 
         If cboMOP.Text = "Mixed" Then
-            If (Val(txtCashPay.Text) + Val(txtCardPay.Text) + Val(txtBankPay.Text)) < Val(lblTotal.Text) Then
+            If (CDec(Val(txtCashPay.Text)) + CDec(Val(txtCardPay.Text)) + CDec(Val(txtBankPay.Text))) < CDec(Val(lblTotal.Text)) Then
                 MsgBox("Please enter Amount greater than Bill Amt", MsgBoxStyle.Information)
                 Savings = False
                 Exit Sub
