@@ -1042,6 +1042,7 @@ Public Class frmReports
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
     Public Sub SetWindow(ByVal _Report As String, ByVal _VchType As String)
