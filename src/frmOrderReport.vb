@@ -140,7 +140,7 @@ Public Class frmOrderReport
                     Else
                         Dim costCenterFilter As String = " AND [tblPurchase].[CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                         vchtypeFilter = " AND [tblPurchase].[VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
-                        StrSql = "SELECT [tblCategories].[Category],sum([tblPurchaseDetails].[Qty]) as Qty,avg([tblPurchaseDetails].[PRate]) as Rate,(sum([tblPurchaseDetails].[Qty]) * avg([tblPurchaseDetails].[PRate])) as Amount" & _
+                        StrSql = "SELECT [tblCategories].[Category],sum([tblPurchaseDetails].[Qty]) as Qty,avg([tblPurchaseDetails].[PRate]) as Rate,sum([tblPurchaseDetails].[Qty] * [tblPurchaseDetails].[PRate]) as Amount" & _
                                     " FROM [tblPurchase],[tblPurchaseDetails],[tblItemMaster],[tblCategories] WHERE [tblPurchase].[VchID]=[tblPurchaseDetails].[VchID] and [tblPurchaseDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].CategoryId=tblCategories.CategoryId and [tblPurchase].[VchDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & "'" & vchtypeFilter & costCenterFilter & " AND [tblCategories].[CategoryID]=" & CType(cboCategory.SelectedItem, ValueDescriptionPair).Value & " group by tblCategories.Category"
                     End If
                     rptWindow.LoadWindow(StrSql, subTitle, "1", "")
@@ -160,7 +160,7 @@ Public Class frmOrderReport
                     Else
                         Dim costCenterFilter As String = " AND [tblPurchase].[CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                         vchtypeFilter = " AND [tblPurchase].[VchType]='" & CType(cboOrderType.SelectedItem, VTListItem3).VchType & "' "
-                        StrSql = "SELECT [tblMnf].[Mnf] as Manufacturer,sum([tblPurchaseDetails].[Qty]) as Qty,avg([tblPurchaseDetails].[PRate]) as Rate,(sum([tblPurchaseDetails].[Qty]) * avg([tblPurchaseDetails].[PRate])) as Amount FROM [tblPurchase],[tblPurchaseDetails],[tblItemMaster],[tblMnf] WHERE [tblPurchase].[VchID]=[tblPurchaseDetails].[VchID] and [tblPurchaseDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].MnfId=tblMnf.MnfId and [tblPurchase].[VchDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & "'" & vchtypeFilter & costCenterFilter & " AND [tblMnf].[MnfID]=" & CType(cboMnf.SelectedItem, ValueDescriptionPair).Value & " group by tblMnf.Mnf"
+                        StrSql = "SELECT [tblMnf].[Mnf] as Manufacturer,sum([tblPurchaseDetails].[Qty]) as Qty,avg([tblPurchaseDetails].[PRate]) as Rate,sum([tblPurchaseDetails].[Qty] * [tblPurchaseDetails].[PRate]) as Amount FROM [tblPurchase],[tblPurchaseDetails],[tblItemMaster],[tblMnf] WHERE [tblPurchase].[VchID]=[tblPurchaseDetails].[VchID] and [tblPurchaseDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].MnfId=tblMnf.MnfId and [tblPurchase].[VchDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & "'" & vchtypeFilter & costCenterFilter & " AND [tblMnf].[MnfID]=" & CType(cboMnf.SelectedItem, ValueDescriptionPair).Value & " group by tblMnf.Mnf"
                     End If
                     rptWindow.LoadWindow(StrSql, subTitle, "1", "")
                 Case Else
