@@ -352,7 +352,7 @@ Partial Public Class frmBatchPOS
                         & "," & DirectCast(cboCostCenter.SelectedItem, ValueDescriptionPair).Value _
                         & ",'" & "" _
                         & "','" & "False" _
-                        & "'," & crateQty * Val(drw("PRate")) & ")"
+                        & "'," & crateQty / Val(grd.Cell(p2, PCs).Text) * Val(drw("PRate")) & ")"
 
                         strSql = strSql & strQuery & vbCrLf
                         histId = histId + 1
