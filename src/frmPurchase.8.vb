@@ -355,6 +355,7 @@ Partial Public Class frmPurchase
     ''' row that same percent. Example: 150 on a gross of 3000 gives 5.00%.
     ''' </summary>
     Private Sub txtInvDiscount_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtInvDiscount.KeyUp
+        If Val(lblGrossAmt.Text) = 0 Then Exit Sub
         Dim Per As Double
         Per = Math.Round(Val(txtInvDiscount.Text) * 100 / Val(lblGrossAmt.Text), 2).ToString("0.00")
         txtInvDisPer.Text = Per
