@@ -38,9 +38,9 @@ Public Class frmItemSearch
         End If
         If VchType = "Service" Then str = " AND [tblItemMaster].[ItemType]='SERVICE'"
         Dim itemType As String = "ItemCode"
-        If rdoItemName.Checked = True Then itemType = "ItemName"
+        If CBool(If(InvokeRequired, Me.Invoke(New Func(Of Boolean)(Function() rdoItemName.Checked)), rdoItemName.Checked)) Then itemType = "ItemName"
         ' Doubling single quotes keeps typed text inside the SQL literal.
-        Dim searchText As String = txtItem.Text.Replace("'", "''")
+        Dim searchText As String = CStr(If(InvokeRequired, Me.Invoke(New Func(Of String)(Function() txtItem.Text)), txtItem.Text)).Replace("'", "''")
         ' Both halves must list the same columns, so strFields goes into each SELECT and GROUP BY.
         ' The first half takes prefix matches and the second takes other substring matches,
         ' excluding prefix ones so no item appears twice. For "ab", "abc" comes from the first
