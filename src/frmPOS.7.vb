@@ -126,7 +126,7 @@ Partial Public Class frmPOS
     Public Sub Scheme()
         Dim MSQL As String = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & _
                             dtpDate.Value.Date & "' AND [ToDate]>='" & _
-                            dtpDate.Value & "'"
+                            dtpDate.Value.Date & "'"
         Dim dt As DataTable = obj.GetDataTable(MSQL, False)
         Dim Exists As Boolean = False
         Dim BAmt As Double
