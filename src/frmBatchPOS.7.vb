@@ -148,9 +148,8 @@ Partial Public Class frmBatchPOS
     Sub Scheme()
         Dim dt As DataTable
         Dim SQL As String
-        ' FromDate is compared with the date part only, while ToDate is compared with the full
-        ' date and time.
-        SQL = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & dtpDate.Value.Date & "' AND [ToDate]>='" & dtpDate.Value & "'"
+        ' FromDate and ToDate are compared with the date part only.
+        SQL = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & dtpDate.Value.Date & "' AND [ToDate]>='" & dtpDate.Value.Date & "'"
         dt = obj.GetDataTable(SQL, False)
         Dim Found As Boolean = False
         Dim amt As Double
