@@ -113,6 +113,29 @@ Public Class SalesJobsTests
         End Try
     End Sub
 
+    ' A credit invoice of 2 SUGAR 1KG to a customer with a quick receipt of 5: the receipt debits
+    ' cash and credits the customer.
+    <Fact>
+    Public Sub CreditInvoiceQuickReceiptDebitsCash()
+        Dim Party As Integer = Customer()
+        Try
+            Dim f As frmSales = SalesWindow("Sales")
+            Key(f, 1, "2")
+            f.cboMOP.Text = "Credit"
+            f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+            f.txtQuickReceipt.Text = "5"
+            f.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Answered(Sub() f.SaveToolStripButton.PerformClick()))
+            Dim Id As Integer = Bills.Single
+            Assert.Equal(5.0, obj.GetAmount("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [VchId]=" & Id & " AND [Particulars]='Quick Receipt' AND [DrLID]=3 AND [CrLID]=" & Party), 2)
+        Finally
+            For Each Id As Integer In Bills()
+                clsdbConnect.Command(cn, "DELETE FROM [tblAccounts] WHERE [VchId]=@p0 AND [Particulars]='Quick Receipt'", Id).ExecuteNonQuery()
+            Next
+            clsdbConnect.Command(cn, "DELETE FROM [tblLedger] WHERE [LedgerID]=@p0", Party).ExecuteNonQuery()
+        End Try
+    End Sub
+
     ' A delivery note of 3 SUGAR 1KG takes the stock out; picked on the customer's invoice it fills
     ' the lines, and the invoice is posted to the accounts without taking the stock out again,
     ' and the note is marked processed.
