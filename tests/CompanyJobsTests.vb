@@ -306,7 +306,7 @@ Public Class CompanyJobsTests
         End Try
     End Sub
 
-    ' Settings > Offers > Item Offer: a buy-2-get-1 offer is saved (F2) and comes back with Prev.
+    ' Settings > Offers > Item Offer: a buy-2-get-1 offer is saved (F2), comes back with Prev and is edited.
     <Fact>
     Public Sub ItemOfferSavesAndReopens()
         Dim f As frmOffer = Open(Of frmOffer)()
@@ -320,6 +320,9 @@ Public Class CompanyJobsTests
             Assert.Equal("", f.txtOfferName.Text)
             f.btnPrev.PerformClick()
             Assert.Equal({Token, "RICE 5KG", "2", "1"}, {f.txtOfferName.Text, f.txtItemName.Text, f.txtQty.Text, f.txtFree.Text})
+            f.txtFree.Text = "2"
+            Assert.Equal(0, Answered(Sub() f.SaveToolStripButton.PerformClick()))
+            Assert.Equal(2.0, CDbl(Value("SELECT [Free] FROM [tblItemOffer] WHERE [OfferName]=@p0", Token)))
         Finally
             Exec("DELETE FROM [tblItemOffer] WHERE [OfferName]=@p0", Token)
         End Try
