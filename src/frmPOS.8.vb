@@ -29,7 +29,7 @@ Partial Public Class frmPOS
             If cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
                 DrLID = 3
             Else
-                DrLID = CType(cboParty.SelectedItem, ValueDescriptionPair).Value
+                DrLID = CType(cboParty.Items(cboParty.FindStringExact(cboParty.Text)), ValueDescriptionPair).Value
             End If
             Particulars = "Sales"
             If cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
