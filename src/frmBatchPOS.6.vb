@@ -172,8 +172,8 @@ Partial Public Class frmBatchPOS
                 PartyLedgerID = 100
                 strName = "<GENERAL CUSTOMER>"
             Else
-                If obj.isExist("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & Replace(cboParty.Text, "'", "''") & "'") Then
-                    PartyLedgerID = DirectCast(cboParty.SelectedItem, ValueDescriptionPair).Value
+                If obj.isExist("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & Replace(cboParty.Text, "'", "''") & "'") AndAlso cboParty.FindStringExact(cboParty.Text) >= 0 Then
+                    PartyLedgerID = DirectCast(cboParty.Items(cboParty.FindStringExact(cboParty.Text)), ValueDescriptionPair).Value
                     strName = cboParty.Text
                 Else
                     If cboMOP.Text = "Credit" Then
