@@ -35,7 +35,7 @@ Partial Public Class frmBatchPOS
         Try
             VoucherInsert = False
             ' Cash, Card and Mixed are the only counter modes. Any other mode is posted against
-            ' the selected party, and a missing party selection throws into the Catch.
+            ' the listed party of the name in cboParty, and a name not in the list throws into the Catch.
             If cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
                 ref = 0
             Else
@@ -46,7 +46,7 @@ Partial Public Class frmBatchPOS
             If cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
                 CRLID = SalesLid
             Else
-                CRLID = CType(cboParty.SelectedItem, ValueDescriptionPair).Value
+                CRLID = CType(cboParty.Items(cboParty.FindStringExact(cboParty.Text)), ValueDescriptionPair).Value
             End If
             drR = "Sales"
             If cboMOP.Text = "Cash" Or cboMOP.Text = "Card" Or cboMOP.Text = "Mixed" Then
