@@ -57,11 +57,12 @@ Partial Public Class frmBatchPOS
                     End If
                     grd.Cell(grd.Rows - 1, 6).Text = "1"
                     grd.Cell(grd.Rows - 1, 6).SetFocus()
-                    ' Pending events are processed before the active row is checked. A new entry
-                    ' row is added only if focus is still on the last row.
+                    Dim ir As Integer = grd.Rows - 1
+                    ' Pending events are processed before the row is checked. A new entry row is
+                    ' added if the item's row is still the last row.
                     Application.DoEvents()
-                    If grd.ActiveCell.Row = grd.Rows - 1 Then grd.Rows = grd.Rows + 1
-                    Calculation(grd.Rows - 2)
+                    If ir = grd.Rows - 1 Then grd.Rows = grd.Rows + 1
+                    Calculation(ir)
                     ' Stock on hand counts both paid and free quantities in and out, for the
                     ' selected cost center only.
                     lblSOH.Text = Math.Round(obj.QOH("SELECT SUM([QtyIN]- [QtyOut]+[FreeQtyIN]- [FreeQtyOut]) AS Balance FROM [tblStockHistory] WHERE [CostCenterId]=" & DirectCast(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & " AND [ItemId]=" & ItemID), GQtyRound).ToString(FixQFormat)
@@ -80,7 +81,7 @@ Partial Public Class frmBatchPOS
             grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
             ItemLoad(Id)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 
