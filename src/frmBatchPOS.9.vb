@@ -226,10 +226,10 @@ Partial Public Class frmBatchPOS
             If WMFlag = True Then : grd.Cell(grd.Rows - 1, 6).Text = Val(Wt) : End If
 
             Application.DoEvents()
-            ' A new entry row is appended only if the cursor is still on the filled row, so that
-            ' row then becomes Rows-2, which is why Calculation uses Rows-2 rather than Rows-1.
-            If grd.ActiveCell.Row = grd.Rows - 1 Then : grd.Rows = grd.Rows + 1 : End If
-            Calculation(grd.Rows - 2)
+            ' A new entry row is appended if the filled row is still the last row, and the filled
+            ' row DsC is calculated.
+            If DsC = grd.Rows - 1 Then : grd.Rows = grd.Rows + 1 : End If
+            Calculation(DsC)
 
             Dim Str As String = ""
             ' For MNF batches under multi-batch rates, stock on hand is counted only for entries
