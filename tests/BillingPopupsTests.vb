@@ -228,6 +228,26 @@ Public Class BillingPopupsTests
         End Try
     End Sub
 
+    ' A POS bill with VAT posts its tax as a pair: the row that debits the tax is marked Dr, the
+    ' row that credits it Cr.
+    <Fact>
+    Public Sub POSBillPostsItsVATAsADebitAndACredit()
+        Dim p As New frmPOS With {.MdiParent = Global.Trader.My.MyProject.Forms.frmMain}
+        Try
+            p.LoadWindow("POS", "POS", False, 0)
+            Opened(p, p.cboSalesMan, p.cboCostCenter, p.cboCounter)
+            p.cboTaxType.Text = "VAT"
+            p.ItemLoad(3)
+            p.cboMOP.Text = "Cash"
+            p.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Answered(Sub() p.btnSave.PerformClick()))
+            Dim VAT As DataTable = obj.GetDataTable("SELECT [DrCr] FROM [tblAccounts] WHERE [ParentVoucher]='POS' AND [VchId]=" & Bills.Single & " AND " & frmPOS.TPer & " IN ([DrLID],[CrLID]) ORDER BY [AccountID]", False)
+            Assert.Equal({"Dr", "Cr"}, VAT.Rows.Cast(Of DataRow).Select(Function(r) r("DrCr").ToString))
+        Finally
+            CleanUp(0, p)
+        End Try
+    End Sub
+
     ' Transactions > POS with barcodes and the second display on: the POS window and the second
     ' display both open (the display lists the user's Pictures folder, which tests/run makes when
     ' missing, as start.sh does).
