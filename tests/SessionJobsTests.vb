@@ -119,6 +119,27 @@ Public Class SessionJobsTests
         End Try
     End Sub
 
+    ' Two TS Live users may hold bills with the same invoice id: a sync of the one user's bill
+    ' leaves the other user's bill lines on the live server.
+    <Fact>
+    Public Sub LiveSyncKeepsTheLinesOfAnotherUsersBill()
+        Dim Id As Integer = obj.GetMaxID("[InvId]", "[tblSales]")
+        Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchType],[ParentVoucher],[Party],[Qty],[BillAmt],[Cancelled],[CostCenterId],[Sync]) VALUES (@p0,@p1,1,@p2,'Sales','Sales',@p1,1,45,'False',1,'False')", Id, Token, Day)
+        Dim Was() As Object = {GTSLServerName, GTSLUserName, GTSLPassword}
+        GTSLServerName = DataSource : GTSLUserName = "demo" : GTSLPassword = "demo"
+        Dim Live As New clsLive
+        Try
+            Live.ExecuteQuery("INSERT INTO [tblSalesItem] ([InvID],[ItemName],[Qty],[UserID]) VALUES (" & Id & ",'" & Token & "',1,2)")
+            TSLAutoSync()
+            Assert.Equal(1, Live.GetDataTable("SELECT [ItemName] FROM [tblSalesItem] WHERE [UserID]=2 AND [InvID]=" & Id).Rows.Count)
+        Finally
+            Live.ExecuteQuery("DELETE FROM [tblSales] WHERE [InvId]=" & Id)
+            Live.ExecuteQuery("DELETE FROM [tblSalesItem] WHERE [InvID]=" & Id)
+            Live.CloseConnection()
+            GTSLServerName = Was(0) : GTSLUserName = Was(1) : GTSLPassword = Was(2)
+        End Try
+    End Sub
+
     ' The login lists the unlocked companies; Ctrl+U lists the locked ones too.
     <Fact>
     Public Sub CtrlUListsTheLockedCompanies()
