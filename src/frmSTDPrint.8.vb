@@ -60,7 +60,9 @@ Partial Public Class frmSTDPrint
             End If
             strLogoPath = Application.StartupPath & "//Resources//" & GCompanyCode & "//FLogo.jpg"
             If System.IO.File.Exists(strLogoPath) Then
+                Dim oldFooterLogo As Image = FooterLogo.BackgroundImage
                 FooterLogo.BackgroundImage = Image.FromFile(strLogoPath)
+                If oldFooterLogo IsNot Nothing Then oldFooterLogo.Dispose()
             End If
         Catch ex As Exception
 
