@@ -266,6 +266,7 @@ Partial Public Class frmSTDPrint
                     ' logo must therefore be released before File.Copy overwrites the same file.
                     ' When there is no image yet, the failure is ignored.
                     pbLogo.BackgroundImage.Dispose()
+                    pbLogo.BackgroundImage = Nothing
                 Catch ex As Exception
                 End Try
                 FName = System.IO.Path.GetFileName(txtPath.Text)
