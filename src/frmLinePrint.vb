@@ -263,10 +263,10 @@ Public Class frmLinePrint
                                 Dim rate As Double = Val(frm.grd.Cell(i, frm.txbl).Text)
                                 ' The average rate is taxable divided by quantity, rounded to
                                 ' GPriceRound, then always shown with two decimals. For example,
-                                ' taxable 250 and quantity 4 give 62.50. A quantity of 0 divides a
-                                ' Double by zero, so no exception is raised and a non-numeric
-                                ' result prints.
-                                Dim arate As String = Math.Round(rate / Val(frm.grd.Cell(i, frm.Qty).Text), GPriceRound).ToString("0.00")
+                                ' taxable 250 and quantity 4 give 62.50. A quantity of 0 prints 0.00.
+                                Dim qty As Double = Val(frm.grd.Cell(i, frm.Qty).Text)
+                                Dim arate As String = "0.00"
+                                If qty <> 0 Then arate = Math.Round(rate / qty, GPriceRound).ToString("0.00")
                                 Tag &= arate
                             End If
                             If t = "Gros" Then Tag &= frm.grd.Cell(i, frm.groAmt).Text
