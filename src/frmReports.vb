@@ -948,7 +948,7 @@ Public Class frmReports
         grd.PageSetup.CenterHorizontally = True
         grd.PageSetup.PrintFixedRow = True
         grd.PageSetup.PrintGridLines = True
-        Dim ps As PaperSize = New PaperSize("A4", 595, 842)
+        Dim ps As PaperSize = New PaperSize("A4", 827, 1169)
         grd.PageSetup.PaperSize = ps
         grd.PageSetup.LeftMargin = 0.0F
         grd.PageSetup.RightMargin = 0.0F
