@@ -88,7 +88,7 @@ Partial Public Class frmAccountsDisplay
         grd.PageSetup.CenterHorizontally = True
         grd.PageSetup.PrintFixedRow = True
         grd.PageSetup.PrintGridLines = True
-        grd.PageSetup.PaperSize = New System.Drawing.Printing.PaperSize("A4", 595, 842)
+        grd.PageSetup.PaperSize = New System.Drawing.Printing.PaperSize("A4", 827, 1169)
         grd.PageSetup.LeftMargin = 0.0F
         grd.PageSetup.RightMargin = 0.0F
     End Sub
