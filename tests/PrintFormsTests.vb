@@ -168,6 +168,29 @@ Public Class PrintFormsTests
         End Try
     End Sub
 
+    ' The roll layout with the Taxable column and its total ticked: the totals line carries the
+    ' bill's taxable total.
+    <Fact>
+    Public Sub RollPrintTotalsTheTaxableAmount()
+        Dim Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}
+        Bill.txtInvNo.Text = "INV" & Token
+        Bill.cboPrinter.Items.Add("POS")
+        Bill.cboPrinter.Text = "POS"
+        Bill.grd.Rows = 3
+        Bill.grd.Cell(1, frmSales.INa).Text = "Widget " & Token
+        Bill.lblTaxableAmt.Text = "987.65"
+        Using d As New frmRollPrint
+            d.LoadWindow(Bill, "ThermalWSPrint", "")
+            Dim tv As TreeView = CType(d.Controls.Find("tv", True)(0), TreeView)
+            tv.Nodes("Detail").Nodes("Amount").Checked = False
+            tv.Nodes("Detail").Nodes("TaxableAmt").Checked = True
+            tv.Nodes("Summation").Nodes("TotalTaxableAmt").Checked = True
+            Dim Start As Long = PrinterEnd()
+            d.Print()
+            Assert.Contains("987.65", Printed(Start, "INV" & Token))
+        End Using
+    End Sub
+
     ' Where the date's caption ("Date :") starts and the date after it ("Date : dd-MMM-yyyy") ends on the
     ' pages printed from Start on, in points from the left (ghostscript's characters in the order drawn,
     ' as a long caption may overlap the date).
