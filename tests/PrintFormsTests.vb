@@ -200,6 +200,35 @@ Public Class PrintFormsTests
         Return {Val(Chars(i).Groups(1).Value), Val(Chars(i + 17).Groups(2).Value)}
     End Function
 
+    ' The standard sales layout (STDPrint) as designed, 29 item lines a page, printed from a sales bill of
+    ' 29 items: one page, whose totals line holds each total under its column and nothing under the
+    ' rate, which has no total.
+    <Fact>
+    Public Sub StandardLayoutPrintsAFullPageBillOnOnePageWithItsTotals()
+        Using Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}, d As New frmNewSTDPrint
+            Bill.txtInvNo.Text = "INV" & Token
+            Bill.cboPrinter.Items.Add("POS")
+            Bill.cboPrinter.Text = "POS"
+            Bill.grd.Rows = 31
+            For i As Integer = 1 To 29
+                Bill.grd.Cell(i, frmSales.INa).Text = "Widget " & i
+                Bill.grd.Cell(i, frmSales.Qty).Text = "1"
+                Bill.grd.Cell(i, frmSales.Rat).Text = "10.00"
+            Next
+            Bill.lblQty.Text = "29"
+            Bill.lblItemDiscount.Text = "1.50"
+            Bill.lblTaxableAmt.Text = "288.50"
+            Bill.lblTaxAmt.Text = "14.43"
+            Bill.lblNetAmt.Text = "302.93"
+            d.LoadWindow(Bill, "STDPrint", "")
+            Dim Start As Long = PrinterEnd()
+            d.Print()
+            Dim Pages As String = Printed(Start, "INV" & Token)
+            Assert.Equal(1, Count(Pages, "Item Name"))
+            Assert.Matches("(?m)^ +29 +1\.50 +288\.50 +14\.43 +302\.93\r?$", Pages)
+        End Using
+    End Sub
+
     Private Sub Exec(Sql As String, ParamArray Values() As Object)
         clsdbConnect.Command(cn, Sql, Values).ExecuteNonQuery()
     End Sub
