@@ -74,7 +74,9 @@ Partial Public Class frmNewSTDPrint
 
             Q = Application.StartupPath & "//Resources//" & GCompanyCode & "//FLogo.jpg"
             If File.Exists(Q) Then
+                Dim OldLogo As Image = FooterLogo.BackgroundImage
                 FooterLogo.BackgroundImage = Image.FromFile(Q)
+                If OldLogo IsNot Nothing Then OldLogo.Dispose()
             End If
 
         Catch ex As Exception
