@@ -565,7 +565,7 @@ Partial Public Class frmNewSTDPrint
             If txtPath.Text <> "" Then
                 Dim Q As String = Application.StartupPath & "//Resources//" & GCompanyCode & "//" & If(pbLogo.Name = "FooterLogo", "FLogo", "Logo") & ".jpg"
                 ' The old picture holds its file open until disposed.
-                If pbLogo.BackgroundImage IsNot Nothing Then pbLogo.BackgroundImage.Dispose()
+                If pbLogo.BackgroundImage IsNot Nothing Then pbLogo.BackgroundImage.Dispose() : pbLogo.BackgroundImage = Nothing
                 File.Copy(txtPath.Text, Q, True)
                 pbLogo.BackgroundImage = Image.FromFile(Q)
             End If
