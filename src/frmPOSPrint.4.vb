@@ -7,10 +7,9 @@ Partial Public Class frmPOSPrint
     'THIS EVENT IS FIRED BY THE CALLING FORM TO DO THE ACTUAL PRINTING
     Public Sub Print()
         Try
-            Dim pd As New Drawing.Printing.PrintDocument
-            pd = PreparePrintDocument()
-            pd.Print()
-            pd.Dispose()
+            Using pd As PrintDocument = PreparePrintDocument()
+                pd.Print()
+            End Using
 
             ''/ IF CASH DRAWER OPTION IS SELECTED Then
             If chkCashDrawer.Checked Then
@@ -57,8 +56,7 @@ Partial Public Class frmPOSPrint
             End If
             '*************************************************
             'PASS SOME USEFUL ARGUMENTS TO THE PRINT DOCUMENT
-            Dim pd As New PrintDocument
-            pd = PreparePrintDocument()
+            Dim pd As PrintDocument = PreparePrintDocument()
             pdp.Document = pd
             pdp.ShowDialog()
             ' ShowDialog blocks until the preview closes, so disposing here is after use.
