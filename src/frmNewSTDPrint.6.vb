@@ -32,8 +32,7 @@ Partial Public Class frmNewSTDPrint
                 CType(ThisPreview.Controls(1), ToolStrip).Items.Insert(0, PrintButton)
             End If
 
-            Dim pd As New Printing.PrintDocument
-            pd = PreparePrintDocument()
+            Dim pd As Printing.PrintDocument = PreparePrintDocument()
             ThisPreview.Document = pd
             ThisPreview.ShowDialog()
             ' The document is disposed only after the modal dialog has closed, since the preview
