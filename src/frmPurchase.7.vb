@@ -274,9 +274,9 @@ Partial Public Class frmPurchase
                     Dim tmpC As Double = Val(txtCustomsDuty.Text) / tmr * Val(grd.Cell(i, PRat).Text)
                     Dim tmpF As Double = Val(txtCostFactor.Text) / tmr * Val(grd.Cell(i, PRat).Text)
 
-                    ' Cost rate = PRat + tax per unit (TaxAmt / quantity in column 8) + expense,
-                    ' freight, customs and cost factor shares − discount share.
-                    grd.Cell(i, CRat).Text = (Math.Round(Val(grd.Cell(i, PRat).Text) + Val(grd.Cell(i, TaxAmt).Text) / Val(grd.Cell(i, 8).Text) + tmpO + tmpR + tmpC - tmpD + tmpF, GPriceRound)).ToString("0.00")
+                    ' Cost rate = PRat + expense, freight, customs and cost factor shares −
+                    ' discount share.
+                    grd.Cell(i, CRat).Text = (Math.Round(Val(grd.Cell(i, PRat).Text) + tmpO + tmpR + tmpC - tmpD + tmpF, GPriceRound)).ToString("0.00")
                 Else
                     grd.Cell(i, CRat).Text = 0
                 End If
@@ -533,7 +533,7 @@ Partial Public Class frmPurchase
                     Dim tmpF As Double = Val(txtCostFactor.Text) / tmr * Val(grd.Cell(i, PRat).Text)
 
                     ' lblTotal is not recalculated here.
-                    grd.Cell(i, CRat).Text = Math.Round(Val(grd.Cell(i, PRat).Text) + Val(grd.Cell(i, TaxAmt).Text) / Val(grd.Cell(i, 8).Text) + tmpO + tmpR + tmpC - tmpD + tmpF, GPriceRound).ToString("0.00")
+                    grd.Cell(i, CRat).Text = Math.Round(Val(grd.Cell(i, PRat).Text) + tmpO + tmpR + tmpC - tmpD + tmpF, GPriceRound).ToString("0.00")
                 Else
                     grd.Cell(i, CRat).Text = 0
                 End If
