@@ -233,7 +233,7 @@ Partial Public Class frmOpeningStock
         Catch ex As Exception
 
         End Try
-        lblTotal.Text = Val(lblNetAmt.Text) + Val(txtOtherExpense.Text) + Val(txtCustomsDuty.Text) - Val(txtDiscount.Text)
+        lblTotal.Text = Val(lblNetAmt.Text) - Val(txtDiscount.Text) + Val(txtRoundOff.Text)
     End Sub
     Private Sub txtCustomsDuty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomsDuty.TextChanged
         Try
