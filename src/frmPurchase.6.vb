@@ -99,15 +99,15 @@ Partial Public Class frmPurchase
                 Else
                     TrDetail3 = Replace(cboParty.Text, "'", "''")
                 End If
-                strSql = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[ParentVoucher],[TrDate]," & _
-                "[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) VALUES (" & AccID & "," & ID & ",'" & InvNo & "','" & VchTypeText & "','" & ParentVoucherText & "','" & d & "'," & Dr & ",'Dr'," & Cr & ",'" & TrDetail1 & "','" & TrDetail2 & "'," & Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narration & "',1," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," & ID & ",'By Purchase','False')"
+                strSql = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate]," & _
+                "[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) VALUES (" & AccID & "," & ID & ",'" & InvNo & "'," & VchTypeID & ",'" & VchTypeText & "','" & ParentVoucherText & "','" & d & "'," & Dr & ",'Dr'," & Cr & ",'" & TrDetail1 & "','" & TrDetail2 & "'," & Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narration & "',1," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," & ID & ",'By Purchase','False')"
 
                 Me.strSql &= strSql & vbCrLf
 
                 AccID = AccID + 1
 
-                strSql = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[ParentVoucher],[TrDate]," & _
-                "[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) VALUES (" & AccID & "," & ID & ",'" & InvNo & "','" & VchTypeText & "','" & ParentVoucherText & "','" & d & "'," & Cr & ",'Cr'," & Dr & ",'" & TrDetail1 & "','" & TrDetail3 & "'," & Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narration & "'," & TaxType & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," & ID & ",'By Purchase','False')"
+                strSql = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[VchTypeID],[TrType],[ParentVoucher],[TrDate]," & _
+                "[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set],[CostCenterId],[RefId],[Particulars2],[Sync]) VALUES (" & AccID & "," & ID & ",'" & InvNo & "'," & VchTypeID & ",'" & VchTypeText & "','" & ParentVoucherText & "','" & d & "'," & Cr & ",'Cr'," & Dr & ",'" & TrDetail1 & "','" & TrDetail3 & "'," & Val(txtOtherExpense.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",N'" & Narration & "'," & TaxType & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & "," & ID & ",'By Purchase','False')"
 
                 Me.strSql &= strSql & vbCrLf
 
