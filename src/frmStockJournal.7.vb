@@ -311,6 +311,7 @@ Partial Public Class frmStockJournal
     Private Sub btnNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNext.Click
         ' Stepping stops at the last row of dtVoucher. Item 1 is shown as the voucher number, and
         ' item 0 is the id passed to LoadData.
+        If RowIndex = dtVoucher.Rows.Count - 1 Then Exit Sub
         If RowIndex < dtVoucher.Rows.Count - 1 Then
             RowIndex += 1
             txt.Text = dtVoucher.Rows(RowIndex).Item(1).ToString
