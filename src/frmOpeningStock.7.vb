@@ -299,6 +299,7 @@ Partial Public Class frmOpeningStock
         SetFocus(e)
     End Sub
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
+        If RowIndex = dtVoucher.Rows.Count - 1 Then Exit Sub
         If RowIndex < dtVoucher.Rows.Count - 1 Then
             RowIndex += 1
             txt.Text = dtVoucher.Rows(RowIndex).Item(1).ToString
