@@ -132,8 +132,9 @@ Partial Public Class frmCashCounter
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
-        ' The move only happens while a later row exists. The mode check below still runs when
-        ' nothing moves.
+        ' The move only happens while a later row exists. On the new-entry position nothing
+        ' happens, so an unsaved entry is kept.
+        If RowIndex = dtVoucher.Rows.Count - 1 Then Exit Sub
         If RowIndex < dtVoucher.Rows.Count - 1 Then
             RowIndex = RowIndex + 1
             txt.Text = dtVoucher.Rows(RowIndex)(1).ToString
