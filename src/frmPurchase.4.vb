@@ -470,7 +470,7 @@ Partial Public Class frmPurchase
                 NewEntry()
                 Bind()
 
-                If GTSLive = True Then bwTSL.RunWorkerAsync()
+                If GTSLive = True AndAlso Not bwTSL.IsBusy Then bwTSL.RunWorkerAsync()
                 Cursor = Cursors.Default
             Catch ex As Exception
                 Cursor = Cursors.Default
