@@ -270,7 +270,7 @@ Partial Public Class frmStockJournal
             End If
             EditMode = False
             NewEntry() : Bind()
-            If GTSLive = True Then
+            If GTSLive = True AndAlso Not bwTSL.IsBusy Then
                 bwTSL.RunWorkerAsync()
             End If
             Me.Cursor = System.Windows.Forms.Cursors.Default
