@@ -96,6 +96,71 @@ Public Class VoucherFormsTests
         Assert.Equal({"SUGAR 1KG", "10.00", "RICE 5KG", "5.00", Token}, {p.grd.Cell(1, 3).Text, p.grd.Cell(1, frmPurchase.Qty).Text, p.grd.Cell(2, 3).Text, p.grd.Cell(2, frmPurchase.Qty).Text, p.grd.Cell(2, 6).Text})
     End Sub
 
+    ' A supplier with a credit limit of 100, paid 500 in advance, buys 5 RICE 5KG on credit: the
+    ' advance is no debt, so it is saved. With a credit purchase of 1000 on its books it owes more
+    ' than 100, and the same purchase is refused.
+    <Fact>
+    Public Sub CreditLimitTakesAnAdvanceAsPaid()
+        Dim Supplier As Integer = obj.GetMaxID("LedgerID", "tblLedger")
+        clsdbConnect.Command(cn, "INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Type],[CreditLimit],[CreditDays],[CS],[Active]) VALUES (@p0,@p1,@p1,'SUPPLIER',11,'Cr',100,0,'False','True')", Supplier, Token).ExecuteNonQuery()
+        RiceBatch()
+        ' The supplier's row and its contra row, as a voucher posts them.
+        Dim Post = Sub(Contra As Integer, Debit As Double, Credit As Double)
+                       For Each r In {New Object() {Supplier, Contra, Debit, Credit}, New Object() {Contra, Supplier, Credit, Debit}}
+                           clsdbConnect.Command(cn, "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrDate],[DrLID],[CrLID],[AmountD],[AmountC]) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6)",
+                                                obj.GetMaxID("AccountID", "tblAccounts"), Token, Day, r(0), r(1), r(2), r(3)).ExecuteNonQuery()
+                       Next
+                   End Sub
+        Dim Buy = Function()
+                      Dim f As New frmPurchase
+                      f.LoadWindow("Purchase", "Purchase")
+                      Open(f, f.cboParty, f.cboSalesMan, f.cboCostCenter)
+                      f.chkBarcodePrint.Checked = False
+                      f.cboMOP.Text = "Credit"
+                      f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+                      f.txtInvNo.Text = Token
+                      f.grd.Cell(1, 2).SetFocus()
+                      f.BatchSearchLoad(Token)
+                      Typed(f.grd, 1, frmPurchase.Qty, "5")
+                      Return FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick())
+                  End Function
+        Dim Manager As Boolean = GCreditManager
+        GCreditManager = True
+        Try
+            Post(3, 500, 0)
+            Assert.Equal(0, Buy())
+            Post(6, 0, 1000)
+            Assert.Equal(1, Buy())
+            Assert.Equal({"Credit Limit Exceeded !!!"}, FirstRun.Said)
+            Assert.Equal(1, obj.GetCount("SELECT COUNT(*) FROM [tblPurchase] WHERE [VchNo]='" & Token & "'"))
+        Finally
+            GCreditManager = Manager
+        End Try
+    End Sub
+
+    ' 5 RICE 5KG with an other expense and a customs duty typed in, the other expense kept out of
+    ' the bill (as set): the total stays that of the goods.
+    <Fact>
+    Public Sub CustomsDutyKeepsTheTotal()
+        RiceBatch()
+        Dim f As New frmPurchase
+        f.LoadWindow("Purchase", "Purchase")
+        Open(f, f.cboSalesMan, f.cboCostCenter)
+        f.grd.Cell(1, 2).SetFocus()
+        f.BatchSearchLoad(Token)
+        Typed(f.grd, 1, frmPurchase.Qty, "5")
+        Dim Total As String = f.lblTotal.Text
+        Dim Include As Boolean = GIncludeExpense
+        GIncludeExpense = False
+        Try
+            f.txtOtherExpense.Text = "10"
+            f.txtCustomsDuty.Text = "5"
+            Assert.Equal(Total, f.lblTotal.Text)
+        Finally
+            GIncludeExpense = Include
+        End Try
+    End Sub
+
     ' A cash sales return of 3 RICE 5KG on its batch at 22.00 with 5% VAT brings 3 in and pays
     ' 69.30 out of cash; a physical stock voucher then takes 1 out of the same batch.
     <Fact>
