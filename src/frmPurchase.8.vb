@@ -261,7 +261,7 @@ Partial Public Class frmPurchase
         dtCostCenter = SQL.GetDataTable("SELECT [CostCenterId],[CostCenter] FROM [tblCostCenter]")
 
         For Each PrinterName As String In PrinterSettings.InstalledPrinters
-            cboBarcodePrinter.Items.Add(PrinterName)
+            cboBarcodePrinter.Invoke(Sub() cboBarcodePrinter.Items.Add(PrinterName))
         Next
 
     End Sub
