@@ -12,10 +12,14 @@ Public Class frmSalesMan
         Try
             If EditMode Then
                 If Not CheckPermission("SalesMan", UserPermission.AllowEdit) Then Exit Sub
+                If clsdbConnect.Command(cn, "SELECT [EmpCode] FROM [tblEmployeeMaster] WHERE [EmpCode]=@p0 AND [EmpID]<>@p1", txtEmpCode.Text, RefId).ExecuteScalar() IsNot Nothing Then
+                    MsgBox("Salesman Code already Exist")
+                    Exit Sub
+                End If
             Else
                 If Not CheckPermission("SalesMan", UserPermission.AllowAdd) Then Exit Sub
-                ' Only new records are checked for a duplicate code. The textbox forces upper
-                ' case, and quotes are doubled before the value goes into the SQL text.
+                ' New records are checked for a duplicate code here, edited ones above. The textbox
+                ' forces upper case, and quotes are doubled before the value goes into the SQL text.
                 If obj.isExist("SELECT [EmpCode] FROM [tblEmployeeMaster] WHERE [EmpCode] ='" & Replace(txtEmpCode.Text, "'", "''") & "'") Then
                     MsgBox("Salesman Code already Exist")
                     Exit Sub
