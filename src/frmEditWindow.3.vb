@@ -247,11 +247,9 @@ Partial Public Class frmEditWindow
                     ' comes from column 2.
                     obj.Log("DELETE", "Sales  VchNo: " & InvNo)
                     c = True
-                    ' RunWorkerAsync throws InvalidOperationException while the worker is still
-                    ' busy from an earlier delete. The rows are already removed by then, but the
-                    ' exception jumps to the Catch. FillGrid is then skipped and the list still
-                    ' shows the deleted voucher.
-                    If mdlMain.GTSLive Then
+                    ' RunWorkerAsync would throw while the worker is still busy from an earlier
+                    ' delete, so a running sync is not started again.
+                    If mdlMain.GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 Case "POS"
@@ -265,7 +263,7 @@ Partial Public Class frmEditWindow
                     If obj.SP_Execute(sql) = False Then b = True
                     obj.Log("DELETE", "POS  VchNo: " & InvNo)
                     c = True
-                    If mdlMain.GTSLive Then
+                    If mdlMain.GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 Case "Quotation"
@@ -286,7 +284,7 @@ Partial Public Class frmEditWindow
                     If obj.SP_Execute(sql) = False Then b = True
                     obj.Log("DELETE", "Delivery Note  VchNo: " & InvNo)
                     c = True
-                    If mdlMain.GTSLive Then
+                    If mdlMain.GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 Case "SalesOrder"
@@ -305,7 +303,7 @@ Partial Public Class frmEditWindow
                     If obj.ExecuteQuery(sql) = 0 Then b = True
                     obj.Log("DELETE", "SalesReturn  VchNo: " & InvNo)
                     c = True
-                    If mdlMain.GTSLive Then
+                    If mdlMain.GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 Case "Purchase"
@@ -317,7 +315,7 @@ Partial Public Class frmEditWindow
                     If obj.ExecuteQuery(sql) = 0 Then b = True
                     obj.Log("DELETE", "Purchase  VchNo: " & InvNo)
                     c = True
-                    If mdlMain.GTSLive Then
+                    If mdlMain.GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 ' Receipt notes, like delivery notes, clear stock history but no account rows.
@@ -345,7 +343,7 @@ Partial Public Class frmEditWindow
                     If obj.ExecuteQuery(sql) = 0 Then b = True
                     obj.Log("DELETE", "PurchaseReturn  VchNo: " & InvNo)
                     c = True
-                    If mdlMain.GTSLive Then
+                    If mdlMain.GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
 #Region "Statics"
@@ -357,7 +355,7 @@ Partial Public Class frmEditWindow
                     If obj.ExecuteQuery(sql) = 0 Then b = True
                     obj.Log("DELETE", "OpeningStock  VchNo: " & InvNo)
                     c = True
-                    If mdlMain.GTSLive Then
+                    If mdlMain.GTSLive AndAlso Not bwTSL.IsBusy Then
                         bwTSL.RunWorkerAsync()
                     End If
                 Case "Receipt"
