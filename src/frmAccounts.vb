@@ -124,7 +124,7 @@ Public Class frmAccounts
             str = GetRegValue("SalesWindow_" & VchType, "Printer")
             If str <> "" Then cboPrinter.Text = str
 
-            str = GetRegValue("SalesWindow", "SalesMan")
+            str = GetRegValue("SalesWindow_" & GCompanyCode, "SalesMan")
             If str <> "" Then cboSalesMan.Text = str
         Catch ex As Exception
 
