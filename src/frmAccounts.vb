@@ -801,7 +801,7 @@ Public Class frmAccounts
 
     Private Sub bw_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bw.DoWork
         For Each printer In PrinterSettings.InstalledPrinters
-            cboPrinter.Items.Add(printer.ToString)
+            Me.Invoke(Sub() cboPrinter.Items.Add(printer.ToString))
         Next
     End Sub
 
