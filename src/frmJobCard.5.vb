@@ -171,9 +171,9 @@ Partial Public Class frmJobCard
             'BILL SAVE COMPLETED SUCCESFULLY !!!
             '************************************
             EditMode = False : NewEntry() : Bind()
-            ' If bwTSL is still busy from an earlier save, RunWorkerAsync throws, and the outer
-            ' Catch shows the message.
-            If GTSLive = True Then bwTSL.RunWorkerAsync()
+            ' If bwTSL is still busy from an earlier save, it is not started again: RunWorkerAsync
+            ' would throw.
+            If GTSLive = True AndAlso Not bwTSL.IsBusy Then bwTSL.RunWorkerAsync()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
