@@ -36,9 +36,10 @@ Public Class CompanyJobsTests
 
     ''' <summary>
     ''' Runs Work and answers what it asks: the password dialog gets the admin's password, a
-    ''' message box its Yes/OK, any other dialog (InputBox) is closed. Answers how many messages.
+    ''' message box its Yes/OK, an InputBox Typed with OK if given, any other dialog is closed.
+    ''' Answers how many messages.
     ''' </summary>
-    Private Shared Function Answered(Work As System.Action) As Integer
+    Private Shared Function Answered(Work As System.Action, Optional Typed As String = Nothing) As Integer
         Dim n As Integer
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
@@ -50,6 +51,9 @@ Public Class CompanyJobsTests
                                            n += 1
                                            Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = "Yes" OrElse x.Text = "OK")
                                            If b Is Nothing Then f.Close() Else b.PerformClick()
+                                       ElseIf Typed IsNot Nothing AndAlso f.Modal AndAlso f.GetType Is GetType(Form) Then
+                                           f.Controls.OfType(Of TextBox).Single.Text = Typed ' Mono's InputBox
+                                           f.AcceptButton.PerformClick()
                                        ElseIf f.Modal AndAlso f.GetType.Assembly IsNot GetType(frmMain).Assembly Then
                                            f.Close()
                                        End If
@@ -244,8 +248,9 @@ Public Class CompanyJobsTests
         Assert.Equal({0, 0, 1}, {CInt(Value("SELECT COUNT(*) FROM [tblSales]")), CInt(Value("SELECT COUNT(*) FROM [tblSalesDetails]")), CInt(Value("SELECT COUNT(*) FROM [tblAccounts]"))})
     End Sub
 
-    ' Control Panel > Reindex of the Sales type: invoices are numbered from 1 (the InputBox closed)
-    ' in InvId order with the type's prefix, and their postings follow.
+    ' Control Panel > Reindex of the Sales type: with the InputBox cancelled nothing is renumbered;
+    ' answered 1, invoices are numbered from 1 in InvId order with the type's prefix, and their
+    ' postings follow.
     <Fact>
     Public Sub ReindexRenumbersInvoicesAndTheirPostings()
         LoggedIn(Company())
@@ -257,7 +262,9 @@ Public Class CompanyJobsTests
         Dim f As frmApplicationSettings = Open(Of frmApplicationSettings)()
         f.tabMain.SelectedTab = f.tabCtrlPanel
         f.cboVchType.SelectedIndex = f.cboVchType.FindStringExact("Sales")
-        Assert.Equal(1, Answered(Sub() f.btnReindex.PerformClick()))
+        Assert.Equal(0, Answered(Sub() f.btnReindex.PerformClick()))
+        Assert.Equal("X3", Value("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=3"))
+        Assert.Equal(1, Answered(Sub() f.btnReindex.PerformClick(), "1"))
         Assert.Equal({"INV1", "INV2"}, {Value("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=3"), Value("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=7")})
         Assert.Equal("INV2", Value("SELECT [VchNo] FROM [tblAccounts] WHERE [VchId]=7"))
     End Sub
