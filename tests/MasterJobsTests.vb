@@ -320,6 +320,29 @@ Public Class MasterJobsTests
         End Try
     End Sub
 
+    ' Masters > Supplier: 50 typed as the single opening balance, then the opening balance by cost
+    ' centre chosen with a row of 80 Cr: only the row is posted.
+    <Fact>
+    Public Sub SupplierByCostCentrePostsOnlyItsRows()
+        Quiet(AddressOf Main.SupplierToolStripMenuItem.PerformClick)
+        Dim f As frmParty = Forms.frmParty
+        Await(Function() Not f.bw.IsBusy)
+        f.txtName.Text = Token
+        f.txtCode.Text = Token
+        f.cboArea.SelectedIndex = 0
+        f.txtOpBalance.Text = "50"
+        f.chkCOP.Checked = True
+        f.grd.Cell(1, frmParty.Cr).Text = "80"
+        f.grd.Rows = 3
+        Try
+            Quiet(Sub() f.btnSave.PerformClick())
+            Assert.Equal(-80.0, obj.GetAmount("SELECT SUM([AmountD])-SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [DrLID]=" & Id("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]=@'")))
+        Finally
+            obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [Particulars1]='" & Token & "'")
+            obj.ExecuteQuery("DELETE FROM [tblLedgerDetails] WHERE [LedgerID] IN (SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & Token & "')")
+        End Try
+    End Sub
+
     ' Masters > Packing (empty, it is refused): SUGAR 1KG packed from 3 RICE 5KG, and another from
     ' 4; the Analysis window reopens the first with its component and deletes it.
     <Fact>
