@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 ''' <summary>
 ''' MBR manager: the MRP and sales rate combinations a manufacturer batch came in at, and which of
 ''' them the bills' batch-rate pickers leave out (those whose tblStockHistory rows carry
-''' [deActMBR], src/frmSales.12.vb:253, src/frmBatchPOS.9.vb:251, frmBatchRate, frmJobCard).
+''' [deActMBR], src/frmSales.BatchLookupAndNavigation.vb, src/frmBatchPOS.ButtonsAndBatchLookup.vb, frmBatchRate, frmJobCard).
 ''' Activate / Deactivate turns the chosen combination off, or on again.
 ''' </summary>
 Public Class frmMBR

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Product info: the product and version as the status bar shows them, and the licence the main
-''' window found in tblRegister when it opened (frmMain.3.vb): registered, with its key, or trial.
+''' window found in tblRegister when it opened (frmMain.FormLoadAndMenus.vb): registered, with its key, or trial.
 ''' </summary>
 Public Class frmProductInfo
 

@@ -113,7 +113,7 @@ Public Class MasterFormsTests
         End Try
     End Sub
 
-    ' A ledger of the CUSTOMER group is in the sales form's party list (frmSales.13.vb) and carries
+    ' A ledger of the CUSTOMER group is in the sales form's party list (frmSales.ComboEventsAndLookups.vb) and carries
     ' its opening balance to the accounts.
     <Fact>
     Public Sub LedgerInCustomerGroupIsASalesParty()
