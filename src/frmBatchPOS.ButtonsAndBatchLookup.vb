@@ -234,7 +234,7 @@ Partial Public Class frmBatchPOS
             Dim Str As String = ""
             ' For MNF batches under multi-batch rates, stock on hand is counted only for entries
             ' with this row's MRP.
-            If MultiBatchRate And Dr.Item("BatchType").ToString = "MNF" Then : Str = " AND [MRP]=" & Dr.Item("MRP").ToString : End If
+            If MultiBatchRate And Dr.Item("BatchType").ToString = "MNF" Then : Str = " AND [MRP]=" & Convert.ToString(Dr.Item("MRP"), System.Globalization.CultureInfo.InvariantCulture) : End If
             lblSOH.Text = Math.Round(obj.QOH("SELECT SUM([QtyIN]-[QtyOut]+[FreeQtyIN]-[FreeQtyOut]) AS Balance FROM [tblStockHistory] WHERE [CostCenterId]=" & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & " AND [BatchCode]='" & SqlBatchCode & "'" & Str), GQtyRound).ToString(FixQFormat)
             Load = True
         Next
