@@ -313,7 +313,7 @@ Partial Public Class frmPOS
 
             Dim mrpQuery As String = ""
             If MultiBatchRate Then
-                mrpQuery = " AND [MRP]=" & dRow("MRP").ToString
+                mrpQuery = " AND [MRP]=" & Convert.ToString(dRow("MRP"), Globalization.CultureInfo.InvariantCulture)
             End If
             ' Stock on hand is (QtyIN − QtyOut) + (FreeQtyIN − FreeQtyOut) for the selected cost
             ' centre and this batch code. With MultiBatchRate it is limited to rows with the same
