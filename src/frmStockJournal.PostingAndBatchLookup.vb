@@ -293,7 +293,7 @@ Partial Public Class frmStockJournal
             Dim filterss As String = ""
             ' 27.03.2012 - Multi batch
             If MultiBatchRate And dr("BatchType").ToString = "MNF" Then
-                filterss = " AND [MRP]=" & dr("MRP").ToString 'get batchcode of a MNF
+                filterss = " AND [MRP]=" & Convert.ToString(dr("MRP"), Globalization.CultureInfo.InvariantCulture) 'get batchcode of a MNF
             End If
             Dim strPurchase = ""
             If GSize Then strPurchase = " AND [Size]='" & Replace(dr("Size").ToString, "'", "''") & "'"
