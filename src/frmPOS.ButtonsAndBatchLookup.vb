@@ -34,10 +34,10 @@ Partial Public Class frmPOS
             sVal = GetRegValue("POSWindow_" & VchType, "Printer")
             If sVal <> "" Then cboPrinter.Text = sVal
 
-            sVal = GetRegValue("POSWindow_" & VchType, "SalesMan")
+            sVal = GetRegValue("POSWindow", "SalesMan")
             If sVal <> "" Then cboSalesMan.Text = sVal
 
-            sVal = GetRegValue("POSWindow_" & VchType, "Counter")
+            sVal = GetRegValue("POSWindow", "Counter")
             If sVal <> "" Then cboCounter.Text = sVal
 
         Catch ex As Exception
