@@ -405,10 +405,7 @@ Partial Public Class frmPOS
                         Bind()
 
                         'Update TSL
-                        If GTSLive = True Then
-                            ' BackgroundWorker.RunWorkerAsync throws when the worker is still
-                            ' busy; that exception lands in the outer Catch after the bill has
-                            ' already been written.
+                        If GTSLive = True AndAlso Not bwTSL.IsBusy Then
                             bwTSL.RunWorkerAsync()
                         End If
                         Me.Cursor = Cursors.Default
