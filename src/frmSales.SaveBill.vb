@@ -727,7 +727,7 @@ Partial Public Class frmSales
             JC = False
             NewEntry()
             Bind()
-            If GTSLive Then
+            If GTSLive AndAlso Not bwLive.IsBusy Then
                 bwLive.RunWorkerAsync()
             End If
             Me.Cursor = Cursors.Default
