@@ -463,7 +463,7 @@ Partial Public Class frmBatchPOS
             EditMode = False
             NewEntry()
             Bind()
-            If GTSLive Then bwLive.RunWorkerAsync()
+            If GTSLive AndAlso Not bwLive.IsBusy Then bwLive.RunWorkerAsync()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
