@@ -84,7 +84,7 @@ Public Class frmPacking
         Else
             If CheckPermission("Pack", 1) = False Then Exit Sub
         End If
-        Dim Error_Find As Boolean, IsZero As Boolean, IsItemAvail As Boolean, InTrans As Boolean
+        Dim Error_Find As Boolean, IsZero As Boolean, IsItemAvail As Boolean
         ' Row 0 is the header and the last row is always left blank for entry, so fewer than 3
         ' rows means no component rows exist.
         If grd.Rows < 3 Then
@@ -112,7 +112,6 @@ Public Class frmPacking
         Try
             Me.Cursor = Cursors.WaitCursor
             Trans = cn.BeginTransaction()
-            InTrans = True
 
             Dim index As Integer, sSQL As String
             If EditMode = True Then
@@ -148,18 +147,16 @@ Public Class frmPacking
             Next
             If Error_Find = False Then
                 Trans.Commit()
-                InTrans = False
                 ' After a successful save the form goes back to new-entry mode, so the next save
                 ' inserts a new pack.
                 EditMode = False
                 NewEntry()
             Else
                 Trans.Rollback()
-                InTrans = False
                 MsgBox("Pack was not saved", MsgBoxStyle.Information)
             End If
         Catch ex As Exception
-            If InTrans Then Trans.Rollback()
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Information)
         Finally
             Me.Cursor = Cursors.Default
