@@ -229,19 +229,16 @@ Partial Public Class frmPOS
                     For Each codStr As String In BCList
                         BCode = codStr
                         If BCode.Length < groAmt Then Continue For
-                        Dim SegMatched As Boolean = False
                         If BCode.Substring(0, 3) = GWeightPrefix Then  'Weighing Machine code
                             FinalCode = BCode.Substring(3, 4)
                             Wt = BCode.Substring(7, 2) & "." & BCode.Substring(9, 3)
-                            SegMatched = True
                         End If
 
                         If BCode.Substring(0, 3) = GPcsPrefix Then  'Item Production Info Code
                             FinalCode = BCode.Substring(3, 4)
                             Wt = BCode.Substring(7, 5)
-                            SegMatched = True
                         End If
-                        If SegMatched Then BachLoad(FinalCode, WFlag, Wt)
+                        If BCode.Substring(0, 3) = GWeightPrefix Or BCode.Substring(0, 3) = GPcsPrefix Then BachLoad(FinalCode, WFlag, Wt)
                     Next
                 End If
             End If
