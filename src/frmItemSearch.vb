@@ -289,8 +289,7 @@ Public Class frmItemSearch
                 dgv.DataSource = dt
             Else
                 dgv.DataSource = Nothing
-                Dim msg As String = e.Error.Message
-                MsgBox(msg)
+                MsgBox(e.Error.Message)
             End If
             txtItem.Focus()
             txtItem.SelectionStart = txtItem.Text.Length

@@ -187,8 +187,7 @@ Partial Public Class frmStockJournal
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
             If e.Error IsNot Nothing Then
-                Dim strErr As String = e.Error.Message
-                MsgBox(strErr)
+                MsgBox(e.Error.Message)
             End If
         Catch ex As Exception
         End Try
