@@ -172,8 +172,9 @@ Partial Public Class frmBatchPOS
                 PartyLedgerID = 100
                 strName = "<GENERAL CUSTOMER>"
             Else
-                If obj.isExist("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & Replace(cboParty.Text, "'", "''") & "'") AndAlso cboParty.FindStringExact(cboParty.Text) >= 0 Then
-                    PartyLedgerID = DirectCast(cboParty.Items(cboParty.FindStringExact(cboParty.Text)), ValueDescriptionPair).Value
+                Dim PartyIndex As Integer = cboParty.FindStringExact(cboParty.Text)
+                If obj.isExist("SELECT [LedgerID] FROM [tblLedger] WHERE [LedgerName]='" & Replace(cboParty.Text, "'", "''") & "'") AndAlso PartyIndex >= 0 Then
+                    PartyLedgerID = DirectCast(cboParty.Items(PartyIndex), ValueDescriptionPair).Value
                     strName = cboParty.Text
                 Else
                     If cboMOP.Text = "Credit" Then
