@@ -7,7 +7,6 @@ Public Class frmLinePrint
     ''' </summary>
     Dim frm
     Dim obj As New clsdbConnect("")
-    Dim SaveOK As Boolean = False
     ''' <summary>
     ''' The path is fixed when the form is created, using the company code at that moment.
     ''' </summary>
@@ -27,11 +26,10 @@ Public Class frmLinePrint
         End Try
     End Sub
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-        Save()
         ' This reads back the file Save has just written, so the database copy is that text
         ' compressed as UTF-8. Save catches its own errors, so the upload below is skipped when
         ' the file could not be written.
-        If Not SaveOK Then Exit Sub
+        If Not Save() Then Exit Sub
         Dim _FilePath As String = Path + "\" & frm.VchType & "_LinePrint.txt"
         Dim sampleReader As New StreamReader(_FilePath)
         Dim allText As String = sampleReader.ReadToEnd()
@@ -49,8 +47,8 @@ Public Class frmLinePrint
             MsgBox(ex.Message)
         End Try
     End Sub
-    Sub Save()
-        SaveOK = False
+    ''' <summary>True once the template file is written.</summary>
+    Function Save() As Boolean
         Try
             If Not IO.Directory.Exists(Path) Then
                 IO.Directory.CreateDirectory(Path)
@@ -63,7 +61,7 @@ Public Class frmLinePrint
             Next
             sw1.Close()
             sw1.Dispose()
-            SaveOK = True
+            Save = True
             ' All keys are prefixed with the voucher type, so each voucher type keeps its own
             ' margins, font and lengths.
             SetSettings(frm.VchType & "_Reverse", Val(txtReverse.Text))
@@ -80,7 +78,7 @@ Public Class frmLinePrint
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
-    End Sub
+    End Function
     Sub Default_Template_Load()
         Try
             txt.Text = ""
