@@ -130,11 +130,7 @@ Public Class PrintFormsTests
     <InlineData(GetType(frmPOSPrint), "POSPrint", 178, 300)>
     <InlineData(GetType(frmRollPrint), "ThermalWSPrint", 178, 300)>
     Public Sub DesignerPreviewsAndItsSavedLayoutIsPrinted(Designer As Type, Scheme As String, DateX As Integer, PageWidth As Integer)
-        Dim Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}
-        Bill.txtInvNo.Text = "INV" & Token
-        Bill.cboPrinter.Items.Add("POS")
-        Bill.cboPrinter.Text = "POS"
-        Bill.grd.Rows = 3
+        Dim Bill As frmSales = BillToPrint(3)
         Bill.grd.Cell(1, frmSales.INa).Text = "Widget " & Token
         Bill.grd.Cell(1, frmSales.Qty).Text = "2"
         Bill.grd.Cell(1, frmSales.Rat).Text = "10.00"
@@ -168,15 +164,21 @@ Public Class PrintFormsTests
         End Try
     End Sub
 
-    ' The roll layout with the Taxable column and its total ticked: the totals line carries the
-    ' bill's taxable total.
-    <Fact>
-    Public Sub RollPrintTotalsTheTaxableAmount()
+    ' A sales bill of Rows grid rows, numbered INV and the run's token, for the printer POS.
+    Private Function BillToPrint(Rows As Integer) As frmSales
         Dim Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}
         Bill.txtInvNo.Text = "INV" & Token
         Bill.cboPrinter.Items.Add("POS")
         Bill.cboPrinter.Text = "POS"
-        Bill.grd.Rows = 3
+        Bill.grd.Rows = Rows
+        Return Bill
+    End Function
+
+    ' The roll layout with the Taxable column and its total ticked: the totals line carries the
+    ' bill's taxable total.
+    <Fact>
+    Public Sub RollPrintTotalsTheTaxableAmount()
+        Dim Bill As frmSales = BillToPrint(3)
         Bill.grd.Cell(1, frmSales.INa).Text = "Widget " & Token
         Bill.lblTaxableAmt.Text = "987.65"
         Using d As New frmRollPrint
@@ -205,11 +207,7 @@ Public Class PrintFormsTests
     ' rate, which has no total.
     <Fact>
     Public Sub StandardLayoutPrintsAFullPageBillOnOnePageWithItsTotals()
-        Using Bill As New frmSales With {.VchType = Token, .ParentVoucher = "Sales"}, d As New frmNewSTDPrint
-            Bill.txtInvNo.Text = "INV" & Token
-            Bill.cboPrinter.Items.Add("POS")
-            Bill.cboPrinter.Text = "POS"
-            Bill.grd.Rows = 31
+        Using Bill As frmSales = BillToPrint(31), d As New frmNewSTDPrint
             For i As Integer = 1 To 29
                 Bill.grd.Cell(i, frmSales.INa).Text = "Widget " & i
                 Bill.grd.Cell(i, frmSales.Qty).Text = "1"
