@@ -136,15 +136,6 @@ Partial Public Class frmBatchPOS
         End If
 
         If Not EditMode Then
-            If GCreditManager Then
-                If CreditManager(PartyLedgerID) Then
-                    Savings = False
-                    Exit Sub
-                End If
-            End If
-        End If
-
-        If Not EditMode Then
             'Apply Offer
             If GOffer Then
                 Offer()
@@ -184,6 +175,16 @@ Partial Public Class frmBatchPOS
                     Else
                         PartyLedgerID = 100
                         strName = cboParty.Text
+                    End If
+                End If
+            End If
+
+            ' The credit check is made on the customer's ledger, so it follows the look-up above.
+            If Not EditMode Then
+                If GCreditManager Then
+                    If CreditManager(PartyLedgerID) Then
+                        Savings = False
+                        Exit Sub
                     End If
                 End If
             End If
