@@ -203,18 +203,21 @@ Partial Public Class frmPOS
                         Dim vchDate As Date
                         ' The stored invoice time is the picked date plus the current time of day;
                         ' for example, a picked date at 00:00 saved at 14:25:07 becomes that date
-                        ' at 14:25:07. Stock history uses the date alone.
+                        ' at 14:25:07. Stock history uses the date alone. The dates go into the SQL
+                        ' as dd-MMM-yyyy with English month names, which the server reads alike on
+                        ' any machine; the machine's own format put day and month the wrong way
+                        ' round, or failed, where dates are written day first.
                         vchDate = dtpDate.Value.Date
                         vchDate = vchDate.AddHours(Now.Hour)
                         vchDate = vchDate.AddMinutes(Now.Minute)
                         vchDate = vchDate.AddSeconds(Now.Second)
+                        Dim InvDate As String = vchDate.ToString("dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
 
                         If EditMode = True Then
                             RefId = Me.RefId
-                            ' The date is added as text in the current culture's format, and
-                            ' amounts pass through Val, so they are written with a "." decimal
+                            ' Amounts pass through Val, so they are written with a "." decimal
                             ' separator.
-                            detail = "UPDATE [tblSales] SET [InvDate] ='" & vchDate & "',[MOP] ='" & Replace(cboMOP.Text, "'", "''") & "',[TaxType] ='" & Replace(cboTaxType.Text, "'", "''") & "',[LedgerId] =" & LedgerId & ",[Party] ='" & Replace(Party, "'", "''") &
+                            detail = "UPDATE [tblSales] SET [InvDate] ='" & InvDate & "',[MOP] ='" & Replace(cboMOP.Text, "'", "''") & "',[TaxType] ='" & Replace(cboTaxType.Text, "'", "''") & "',[LedgerId] =" & LedgerId & ",[Party] ='" & Replace(Party, "'", "''") &
                         "',[Qty]=" & Val(lblQty.Text) & ",[Free]=" & Val(lblFree.Text) & ",[DiscountPer]=" & Val(txtDisPer.Text) &
                         ",[Discount] =" & Val(txtDiscount.Text) & ",[TaxAmt] =" & Val(lblTaxAmt.Text) & ",[GrossAmt] =" & Val(lblGrossAmt.Text) &
                         ",[NetAmt] =" & Val(lblNetAmt.Text) & ",[BillAmt] =" & Val(lblTotal.Text) &
@@ -276,12 +279,12 @@ Partial Public Class frmPOS
                         "[ItemDiscount],[NetAmt],[BillAmt],[RoundOff],[Amount],[Cancelled],[OtherExpense],[SalesMan],[SalesManId]," &
                         "[CostCenterId],[CostCenter],[CounterId],[Counter],[TaxableAmt],[NonTaxableAmt],[ReceiptId],[ReceiptAmt],[Narration]," &
                         "[Cash],[CardAmount],[Balance],[BankLedgerId],[BankLedger],[UPIAmount],[PayMethod],[Address],[MobileNo],[CardScheme],[Sync],[UserId],[Date],[Processed])" &
-                        " VALUES (" & RefId & ",'" & Replace(txtInvNo.Text, "'", "''") & "'," & Vchno & ",'" & vchDate & "'," & VchTypeID & ",'" & Replace(VchType, "'", "''") & "','" & Replace(ParentVoucher, "'", "''") & "','" & Replace(cboMOP.Text, "'", "''") & "','" & Replace(cboTaxType.Text, "'", "''") & "','<NA>'," & LedgerId & ",'" & Replace(Party, "'", "''") & "'," &
+                        " VALUES (" & RefId & ",'" & Replace(txtInvNo.Text, "'", "''") & "'," & Vchno & ",'" & InvDate & "'," & VchTypeID & ",'" & Replace(VchType, "'", "''") & "','" & Replace(ParentVoucher, "'", "''") & "','" & Replace(cboMOP.Text, "'", "''") & "','" & Replace(cboTaxType.Text, "'", "''") & "','<NA>'," & LedgerId & ",'" & Replace(Party, "'", "''") & "'," &
                         "0,'None'," & PriceListId & ",'" & Replace(PriceList, "'", "''") & "'," & Val(lblQty.Text) & "," & Val(lblFree.Text) & "," & Val(txtDisPer.Text) & "," & Val(txtDiscount.Text) & "," & Val(lblTaxAmt.Text) & "," & Val(lblGrossAmt.Text) & "," &
                         Val(lblItemDiscount.Text) & "," & Val(lblNetAmt.Text) & "," & Val(lblTotal.Text) & "," & Val(txtRoundOff.Text) & "," & Val(lblAmount.Text) & ",'False'," & Val(txtOtherExpense.Text) & ",'" & Replace(cboSalesMan.Text, "'", "''") & "'," &
                         CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboCostCenter.Text, "'", "''") & "'," & CType(cboCounter.SelectedItem, ValueDescriptionPair).Value & ",'" & Replace(cboCounter.Text, "'", "''") & "'," &
                         Val(lblTaxableAmt.Text) & "," & Val(lblNonTaxAmt.Text) & ",0,0,'" & Replace(txtNarration.Text, "'", "''") & "'," & Val(lblCash.Text) & "," & Val(lblCardAmount.Text) & "," & Val(lblBalance.Text) &
-                        "," & Val(lblBankLedger.Tag) & ",'" & Replace(lblBankLedger.Text, "'", "''") & "'," & Val(lblUPIAmount.Text) & ",'" & Replace(lblPayMethod.Text, "'", "''") & "','" & Replace(txtAddress.Text, "'", "''") & "','" & Replace(txtMobileNo.Text, "'", "''") & "','" & Replace(cboCardScheme.Text, "'", "''") & "','False'," & UserID & ",'" & Now & "','False')"
+                        "," & Val(lblBankLedger.Tag) & ",'" & Replace(lblBankLedger.Text, "'", "''") & "'," & Val(lblUPIAmount.Text) & ",'" & Replace(lblPayMethod.Text, "'", "''") & "','" & Replace(txtAddress.Text, "'", "''") & "','" & Replace(txtMobileNo.Text, "'", "''") & "','" & Replace(cboCardScheme.Text, "'", "''") & "','False'," & UserID & ",'" & Now.ToString("dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "','False')"
                             strSql = strSql & detail & vbCrLf
                         End If
 
@@ -332,7 +335,7 @@ Partial Public Class frmPOS
                         StockHisId = obj.GetMaxID("[StockHisId]", "[tblStockHistory]")
                         For i = 1 To grd.Rows - 2
                             detail = "INSERT INTO [tblStockHistory]([StockHisId],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[Size],[QtyOut],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP],[CostCenterId],[Sync],[PValue])" &
-                        "VALUES (" & StockHisId & "," & VchTypeID & ",'" & Replace(VchType, "'", "''") & "','" & Replace(ParentVoucher, "'", "''") & "','" & dtpDate.Value.Date & "'," & RefId & "," & Val(grd.Cell(i, 3).Text) & "," & Val(grd.Cell(i, 1).Text) & ",'" & Replace(grd.Cell(i, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(i, 2).Text, "'", "''") & "','" & BatchType & "','<NA>'," &
+                        "VALUES (" & StockHisId & "," & VchTypeID & ",'" & Replace(VchType, "'", "''") & "','" & Replace(ParentVoucher, "'", "''") & "','" & dtpDate.Value.ToString("dd-MMM-yyyy", Globalization.CultureInfo.InvariantCulture) & "'," & RefId & "," & Val(grd.Cell(i, 3).Text) & "," & Val(grd.Cell(i, 1).Text) & ",'" & Replace(grd.Cell(i, BCT).Text, "'", "''") & "','" & Replace(grd.Cell(i, 2).Text, "'", "''") & "','" & BatchType & "','<NA>'," &
                         Val(grd.Cell(i, 7).Text) & "," & Val(grd.Cell(i, 8).Text) & "," & Val(grd.Cell(i, 9).Text) & "," & Val(grd.Cell(i, Rat).Text) & "," & Val(grd.Cell(i, CRat).Text) & "," & Val(grd.Cell(i, 6).Text) & "," & CType(cboCostCenter.SelectedItem, ValueDescriptionPair).Value & ",'False'," & Val(grd.Cell(i, 7).Text) * Val(grd.Cell(i, 9).Text) & ")"
 
                             strSql = strSql & detail & vbCrLf
