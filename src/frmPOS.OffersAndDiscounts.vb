@@ -66,13 +66,15 @@ Partial Public Class frmPOS
         dtINs.Columns.Add("ISO")
         dtINs.Columns.Add("BatchCode")
         Dim Exist As Boolean = False
+        ' The bill's date and time as dd-MMM-yyyy with English month names, read alike on any machine.
+        Dim BillDate As String = dtpDate.Value.ToString("dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
         ' Row 0 and the last grid row are not scanned. Column 3 holds the item ID, 7 the quantity
         ' and 8 the free quantity.
         For i As Integer = 1 To grd.Rows - 2
             Dim MSQL As String
             MSQL = "SELECT [OfferType],[AppItemID] AS [ItemID],[AppItemCode],[AppItemName] AS [ItemName]," & _
                     "[Active],[Free],[Qty] " & _
-            " FROM [tblItemOffer] WHERE [tblItemOffer].[Active]='True' AND [OfferType]='Same Item' AND [tblItemOffer].[OfferStartDate]<='" & dtpDate.Value & "' AND [tblItemOffer].[OfferEndDate]>='" & dtpDate.Value & "'" & _
+            " FROM [tblItemOffer] WHERE [tblItemOffer].[Active]='True' AND [OfferType]='Same Item' AND [tblItemOffer].[OfferStartDate]<='" & BillDate & "' AND [tblItemOffer].[OfferEndDate]>='" & BillDate & "'" & _
                      " AND [AppItemID]=" & Val(grd.Cell(i, 3).Text)
 
             Dim dt As DataTable = obj.GetDataTable(MSQL, False)
@@ -98,8 +100,8 @@ Partial Public Class frmPOS
                     "[tblItemOfferDetails].[Free],[tblItemOfferDetails].[BatchCode]" & _
             " FROM [tblItemOffer],[tblItemOfferDetails] " & _
             " WHERE [tblItemOffer].[VchId]=[tblItemOfferDetails].[VchId] AND [tblItemOffer].[Active]='True'" & _
-            " AND [tblItemOffer].[OfferType]='Other Item' AND [tblItemOffer].[OfferStartDate]<='" & dtpDate.Value & "'" & _
-            " AND [tblItemOffer].[OfferEndDate]>='" & dtpDate.Value & "'" & _
+            " AND [tblItemOffer].[OfferType]='Other Item' AND [tblItemOffer].[OfferStartDate]<='" & BillDate & "'" & _
+            " AND [tblItemOffer].[OfferEndDate]>='" & BillDate & "'" & _
             " AND [tblItemOffer].[AppItemId]=" & Val(grd.Cell(i, 3).Text)
             dt = obj.GetDataTable(MSQL, False)
             For Each dr As DataRow In dt.Rows
@@ -125,8 +127,8 @@ Partial Public Class frmPOS
 #End Region
     Public Sub Scheme()
         Dim MSQL As String = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & _
-                            dtpDate.Value.Date & "' AND [ToDate]>='" & _
-                            dtpDate.Value.Date & "'"
+                            dtpDate.Value.ToString("dd-MMM-yyyy", Globalization.CultureInfo.InvariantCulture) & "' AND [ToDate]>='" & _
+                            dtpDate.Value.ToString("dd-MMM-yyyy", Globalization.CultureInfo.InvariantCulture) & "'"
         Dim dt As DataTable = obj.GetDataTable(MSQL, False)
         Dim Exists As Boolean = False
         Dim BAmt As Double
