@@ -92,10 +92,12 @@ Partial Public Class frmBatchPOS
         dt.Columns.Add("ISO")
         dt.Columns.Add("BatchCode")
         Dim OfferFound As Boolean = False
+        ' The bill's date and time as dd-MMM-yyyy with English month names, read alike on any machine.
+        Dim BillDate As String = dtpDate.Value.ToString("dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
         ' Row 0 and the last grid row are not scanned. Column 3 is matched against AppItemID.
         For i = 1 To grd.Rows - 2
             Dim SQL As String = "SELECT [OfferType],[AppItemID] AS [ItemID],[AppItemCode],[AppItemName] AS [ItemName],[Active],[Free],[Qty] " & _
-                " FROM [tblItemOffer] WHERE [tblItemOffer].[Active]='True' AND [OfferType]='Same Item' AND [tblItemOffer].[Qty]<=" & Val(grd.Cell(i, Qty).Text) & " AND [tblItemOffer].[OfferStartDate]<='" & dtpDate.Value & "' AND [tblItemOffer].[OfferEndDate]>='" & dtpDate.Value & "' AND [AppItemID]=" & Val(grd.Cell(i, 3).Text)
+                " FROM [tblItemOffer] WHERE [tblItemOffer].[Active]='True' AND [OfferType]='Same Item' AND [tblItemOffer].[Qty]<=" & Val(grd.Cell(i, Qty).Text) & " AND [tblItemOffer].[OfferStartDate]<='" & BillDate & "' AND [tblItemOffer].[OfferEndDate]>='" & BillDate & "' AND [AppItemID]=" & Val(grd.Cell(i, 3).Text)
 
             Dim dtOffer As DataTable = obj.GetDataTable(SQL, False)
             For Each DR As DataRow In dtOffer.Rows
@@ -117,7 +119,7 @@ Partial Public Class frmBatchPOS
 
             SQL = "SELECT [tblItemOfferDetails].[OfferItemId] AS [ItemID],[tblItemOfferDetails].[OfferItemName] AS [ItemName],[tblItemOfferDetails].[Free],[tblItemOfferDetails].[BatchCode],[tblItemOffer].[Qty]" & _
                 " FROM [tblItemOffer],[tblItemOfferDetails] " & _
-                " WHERE [tblItemOffer].[VchId]=[tblItemOfferDetails].[VchId] AND [tblItemOffer].[Active]='True' AND [tblItemOffer].[OfferType]='Other Item' AND [tblItemOffer].[Qty]<=" & Val(grd.Cell(i, Qty).Text) & " AND [tblItemOffer].[OfferStartDate]<='" & dtpDate.Value & "' AND [tblItemOffer].[OfferEndDate]>='" & dtpDate.Value & "' AND [tblItemOffer].[AppItemId]=" & Val(grd.Cell(i, 3).Text)
+                " WHERE [tblItemOffer].[VchId]=[tblItemOfferDetails].[VchId] AND [tblItemOffer].[Active]='True' AND [tblItemOffer].[OfferType]='Other Item' AND [tblItemOffer].[Qty]<=" & Val(grd.Cell(i, Qty).Text) & " AND [tblItemOffer].[OfferStartDate]<='" & BillDate & "' AND [tblItemOffer].[OfferEndDate]>='" & BillDate & "' AND [tblItemOffer].[AppItemId]=" & Val(grd.Cell(i, 3).Text)
 
             dtOffer = obj.GetDataTable(SQL, False)
             ' Other-item offers are only listed for frmShowOffer, together with their BatchCode.
@@ -149,7 +151,7 @@ Partial Public Class frmBatchPOS
         Dim dt As DataTable
         Dim SQL As String
         ' FromDate and ToDate are compared with the date part only.
-        SQL = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & dtpDate.Value.Date & "' AND [ToDate]>='" & dtpDate.Value.Date & "'"
+        SQL = "SELECT [BillAmt],[DiscountPer] FROM [tblScheme] WHERE [Active]='True' AND [FromDate]<='" & dtpDate.Value.ToString("dd-MMM-yyyy", Globalization.CultureInfo.InvariantCulture) & "' AND [ToDate]>='" & dtpDate.Value.ToString("dd-MMM-yyyy", Globalization.CultureInfo.InvariantCulture) & "'"
         dt = obj.GetDataTable(SQL, False)
         Dim Found As Boolean = False
         Dim amt As Double
