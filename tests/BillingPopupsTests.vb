@@ -248,6 +248,36 @@ Public Class BillingPopupsTests
         End Try
     End Sub
 
+    ' A touch POS bill on a machine whose dates are written day first (en-GB), dated the 25th, keeps
+    ' that date in the bill, its stock and its accounts, and the entry time is today (the dates went
+    ' into the SQL in the machine's own format, which the server read month first).
+    <Fact>
+    Public Sub POSBillDatedAfterThe12thOnADayFirstMachineKeepsItsDate()
+        Dim Day As Date = New Date(Date.Today.Year, Date.Today.Month, 25).AddMonths(-1)
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim p As frmPOS = Nothing
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            p = New frmPOS With {.MdiParent = Global.Trader.My.MyProject.Forms.frmMain}
+            p.LoadWindow("POS", "POS", False, 0)
+            Opened(p, p.cboSalesMan, p.cboCostCenter, p.cboCounter)
+            p.dtpDate.Value = Day
+            p.ItemLoad(3)
+            p.cboMOP.Text = "Cash"
+            p.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Answered(Sub() p.btnSave.PerformClick()))
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            Dim Bill As DataRow = obj.GetDataTable("SELECT [InvDate],[Date] FROM [tblSales] WHERE [InvId]=" & Bills.Single, False).Rows(0)
+            Assert.Equal({Day, Date.Today}, {CDate(Bill("InvDate")).Date, CDate(Bill("Date")).Date})
+            For Each Query As String In {"SELECT [VchDate] FROM [tblStockHistory] WHERE [ParentVoucher]='POS' AND [RefId]=", "SELECT [TrDate] FROM [tblAccounts] WHERE [ParentVoucher]='POS' AND [VchId]="}
+                Assert.Equal({Day}, obj.GetDataTable(Query & Bills.Single, False).Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).Date).Distinct)
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            CleanUp(0, p)
+        End Try
+    End Sub
+
     ' Transactions > POS with barcodes and the second display on: the POS window and the second
     ' display both open (the display lists the user's Pictures folder, which tests/run makes when
     ' missing, as start.sh does).

@@ -191,4 +191,92 @@ Public Class CounterJobsTests
         Assert.Equal({"CashCounter", "9"}, {Settled("VchType").ToString, Settled("BillAmt").ToString})
         Assert.Equal(1, Listed().Count)
     End Sub
+
+    ' Barcode POS: a batch whose code holds a quote is scanned and a card scheme with a quote is
+    ' typed; the cash bill saves with both as they were typed, in the bill, its line and its stock
+    ' (they went into the saved SQL as they stood, and the save failed).
+    <Fact>
+    Public Sub BarcodePOSBillWithQuotesInBatchCodeAndCardSchemeIsSaved()
+        Dim Quoted As String = Code & "'Q"
+        clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,1,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Quoted).ExecuteNonQuery()
+        BarCode = True
+        Try
+            Dim f As New frmBatchPOS
+            f.LoadWindow("POS", "POS", False, 0)
+            Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+            f.txtBatchCode.Text = Quoted
+            Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal(Quoted, f.grd.Cell(1, 2).Text)
+            f.cboMOP.Text = "Cash"
+            f.cboCardScheme.Text = "Gold's"
+            f.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
+            Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")
+            Assert.Equal("Gold's", Bill("CardScheme").ToString)
+            Assert.Equal(Quoted, obj.GetValue("SELECT [BatchCode] FROM [tblSalesDetails] WHERE [InvId]=" & Bill("InvId").ToString).ToString)
+            Assert.Equal(-1, obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [RefId]=" & Bill("InvId").ToString & " AND [ParentVoucher]='POS' AND [BatchCode]='" & Quoted.Replace("'", "''") & "'"))
+        Finally
+            clsdbConnect.Command(cn, "DELETE FROM [tblBatch] WHERE [BatchCode]=@p0", Quoted).ExecuteNonQuery()
+        End Try
+    End Sub
+
+    ' Barcode POS with the credit manager on: a customer allowed 30 days of credit, with a credit
+    ' bill unpaid for 40 days, is refused a new credit bill (the check was made for ledger 0, before
+    ' the customer was looked up, and the bill was saved).
+    <Fact>
+    Public Sub BarcodePOSCreditBillPastTheCustomersCreditDaysIsRefused()
+        SugarBatch()
+        BarCode = True
+        Dim Before As Boolean = GCreditManager
+        Dim Party As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        clsdbConnect.Command(cn, "INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Type],[OpBalance],[CreditLimit],[CreditDays],[DiscountPer],[CS],[Active],[COP]) VALUES (@p0,@p1,@p1,'CUSTOMER',10,'Dr',0,0,30,0,'False','True','False')", Party, Token).ExecuteNonQuery()
+        clsdbConnect.Command(cn, "INSERT INTO [tblSales] ([InvId],[InvNo],[InvDate],[VchType],[ParentVoucher],[MOP],[LedgerID],[Party],[BillAmt],[ReceiptAmt],[Narration],[Cancelled]) VALUES (@p0,@p1,@p2,'POS','POS','Credit',@p3,@p1,100,0,@p1,'False')", obj.GetMaxID("[InvId]", "[tblSales]"), Token, Date.Today.AddDays(-40), Party).ExecuteNonQuery()
+        GCreditManager = True
+        Try
+            Dim f As New frmBatchPOS
+            f.LoadWindow("POS", "POS", False, 0)
+            Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter, f.cboParty)
+            f.txtBatchCode.Text = Code
+            Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+            f.cboMOP.Text = "Credit"
+            f.txtNarration.Text = Token
+            Assert.Equal(1, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
+            Assert.Equal("Credit Days Exceeded !!!", FirstRun.Said.Single)
+            Assert.Equal(1, obj.GetCount("SELECT COUNT(*) FROM [tblSales] WHERE [Narration]='" & Token & "'"))
+        Finally
+            GCreditManager = Before
+            clsdbConnect.Command(cn, "DELETE FROM [tblLedger] WHERE [LedgerID]=@p0", Party).ExecuteNonQuery()
+        End Try
+    End Sub
+
+    ' Barcode POS on a machine whose dates are written day first (en-GB): a bill dated the 25th
+    ' keeps that date in the bill, its stock and its accounts, and the entry time is today (the
+    ' dates went into the SQL in the machine's own format, which the server read month first).
+    <Fact>
+    Public Sub BarcodePOSBillDatedAfterThe12thOnADayFirstMachineKeepsItsDate()
+        SugarBatch()
+        BarCode = True
+        Dim Day As Date = New Date(Date.Today.Year, Date.Today.Month, 25).AddMonths(-1)
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Dim f As New frmBatchPOS
+            f.LoadWindow("POS", "POS", False, 0)
+            Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+            f.dtpDate.Value = Day
+            f.txtBatchCode.Text = Code
+            Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            f.cboMOP.Text = "Cash"
+            f.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")
+        Assert.Equal({Day, Date.Today}, {CDate(Bill("InvDate")).Date, CDate(Bill("Date")).Date})
+        For Each Query As String In {"SELECT [VchDate] FROM [tblStockHistory] WHERE [ParentVoucher]='POS' AND [RefId]=", "SELECT [TrDate] FROM [tblAccounts] WHERE [ParentVoucher]='POS' AND [VchId]="}
+            Assert.Equal({Day}, obj.GetDataTable(Query & Bill("InvId").ToString, False).Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).Date).Distinct)
+        Next
+    End Sub
 End Class
