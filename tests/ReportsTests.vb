@@ -176,6 +176,18 @@ Public Class ReportsTests
         Return Shown(Of frmReports)(Sub() CType(f.Controls("btnShow"), Button).PerformClick()).grd
     End Function
 
+    ' Reports > Graphical Report: the window opens with the first voucher kind chosen and the
+    ' financial year as its range.
+    <Fact>
+    Public Sub GraphicalReportOpensOnTheFinancialYear()
+        Dim f As New frmGraphicalReport
+        Opened.Add(f)
+        Assert.Equal(0, FirstRun.Messages(Sub() f.Show()))
+        Assert.Equal(0, f.cboVch.SelectedIndex)
+        Assert.Equal(FyStartDate, f.dtpFrom.Value)
+        Assert.Equal(FyEndDate, f.dtpTo.Value)
+    End Sub
+
     ''' <summary>The report lists the two vouchers numbered Token (column 3) and totals column Caption to Total.</summary>
     Private Sub ListsBoth(g As FlexCell.Grid, Caption As String, Total As Double)
         Assert.Equal(2, Enumerable.Range(1, g.Rows - 1).Count(Function(r) g.Cell(r, 3).Text = Token))
