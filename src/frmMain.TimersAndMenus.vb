@@ -60,6 +60,7 @@ Partial Public Class frmMain
         dtLM = SQL.GetDataTable("SELECT [LedgerID],[LedgerName],[AliasName],[AccountGroupID],[AccountGroup],[CS] FROM [tblLedger] WHERE [Active]='True'")
         acsLM = New AutoCompleteStringCollection()
         lstCUST.Clear()
+        lstSUPP.Clear()
         For Each dRow As DataRow In dtLM.Rows
             If dRow.Item("AccountGroup").ToString = "CUSTOMER" Or dRow.Item("CS").ToString = "True" Then lstCUST.Add(New KeyValuePair(Of String, String)(dRow.Item("LedgerID").ToString, dRow.Item("LedgerName").ToString))
             acsLM.Add(dRow.Item("AliasName"))

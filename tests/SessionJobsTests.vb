@@ -98,6 +98,20 @@ Public Class SessionJobsTests
         End Try
     End Sub
 
+    ' The look-up cache loaded again (its flag cleared) lists each supplier once, as it lists each
+    ' customer once.
+    <Fact>
+    Public Sub ReloadedCacheListsEachSupplierOnce()
+        Dim Loaded As Reflection.FieldInfo = GetType(frmMain).GetField("IL", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each Run As Integer In {1, 2}
+            Loaded.SetValue(Main, False)
+            Await(Function() CBool(Loaded.GetValue(Main)))
+        Next
+        Assert.NotEmpty(lstSUPP)
+        Assert.Equal(lstSUPP.Count, lstSUPP.Select(Function(p) p.Key).Distinct.Count)
+        Assert.Equal(lstCUST.Count, lstCUST.Select(Function(p) p.Key).Distinct.Count)
+    End Sub
+
     ' With auto sync on, the main window's hourly timer pushes the unsynced bills to the live
     ' server (VATLive, for the TS Live user) in the background and marks them synced.
     <Fact>
