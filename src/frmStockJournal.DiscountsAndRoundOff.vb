@@ -49,7 +49,7 @@ Partial Public Class frmStockJournal
             End Try
             If ACS_ACM <> 0 Then
                 Using win As New frmParty
-                    If VchType = "SalesReturn" Then
+                    If ParentVoucher = "SalesReturn" Then
                         Call win.LoadWindow("Customer", True, ACS_ACM, True, cboParty)
                     Else
                         Call win.LoadWindow("Supplier", True, ACS_ACM, True, cboParty)

@@ -182,6 +182,32 @@ Public Class VoucherFormsTests
         Assert.Equal(69.3, obj.GetAmount("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [VchNo]='" & Token & "' AND [DrLID]=3"), 2)
     End Sub
 
+    ' A sales return of a voucher type with a name of its own: F4 on its customer opens the
+    ' customer window, not the supplier one.
+    <Fact>
+    Public Sub SalesReturnF4EditsItsCustomer()
+        Dim Customer As Integer = obj.GetMaxID("LedgerID", "tblLedger")
+        clsdbConnect.Command(cn, "INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[Type],[CreditDays],[CS],[Active]) VALUES (@p0,@p1,@p1,'CUSTOMER',10,'Dr',0,'False','True')", Customer, Token).ExecuteNonQuery()
+        Dim f As New frmStockJournal
+        f.LoadWindow("Credit Note", "SalesReturn")
+        Open(f, f.cboParty, f.cboSalesMan, f.cboCostCenter)
+        f.cboParty.SelectedIndex = f.cboParty.FindStringExact(Token)
+        Dim Shown As String = Nothing
+        Using tm As New Timer With {.Interval = 50}
+            AddHandler tm.Tick, Sub()
+                                    Dim p As frmParty = Application.OpenForms.OfType(Of frmParty).FirstOrDefault(Function(x) x.Modal)
+                                    If p Is Nothing Then Return
+                                    tm.Stop()
+                                    Await(Function() Not p.bw.IsBusy)
+                                    Shown = p.Text
+                                    p.Close()
+                                End Sub
+            tm.Start()
+            Assert.Equal(0, FirstRun.Messages(Sub() Raise(f.cboParty, "OnKeyDown", New KeyEventArgs(Keys.F4))))
+        End Using
+        Assert.Equal("Customer", Shown)
+    End Sub
+
     ' Opening stock of 7 MILK 1LTR on a new batch of its own.
     <Fact>
     Public Sub OpeningStockSavesIntoStock()
