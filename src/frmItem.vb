@@ -290,7 +290,7 @@ Public Class frmItem
 
             If EditMode Then
                 sqlInsert = "DELETE FROM [tblStockHistory] WHERE  [VchType]='Opening' AND [RefId]=" & RefId
-                obj.ExecuteQuery(sqlInsert)
+                strStockQueries = strStockQueries & sqlInsert & ControlChars.NewLine
             End If
 
             If Val(txtOpStock.Text) > 0 Then

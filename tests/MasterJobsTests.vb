@@ -222,6 +222,45 @@ Public Class MasterJobsTests
         End Try
     End Sub
 
+    ' An item saved with 12 in opening stock (no barcodes) is reopened and saved at a purchase
+    ' rate of 8.5 under a comma-decimal culture (de-DE), whose SQL the server refuses: the
+    ' opening stock of 12 stays.
+    <Fact>
+    Public Sub RefusedItemEditKeepsItsOpeningStock()
+        Dim Before As Boolean = BarCode
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        BarCode = False
+        Dim Item As Integer = 0
+        Try
+            Quiet(AddressOf Main.ItemMasterToolStripMenuItem.PerformClick)
+            Dim f As frmItem = Forms.frmItem
+            Await(Function() f.cboUnit.Items.Count > 1)
+            f.txtItemName.Text = Token
+            f.txtItemCode.Text = Token
+            f.txtPRate.Text = "8"
+            f.txtSRate.Text = "10"
+            f.txtOpStock.Text = "12"
+            Quiet(Sub() f.btnSave.PerformClick())
+            f.Close()
+            Item = Id("SELECT [ItemID] FROM [tblItemMaster] WHERE [ItemCode]=@'")
+            Dim Opening As String = "SELECT SUM([QtyIN]) FROM [tblStockHistory] WHERE [VchType]='Opening' AND [RefId]=" & Item
+            Assert.Equal(12.0, obj.QOH(Opening))
+            f = New frmItem With {.MdiParent = Main}
+            f.LoadWindow(True, Item)
+            f.Show()
+            Await(Function() f.cboUnit.Items.Count > 1)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            f.txtPRate.Text = "8.5"
+            Quiet(Sub() f.btnSave.PerformClick())
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            Assert.Equal(12.0, obj.QOH(Opening))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            BarCode = Before
+            obj.ExecuteQuery("DELETE FROM [tblStockHistory] WHERE [VchType]='Opening' AND [RefId]=" & Item)
+        End Try
+    End Sub
+
     ' Masters > Item Master in barcode mode: an MNF item makes its batch (a batch code already in
     ' use is refused); Windows > Batch Code Search finds the batch by its code; the Analysis
     ' window reopens the item and a new rate reaches the batch.
