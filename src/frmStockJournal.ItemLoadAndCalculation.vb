@@ -326,7 +326,7 @@ Partial Public Class frmStockJournal
             lblQtyOut.Text = Val(lblQtyOut.Text) + Val(grd.Cell(i, 8).Text) + Val(grd.Cell(i, FreeOut).Text)
             lblFreeIn.Text = Val(lblFreeIn.Text) + Val(grd.Cell(i, 9).Text)
             lblFreeOut.Text = Val(lblFreeOut.Text) + Val(grd.Cell(i, FreeOut).Text)
-            If VchType = "SalesReturn" Or VchType = "PurchaseReturn" Then
+            If ParentVoucher = "SalesReturn" Or ParentVoucher = "PurchaseReturn" Then
                 lblQty.Text = Val(lblQty.Text) + Val(grd.Cell(i, Qty).Text) + Val(grd.Cell(i, Free).Text)
                 lblFree.Text = Val(lblFree.Text) + Val(grd.Cell(i, Free).Text)
             End If

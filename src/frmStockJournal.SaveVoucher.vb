@@ -64,7 +64,7 @@ Partial Public Class frmStockJournal
             MsgBox("Qty should be greater than zero", MsgBoxStyle.OkOnly) : Savings = False : Exit Sub
         ElseIf blnPrice = True Then
             MsgBox("Select Items Propertly", MsgBoxStyle.OkOnly) : Savings = False : Exit Sub
-        ElseIf ParentVoucher = "SalesReturn" Or VchType = "PurchaseReturn" Then
+        ElseIf ParentVoucher = "SalesReturn" Or ParentVoucher = "PurchaseReturn" Then
             If GExpiry = True Then
                 If blnExpiry = True Then
                     MsgBox("You should enter Expiry Date for Expiry Item", MsgBoxStyle.OkOnly) : Savings = False : Exit Sub
@@ -235,7 +235,7 @@ Partial Public Class frmStockJournal
                 StockHisId = StockHisId + 1
             Next
 
-            If ParentVoucher = "SalesReturn" Or VchType = "PurchaseReturn" Then
+            If ParentVoucher = "SalesReturn" Or ParentVoucher = "PurchaseReturn" Then
 
                 Dim AccountsId As Integer = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 If AccountsId = 0 Then Savings = False : Me.Cursor = System.Windows.Forms.Cursors.Default : Exit Sub

@@ -50,7 +50,7 @@ Partial Public Class frmStockJournal
             ' Party is shown for credit vouchers, or when it is not the walk-in placeholder.
             ' SalesReturn uses the customer placeholder and every other type uses the supplier
             ' one. For a placeholder party the combo keeps what NewEntry left.
-            If VchType = "SalesReturn" Then
+            If ParentVoucher = "SalesReturn" Then
                 If dR("MOP").ToString = "Credit" Then
                     cboParty.Text = dR("Party").ToString
                 Else

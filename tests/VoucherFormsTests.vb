@@ -182,6 +182,23 @@ Public Class VoucherFormsTests
         Assert.Equal(69.3, obj.GetAmount("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [VchNo]='" & Token & "' AND [DrLID]=3"), 2)
     End Sub
 
+    ' A cash purchase return of a voucher type with a name of its own takes 1 RICE 5KG out of its
+    ' batch and posts its accounts, the cash side debited.
+    <Fact>
+    Public Sub NamedPurchaseReturnPostsItsAccounts()
+        RiceBatch()
+        Dim f As New frmStockJournal
+        f.LoadWindow("Debit Note", "PurchaseReturn")
+        Open(f, f.cboSalesMan, f.cboCostCenter)
+        f.txtInvNo.Text = Token
+        f.grd.Cell(1, 2).SetFocus()
+        f.grd.Cell(1, 2).Text = Token
+        Typed(f.grd, 1, 8, "1")
+        Assert.Equal(0, FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick()))
+        Assert.Equal(-1.0, Stock("[BatchCode]='" & Token & "'"))
+        Assert.True(obj.GetAmount("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [VchNo]='" & Token & "' AND [DrLID]=3") > 0)
+    End Sub
+
     ' A sales return of a voucher type with a name of its own: F4 on its customer opens the
     ' customer window, not the supplier one.
     <Fact>
