@@ -75,6 +75,7 @@ Public Class frmStockReports
                 cboCategory.Visible = True
                 cboItem.Visible = False
                 cboMnf.Visible = False
+                cboSupplier.Visible = False
                 cboStockValue.Visible = False
                 lblStockValue.Visible = False
                 lblWise.Text = "Category :"
@@ -84,6 +85,7 @@ Public Class frmStockReports
                 cboCategory.Visible = False
                 cboItem.Visible = True
                 cboMnf.Visible = False
+                cboSupplier.Visible = False
                 cboStockValue.Visible = False
                 lblStockValue.Visible = False
                 lblWise.Text = "Item :"
@@ -93,6 +95,7 @@ Public Class frmStockReports
                 cboCategory.Visible = False
                 cboItem.Visible = False
                 cboMnf.Visible = True
+                cboSupplier.Visible = False
                 cboStockValue.Visible = False
                 lblStockValue.Visible = False
                 lblWise.Text = "Manufacturer :"
@@ -102,6 +105,7 @@ Public Class frmStockReports
                 cboCategory.Visible = True
                 cboItem.Visible = False
                 cboMnf.Visible = False
+                cboSupplier.Visible = False
                 cboStockValue.Visible = True
                 lblStockValue.Visible = True
                 lblWise.Text = "Category :"
@@ -111,6 +115,7 @@ Public Class frmStockReports
                 cboCategory.Visible = False
                 cboItem.Visible = True
                 cboMnf.Visible = False
+                cboSupplier.Visible = False
                 cboStockValue.Visible = True
                 lblStockValue.Visible = True
                 lblWise.Text = "Item :"
@@ -120,6 +125,7 @@ Public Class frmStockReports
                 cboCategory.Visible = False
                 cboItem.Visible = True
                 cboMnf.Visible = False
+                cboSupplier.Visible = False
                 cboStockValue.Visible = True
                 lblStockValue.Visible = True
                 lblWise.Text = "Item :"
@@ -127,6 +133,7 @@ Public Class frmStockReports
                 cboCategory.Visible = False
                 cboItem.Visible = False
                 cboMnf.Visible = True
+                cboSupplier.Visible = False
                 cboStockValue.Visible = True
                 lblStockValue.Visible = True
                 lblWise.Text = "Manufacturer :"
@@ -136,6 +143,7 @@ Public Class frmStockReports
                 cboCategory.Visible = False
                 cboItem.Visible = True
                 cboMnf.Visible = False
+                cboSupplier.Visible = False
                 cboStockValue.Visible = True
                 lblStockValue.Visible = True
                 lblWise.Text = "Item :"
