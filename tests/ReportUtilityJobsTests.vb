@@ -166,6 +166,68 @@ Public Class ReportUtilityJobsTests
         Assert.Equal({6.0, 5, 4, 10}, {"Balance", "Opening", "Sales", "Purchase"}.Select(Function(c) Val(g.Cell(Line, ColOf(g, c)).Text)))
     End Sub
 
+    ' Reports > Stock Reports, item wise and category wise: opening 5 and a sale of 2 before the
+    ' period open it at 3.
+    <Fact>
+    Public Sub StockReportOpeningNetsWhatWentOutBeforeThePeriod()
+        Dim Category As Integer = obj.GetMaxID("[CategoryID]", "[tblCategories]")
+        Exec("INSERT INTO [tblCategories] ([CategoryID],[Category],[ParentID],[Active]) VALUES (@p0,@p1,0,'True')", Category, Token)
+        Dim Item As Integer = NewItem(Category:=Category)
+        Stock(Item, "Opening", 5, 0, #1/1/2020#)
+        Stock(Item, "Sales", 0, 2, Day.AddDays(-10))
+        Stock(Item, "Purchase", 10, 0, Day)
+        Dim f As New frmStockReports
+        Open(f, f.bw)
+        f.dtpFrom.Value = Day
+        For Each Node In {"StockItem", "StockCategory"}
+            f.trvMain.SelectedNode = f.trvMain.Nodes.Find(Node, True)(0)
+            f.cboCategory.SelectedIndex = f.cboCategory.FindStringExact(Token)
+            Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
+            Assert.Equal(3.0, Val(g.Cell(RowsOf(g, ColOf(g, "Item Name"), Token).Single, ColOf(g, "Opening")).Text))
+        Next
+    End Sub
+
+    ' Reports > Stock Reports, item wise and manufacturer wise, on a machine that writes the day
+    ' first (15/06/2029): the period's purchase of 10 and sale of 4 still show.
+    <Fact>
+    Public Sub StockReportsTakeTheirPeriodUnderADayFirstCulture()
+        Dim Item As Integer = NewItem()
+        Exec("UPDATE [tblItemMaster] SET [MnfID]=@p0,[Mnf]=@p1 WHERE [ItemID]=@p2", obj.GetMaxID("[MnfID]", "[tblItemMaster]"), Token, Item)
+        Stock(Item, "Purchase", 10, 0, Day)
+        Stock(Item, "Sales", 0, 4, Day)
+        Dim f As New frmStockReports
+        Open(f, f.bw)
+        f.dtpFrom.Value = Day
+        Dim Was As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            For Each Node In {"StockItem", "StockMnf"}
+                f.trvMain.SelectedNode = f.trvMain.Nodes.Find(Node, True)(0)
+                Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
+                Assert.Equal(6.0, Val(g.Cell(RowsOf(g, If(Node = "StockItem", 1, ColOf(g, "Manufacturer")), Token).Single, ColOf(g, "Balance")).Text))
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Was
+        End Try
+    End Sub
+
+    ' Reports > Stock Reports, manufacturer wise: a purchase of 10 with 2 free, a sale of 4, leave
+    ' a balance of 8, as item wise shows it.
+    <Fact>
+    Public Sub StockReportManufacturerBalanceCountsTheFreeQuantity()
+        Dim Item As Integer = NewItem()
+        Exec("UPDATE [tblItemMaster] SET [MnfID]=@p0,[Mnf]=@p1 WHERE [ItemID]=@p2", obj.GetMaxID("[MnfID]", "[tblItemMaster]"), Token, Item)
+        Stock(Item, "Purchase", 10, 0, Day)
+        Stock(Item, "Sales", 0, 4, Day)
+        Exec("UPDATE [tblStockHistory] SET [FreeQtyIN]=2 WHERE [VchType]=@p0 AND [ParentVoucher]='Purchase'", Token)
+        Dim f As New frmStockReports
+        Open(f, f.bw)
+        f.dtpFrom.Value = Day
+        f.trvMain.SelectedNode = f.trvMain.Nodes.Find("StockMnf", True)(0)
+        Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
+        Assert.Equal(8.0, Val(g.Cell(RowsOf(g, ColOf(g, "Manufacturer"), Token).Single, ColOf(g, "Balance")).Text))
+    End Sub
+
     ' Reports > Order Reports, party wise: the pending sales orders only, when Pending is chosen.
     <Fact>
     Public Sub OrderReportListsThePendingOrders()
