@@ -673,7 +673,7 @@ Public Class frmStockReports
             cboItem.SelectedIndex = 0
             'Supplier
             lstSUPP.Insert(0, New KeyValuePair(Of String, String)("0", "<ALL>"))
-            cboSupplier.DataSource = New BindingSource(lstSUPP, Nothing)
+            cboSupplier.DataSource = New BindingSource(New List(Of KeyValuePair(Of String, String))(lstSUPP), Nothing)
             cboSupplier.DisplayMember = "Value"
             cboSupplier.ValueMember = "Key"
             lstSUPP.RemoveAt(0)
