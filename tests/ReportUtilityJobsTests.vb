@@ -228,6 +228,35 @@ Public Class ReportUtilityJobsTests
         Assert.Equal(8.0, Val(g.Cell(RowsOf(g, ColOf(g, "Manufacturer"), Token).Single, ColOf(g, "Balance")).Text))
     End Sub
 
+    ' Reports > Stock Reports, stock value supplier wise (with batches): the supplier box goes
+    ' again for another report, and the supplier picked in it reports its own batch.
+    <Fact>
+    Public Sub StockReportSupplierWiseTakesTheSupplierPicked()
+        Dim Supplier As Integer = obj.GetMaxID("[LedgerID]", "[tblLedger]")
+        Exec("INSERT INTO [tblLedger] ([LedgerID],[LedgerName],[AliasName],[AccountGroup],[AccountGroupID],[CS],[Active]) VALUES (@p0,@p1,@p1,'SUPPLIER',11,'False','True')", Supplier, Token & "S")
+        Dim Item As Integer = NewItem()
+        Exec("UPDATE [tblBatch] SET [LID]=@p0 WHERE [BatchId]=@p1", Supplier, NewBatch(Item, "MNF", Token & "B"))
+        Stock(Item, "Purchase", 10, 0, Day, Token & "B")
+        Dim Was As Boolean = BarCode
+        BarCode = True
+        LMRowsAdd(Supplier, Token & "S", Token & "S", 11, "SUPPLIER", False)
+        Try
+            Dim f As New frmStockReports
+            Open(f, f.bw)
+            f.dtpFrom.Value = Day
+            f.trvMain.SelectedNode = f.trvMain.Nodes.Find("StockValueSupplier", True)(0)
+            f.trvMain.SelectedNode = f.trvMain.Nodes.Find("StockValueItem", True)(0)
+            Assert.Equal({False, True}, {f.cboSupplier.Visible, f.cboItem.Visible})
+            f.trvMain.SelectedNode = f.trvMain.Nodes.Find("StockValueSupplier", True)(0)
+            f.cboSupplier.SelectedIndex = f.cboSupplier.FindStringExact(Token & "S")
+            Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
+            Assert.Equal(10.0, Val(g.Cell(RowsOf(g, ColOf(g, "Batch Code"), Token & "B").Single, ColOf(g, "Qty")).Text))
+        Finally
+            BarCode = Was
+            LMRowsRemove(Supplier)
+        End Try
+    End Sub
+
     ' Reports > Order Reports, party wise: the pending sales orders only, when Pending is chosen.
     <Fact>
     Public Sub OrderReportListsThePendingOrders()
