@@ -448,7 +448,7 @@ Public Class frmStockReports
                     strRateColumn = "tblStockHistory.[MRP]"
                 End If
                 sql = "SELECT [tblItemMaster].[ItemCode] AS [Item Code],[tblItemMaster].[ItemName] AS [Item Name],[tblStockHistory].[SerialNo] AS [Serial No],SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) AS Qty,[tblItemMaster].[Unit],AVG(" & strRateColumn & ") AS Cost,(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strRateColumn & ")) AS Value " & _
-                    " FROM tblItemMaster,tblStockHistory WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & Condition & " AND VchDate BETWEEN '" & FromDate.ToString("dd-MMM-yyyy") & "' AND '" & ToDate.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblStockHistory].[SerialNo],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[ItemCode],[tblItemMaster].[ItemName]"
+                    " FROM tblItemMaster,tblStockHistory WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & Condition & CostcenterCondition & " AND VchDate BETWEEN '" & FromDate.ToString("dd-MMM-yyyy") & "' AND '" & ToDate.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblStockHistory].[SerialNo],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[ItemCode],[tblItemMaster].[ItemName]"
                 frmRep.Show()
                 frmRep.Activate()
                 frmRep.LoadStock(sql, rptHeader, "1,2", "3,5")
