@@ -257,6 +257,28 @@ Public Class ReportUtilityJobsTests
         End Try
     End Sub
 
+    ' Reports > Stock Reports, stock value by serial number: 10 bought in MAIN, 5 in a cost
+    ' centre not chosen, show 10.
+    <Fact>
+    Public Sub StockReportSerialNoTakesTheCostCentresChosen()
+        Dim Item As Integer = NewItem()
+        Stock(Item, "Purchase", 10, 0, Day)
+        Stock(Item, "Purchase", 5, 0, Day)
+        Exec("UPDATE [tblStockHistory] SET [CostCenterId]=@p0 WHERE [VchType]=@p1 AND [QtyIN]=5", obj.GetMaxID("[CostCenterId]", "[tblCostCenter]"), Token)
+        Dim Was As Boolean = GSerialNo
+        GSerialNo = True
+        Try
+            Dim f As New frmStockReports
+            Open(f, f.bw)
+            f.dtpFrom.Value = Day
+            f.trvMain.SelectedNode = f.trvMain.Nodes.Find("StockValueSerialNo", True)(0)
+            Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
+            Assert.Equal(10.0, Val(g.Cell(RowsOf(g, 1, Token).Single, ColOf(g, "Qty")).Text))
+        Finally
+            GSerialNo = Was
+        End Try
+    End Sub
+
     ' Reports > Order Reports, party wise: the pending sales orders only, when Pending is chosen.
     <Fact>
     Public Sub OrderReportListsThePendingOrders()
