@@ -245,6 +245,20 @@ Public Class ReportsTests
         Assert.Equal(2.0, Amount(g, RowOf(g, 4, "Net VAT"), 7))
     End Sub
 
+    ' Reports > VAT Reports on a machine that writes the day first (15/06/2029): the same net VAT.
+    <Fact>
+    Public Sub VATReportTakesItsPeriodUnderADayFirstCulture()
+        Sale(105, 5)
+        Dim Was As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Dim g As FlexCell.Grid = Report(Of frmVATReport)()
+            Assert.Equal(5.0, Amount(g, RowOf(g, 4, "Net VAT"), 7))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Was
+        End Try
+    End Sub
+
     ''' <summary>A movement of ItemID in cost centre Centre on Day at rate 8, its PValue quantity x rate (out too) as the vouchers store it.</summary>
     Private Sub Stock(ItemID As Integer, Parent As String, Centre As Integer, QtyIN As Double, QtyOut As Double)
         Exec("INSERT INTO [tblStockHistory] ([StockHisId],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[BatchCode],[QtyIN],[QtyOut],[PRate],[CostCenterId],[PValue]) VALUES (@p0,0,@p1,@p1,@p2,1,@p3,@p4,@p5,@p6,8,@p7,@p8)",
