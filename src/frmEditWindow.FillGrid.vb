@@ -181,10 +181,10 @@ Partial Public Class frmEditWindow
             Select Case trvMain.SelectedNode.Tag.ToString
                 Case "SalesOrder"
                     ' The node's Name is inlined as the VchType value without quote doubling, so a
-                    ' node Name must not contain an apostrophe. dt1 and dt2 are turned into text
-                    ' using the current culture's date format, and the database must be able to
-                    ' read that text as a date.
-                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] as [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [InvId] DESC", False)
+                    ' node Name must not contain an apostrophe. dt1 and dt2 are written as
+                    ' dd-MMM-yyyy text (dt2 with its time), which the database reads the same
+                    ' whatever the machine's date format.
+                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] as [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [InvId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
@@ -206,7 +206,7 @@ Partial Public Class frmEditWindow
                     ' detail rows is never listed. The SerialNo condition applies even when the
                     ' serial box is hidden, so only invoices with at least one non-NULL SerialNo
                     ' appear.
-                    Value = "SELECT DISTINCT [tblSales].[InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[tblSales].[GrossAmt] AS [Gross Amount],[tblSales].[ItemDiscount] AS [Item Discount],[tblSales].[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[tblSales].[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount]  FROM [tblSales],[tblSalesDetails] WHERE [tblSales].[InvId]=[tblSalesDetails].[InvId] AND [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' AND [SerialNo] LIKE '%" & Replace(txtSerialNo.Text, "'", "''") & "%'" & " ORDER BY [tblSales].[InvId] DESC"
+                    Value = "SELECT DISTINCT [tblSales].[InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[tblSales].[GrossAmt] AS [Gross Amount],[tblSales].[ItemDiscount] AS [Item Discount],[tblSales].[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[tblSales].[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount]  FROM [tblSales],[tblSalesDetails] WHERE [tblSales].[InvId]=[tblSalesDetails].[InvId] AND [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' AND [SerialNo] LIKE '%" & Replace(txtSerialNo.Text, "'", "''") & "%'" & " ORDER BY [tblSales].[InvId] DESC"
                     ds = obj.ExcuteSelectQuery(Value, False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
@@ -226,7 +226,7 @@ Partial Public Class frmEditWindow
                     grd.Column(3).FormatString = "dd-MMM-yyyy"
                     grd.Refresh()
                 Case "POS"
-                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] as [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [InvId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] as [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [InvId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
@@ -239,7 +239,7 @@ Partial Public Class frmEditWindow
                     grd.Column(3).FormatString = "dd-MMM-yyyy"
                     grd.Refresh()
                 Case "Quotation"
-                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] as [Item Discount],[TaxableAmt] as [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense],[Discount],[RoundOff],[BillAmt] as [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%'" & " ORDER BY [InvId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] as [Item Discount],[TaxableAmt] as [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense],[Discount],[RoundOff],[BillAmt] as [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [InvNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%'" & " ORDER BY [InvId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
@@ -254,7 +254,7 @@ Partial Public Class frmEditWindow
                 Case "SalesReturn"
                     ' Sales returns are read from tblStockJournal, not tblSales, so their ID and
                     ' number columns are VchID and VchNo.
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] as [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblStockJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] as [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblStockJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
@@ -267,7 +267,7 @@ Partial Public Class frmEditWindow
                 ' Purchase orders are read from tblPurchase and filtered the same way as
                 ' purchases, on VchNo and Narration.
                 Case "PurchaseOrder"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] as [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] as [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     txtItem.Visible = True
@@ -277,7 +277,7 @@ Partial Public Class frmEditWindow
                     lblNote.Visible = True
                     txtNarration.Visible = True
                 Case "Purchase"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] as [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] as [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
@@ -288,7 +288,7 @@ Partial Public Class frmEditWindow
                     lblNote.Visible = True
                     txtNarration.Visible = True
                 Case "PurchaseReturn"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblStockJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblStockJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [VchNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Narration] LIKE '%" & Replace(txtNarration.Text, "'", "''") & "%' " & " ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
@@ -301,59 +301,59 @@ Partial Public Class frmEditWindow
                 ' This case and all the cases after it, except JobCard, filter only by VchType and
                 ' date. Text typed in the search boxes has no effect on them.
                 Case "OpeningStock"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Qty],[Free],[Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Qty],[Free],[Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(1).Visible = False
                 Case "DeliveryNote"
-                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [InvId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [InvId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
                 Case "ReceiptNote"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[Party] AS [Supplier],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblPurchase] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
                 Case "Receipt"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration] FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration] FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(6).Width = 150
                     grd.Column(7).Width = 200
                     grd.Column(1).Visible = False
                 Case "Payment"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration]  FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration]  FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(6).Width = 150
                     grd.Column(7).Width = 200
                     grd.Column(1).Visible = False
                 Case "Journal"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[VchType],[Amount],[Narration] FROM [tblJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[VchType],[Amount],[Narration] FROM [tblJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(6).Width = 250
                     grd.Column(1).Visible = False
                 Case "Contra"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[VchType],[Amount],[Narration] FROM [tblJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[VchType],[Amount],[Narration] FROM [tblJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(6).Width = 250
                     grd.Column(1).Visible = False
                 Case "CreditNote"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration] FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration] FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(6).Width = 150
                     grd.Column(7).Width = 200
                     grd.Column(1).Visible = False
                 Case "DebitNote"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration]  FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[Ledger],[Amount],[SalesMan],[Narration]  FROM [tblAccountsVoucher] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(6).Width = 150
                     grd.Column(7).Width = 200
                     grd.Column(1).Visible = False
                 Case "PhysicalStock"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[QtyIN],[QtyOut],[FreeIN],[FreeOut],[SalesMan],[GrossAmt] AS [Gross Amount],[Narration] FROM [tblStockJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[QtyIN],[QtyOut],[FreeIN],[FreeOut],[SalesMan],[GrossAmt] AS [Gross Amount],[Narration] FROM [tblStockJournal] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(8).Width = 150
                     grd.Column(10).Width = 200
@@ -361,27 +361,27 @@ Partial Public Class frmEditWindow
                 ' Production is not filtered by VchType. Every production voucher in the date
                 ' range is listed, whatever the node's Name is.
                 Case "Production"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[QtyIN],[QtyOut],[SalesMan],[Amount],[Narration]  FROM [tblProduction] WHERE [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchID],[VchNo],[VchDate] AS [Date],[QtyIN],[QtyOut],[SalesMan],[Amount],[Narration]  FROM [tblProduction] WHERE [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(6).Width = 150
                     grd.Column(8).Width = 200
                     grd.Column(1).Visible = False
                 Case "StockTransfer"
-                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[FromCostCenter] AS [Source CostCenter],[ToCostCenter] AS [Destination CostCenter],[Qty],[Amount],[SalesMan],[Narration] FROM [tblStockTransfer] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [VchID] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [VchId],[VchNo],[VchDate] AS [Date],[FromCostCenter] AS [Source CostCenter],[ToCostCenter] AS [Destination CostCenter],[Qty],[Amount],[SalesMan],[Narration] FROM [tblStockTransfer] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [VchDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [VchID] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(5).Width = 150
                     grd.Column(9).Width = 200
                     grd.Column(1).Visible = False
                 Case "Service"
-                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [InvId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] as [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [InvId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
                     grd.Column(3).FormatString = "dd-MMM-yyyy"
                     grd.Refresh()
                 Case "CashCounter"
-                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' ORDER BY [InvId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [InvId],[InvNo],[InvDate] AS [Date],[Party] AS [Customer],[MOP],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExpense] AS [Other Expense],[Discount],[RoundOff],[BillAmt] AS [Bill Amount] FROM [tblSales] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [InvDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' ORDER BY [InvId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 150
                     grd.Column(1).Visible = False
@@ -389,7 +389,7 @@ Partial Public Class frmEditWindow
                     ' Job cards reuse the three search boxes: txtItem filters RegistrationNo,
                     ' txtItemName filters Party, and txtSerialNo filters MobileNo. MobileNo is
                     ' filtered on but not shown in the grid.
-                    ds = obj.ExcuteSelectQuery("SELECT [JCId],[JCNo] AS [JC No],[JCDate] AS [JC Date],[JobTitle] AS [Job Title],[ServiceItem] AS [Service Item],[RegistrationNo],[Party] AS [Customer],[Qty],[Amount],[Discount],[ServiceAdvisor] AS [Service Advisor] FROM [tblJobCard] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [JCDate] BETWEEN '" & dt1 & "' AND '" & dt2 & "' AND [RegistrationNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Party] LIKE '%" & Replace(txtItemName.Text, "'", "''") & "%' AND [MobileNo] LIKE '%" & Replace(txtSerialNo.Text, "'", "''") & "%' ORDER BY [JCId] DESC", False)
+                    ds = obj.ExcuteSelectQuery("SELECT [JCId],[JCNo] AS [JC No],[JCDate] AS [JC Date],[JobTitle] AS [Job Title],[ServiceItem] AS [Service Item],[RegistrationNo],[Party] AS [Customer],[Qty],[Amount],[Discount],[ServiceAdvisor] AS [Service Advisor] FROM [tblJobCard] WHERE [VchType]='" & trvMain.SelectedNode.Name & "' AND [JCDate] BETWEEN '" & dt1.ToString("dd-MMM-yyyy") & "' AND '" & dt2.ToString("dd-MMM-yyyy HH:mm:ss") & "' AND [RegistrationNo] LIKE '%" & Replace(txtItem.Text, "'", "''") & "%' AND [Party] LIKE '%" & Replace(txtItemName.Text, "'", "''") & "%' AND [MobileNo] LIKE '%" & Replace(txtSerialNo.Text, "'", "''") & "%' ORDER BY [JCId] DESC", False)
                     grd.DataSource = ds.Tables(0)
                     grd.Column(4).Width = 200
                     grd.Column(5).Width = 150
