@@ -109,7 +109,7 @@ Partial Public Class frmAccountsDisplay
             If child = True Then
                 SQL = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                       "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]=" & Data("AccountGroupID").ToString & _
-                      ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                      ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
 
                 LED = Obj.GetDataTable(SQL, False)
 
@@ -133,7 +133,7 @@ Partial Public Class frmAccountsDisplay
         SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountC])-SUM([AmountD]) AS Balance FROM " & _
                 "[tblAccounts],[tblLedger],[tblAccountGroup]  WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND " & _
                 "[tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Longterm Liability' " & _
-                 ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
+                 ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
 
         DTable = Obj.GetDataTable(SQL, False)
 
@@ -157,7 +157,7 @@ Partial Public Class frmAccountsDisplay
             If child = True Then
                 SQL = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                                     "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]=" & Data("AccountGroupID").ToString & _
-                                     ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                                     ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
 
                 LED = Obj.GetDataTable(SQL, False)
 
@@ -180,7 +180,7 @@ Partial Public Class frmAccountsDisplay
 
         SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup] " & _
               " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID] = [tblAccountGroup].[AccountGroupID] " & _
-              "AND [tblAccountGroup].[BaseGroup]='Current Liability' " & ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " & _
+              "AND [tblAccountGroup].[BaseGroup]='Current Liability' " & ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & _
               "GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
 
         DTable = Obj.GetDataTable(SQL, False)
@@ -203,7 +203,7 @@ Partial Public Class frmAccountsDisplay
             If child = True Then
                 SQL = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                 "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]=" & Data("AccountGroupID").ToString & _
-                 ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                 ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
 
                 LED = Obj.GetDataTable(SQL, False)
 
@@ -229,8 +229,8 @@ Partial Public Class frmAccountsDisplay
 
         SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup] " & _
               " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Current Asset' " & _
-              ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND " & _
-              "'" & DTo & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
+              ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND " & _
+              "'" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
 
         DTable = Obj.GetDataTable(SQL, False)
 
@@ -252,7 +252,7 @@ Partial Public Class frmAccountsDisplay
             If child = True Then
                 SQL = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                       "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]=" & Data("AccountGroupID").ToString & _
-                       ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                       ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
 
                 LED = Obj.GetDataTable(SQL, False)
 
@@ -275,7 +275,7 @@ Partial Public Class frmAccountsDisplay
 
         SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup] " & _
               " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]=[tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Fixed Asset' " & _
-              ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " & _
+              ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & _
               "GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
 
         DTable = Obj.GetDataTable(SQL, False)
@@ -298,7 +298,7 @@ Partial Public Class frmAccountsDisplay
             If child = True Then
                 SQL = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                       "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]=" & Data("AccountGroupID").ToString & _
-                       ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY  [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                       ML & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY  [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
 
                 LED = Obj.GetDataTable(SQL, False)
 
@@ -332,14 +332,14 @@ Partial Public Class frmAccountsDisplay
 
         Dim Q As Double
 
-        SQL = "SELECT DISTINCT [ItemID],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [ItemID]"
+        SQL = "SELECT DISTINCT [ItemID],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & ML & " GROUP BY [ItemID]"
         ' PValue is stored positive on outgoing rows too, so stock is valued as the Profit & Loss's
         ' closing stock is: average purchase rate times quantity in less out, up to DTo.
-        SQL = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [ItemID]"
+        SQL = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & ML & " GROUP BY [ItemID]"
 
         If BarCode = True Then
-            SQL = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [BatchCode],[MRP]"
-            SQL = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & ML & " GROUP BY [BatchCode],[MRP]"
+            SQL = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & ML & " GROUP BY [BatchCode],[MRP]"
+            SQL = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & ML & " GROUP BY [BatchCode],[MRP]"
 
         End If
 

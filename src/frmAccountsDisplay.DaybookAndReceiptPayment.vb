@@ -21,7 +21,7 @@ Partial Public Class frmAccountsDisplay
         ' AmountC is summed as Debit and AmountD as Credit, and Balance is Debit minus Credit, so
         ' a positive Balance shows as Dr. TrDate must be strictly before DFrom, so entries dated
         ' DFrom appear in the day listing, not in the opening balance.
-        stSql = "SELECT SUM([AmountD]) AS Credit,SUM([AmountC]) AS Debit,(SUM([AmountC])-SUM([AmountD])) AS Balance FROM [tblAccounts] WHERE [Set]=1 " + CostWhere + " AND [TrDate]<'" & DFrom & "'"
+        stSql = "SELECT SUM([AmountD]) AS Credit,SUM([AmountC]) AS Debit,(SUM([AmountC])-SUM([AmountD])) AS Balance FROM [tblAccounts] WHERE [Set]=1 " + CostWhere + " AND [TrDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "'"
         dt = obj.ExcuteSelectQuery(stSql, False)
         System.Windows.Forms.Application.DoEvents()
         Dim entryExist As Boolean = False
@@ -92,7 +92,7 @@ Partial Public Class frmAccountsDisplay
         End If
 
         ' One line per voucher, ordered by date and then by the highest AccountID in the voucher.
-        stSql = "SELECT [TrDate],[VchNo],[TrType]," + nameDr + " AS [Particulars],SUM([AmountD]) AS Credit,SUM([AmountC]) AS Debit,SUM([AmountC]-[AmountD]) AS Balance,[VchID] FROM [tblAccounts] WHERE [Set]=1 " + CostWhere + " AND [TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [TrDate],[VchNo],[TrType]," + nameDr + ",[VchID] ORDER BY [TrDate],MAX([AccountID])"
+        stSql = "SELECT [TrDate],[VchNo],[TrType]," + nameDr + " AS [Particulars],SUM([AmountD]) AS Credit,SUM([AmountC]) AS Debit,SUM([AmountC]-[AmountD]) AS Balance,[VchID] FROM [tblAccounts] WHERE [Set]=1 " + CostWhere + " AND [TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [TrDate],[VchNo],[TrType]," + nameDr + ",[VchID] ORDER BY [TrDate],MAX([AccountID])"
 
         dt = obj.ExcuteSelectQuery(stSql, False)
         System.Windows.Forms.Application.DoEvents()
@@ -296,7 +296,7 @@ Partial Public Class frmAccountsDisplay
 
         ' Receipts: Sales and POS vouchers whose debit ledger is in the list, one line per credit
         ' ledger, as AmountD minus AmountC.
-        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[CrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND ([tblAccounts].[ParentVoucher]='Sales' OR [tblAccounts].[ParentVoucher]='POS') AND [tblAccounts].[DrLID] IN (" + DrCrLid + ") " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerName]"
+        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[CrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND ([tblAccounts].[ParentVoucher]='Sales' OR [tblAccounts].[ParentVoucher]='POS') AND [tblAccounts].[DrLID] IN (" + DrCrLid + ") " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerName]"
 
         Dim totAmount As Double = 0
 
@@ -313,7 +313,7 @@ Partial Public Class frmAccountsDisplay
 
         ' Receipt vouchers are not limited by debit ledger, only by a credit ledger outside groups
         ' 16 and 17.
-        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[CrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND [tblAccounts].[ParentVoucher]='Receipt' " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerName]"
+        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[CrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND [tblAccounts].[ParentVoucher]='Receipt' " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerName]"
 
         dtBank = obj.GetDataTable(strSql, False)
         For Each rBnk As DataRow In dtBank.Rows
@@ -326,7 +326,7 @@ Partial Public Class frmAccountsDisplay
 
         ' Payments: Purchase vouchers credited to a listed ledger, one line per debit ledger,
         ' still as AmountD minus AmountC.
-        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND [tblAccounts].[ParentVoucher]='Purchase' AND [tblAccounts].[CrLID] IN (" + DrCrLid + ") " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerName]"
+        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND [tblAccounts].[ParentVoucher]='Purchase' AND [tblAccounts].[CrLID] IN (" + DrCrLid + ") " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerName]"
 
         Dim totAmount1 As Double = 0
 
@@ -347,7 +347,7 @@ Partial Public Class frmAccountsDisplay
         Next
 
 
-        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND [tblAccounts].[ParentVoucher]='Payment' AND [tblAccounts].[CrLID] IN (" + DrCrLid + ") " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerName]"
+        strSql = "SELECT [tblLedger].[LedgerName],(SUM([AmountD])-SUM([AmountC])) AS Balance FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]<>16 AND [tblLedger].[AccountGroupID]<>17 AND [tblAccounts].[ParentVoucher]='Payment' AND [tblAccounts].[CrLID] IN (" + DrCrLid + ") " + costWhere + " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerName]"
 
         dtBank = obj.GetDataTable(strSql, False)
         For Each rBnk As DataRow In dtBank.Rows

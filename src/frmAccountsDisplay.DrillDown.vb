@@ -56,8 +56,8 @@ Partial Public Class frmAccountsDisplay
                 Else
                     ' Opening balance is everything posted to this ledger before the year starts.
                     ' Balance is Debit minus Credit, e.g. 500 debit and 200 credit give 300.
-                    Dim SQLBal As String = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate]<'" & FyStartDate & "'"
-                    Dim SQLStr As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate] BETWEEN '" & FyStartDate & "' AND '" & FyEndDate & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
+                    Dim SQLBal As String = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate]<'" & FyStartDate.ToString("dd-MMM-yyyy") & "'"
+                    Dim SQLStr As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate] BETWEEN '" & FyStartDate.ToString("dd-MMM-yyyy") & "' AND '" & FyEndDate.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
                     Dim strReportHead As String = "Accounts Reports - Ledger [" & grd.Cell(grd.ActiveCell.Row, 2).Text & "] From [" & FyStartDate.ToString("dd-MMM-yyyy") & "] To [" & FyEndDate.ToString("dd-MMM-yyyy") & "]"
                     ' Passing "Ledger" lets a double-click in the new window open vouchers through
                     ' the column 8 and column 3 branch.
@@ -90,8 +90,8 @@ Partial Public Class frmAccountsDisplay
                     Dim strReportHead As String = "Accounts Reports - Group [" & strAcpageName & "] From [" & FyStartDate.ToString("dd-MMM-yyyy") & "] To [" & FyEndDate.ToString("dd-MMM-yyyy") & "]"
                     frmAccDisplay.LoadAccountsGroup(intVouchID, strReportHead, FyStartDate, FyEndDate, False, "1")
                 Else
-                    Dim SQLBal As String = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate]<'" & FyStartDate & "'"
-                    Dim SQLStr As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate] BETWEEN '" & FyStartDate & "' AND '" & FyEndDate & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
+                    Dim SQLBal As String = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate]<'" & FyStartDate.ToString("dd-MMM-yyyy") & "'"
+                    Dim SQLStr As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate] BETWEEN '" & FyStartDate.ToString("dd-MMM-yyyy") & "' AND '" & FyEndDate.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
                     Dim strReportHead As String = "Accounts Reports - Ledger [" & strAcpageName & "] From [" & FyStartDate.ToString("dd-MMM-yyyy") & "] To [" & FyEndDate.ToString("dd-MMM-yyyy") & "]"
                     frmAccDisplay.LoadAccounts(SQLStr, SQLBal, strReportHead, "Ledger", FyStartDate, FyEndDate, "2", True, "1")
                 End If
@@ -119,8 +119,8 @@ Partial Public Class frmAccountsDisplay
                     Dim strReportHead As String = "Accounts Reports - Group [" & strAcpageName & "] From [" & FyStartDate.ToString("dd-MMM-yyyy") & "] To [" & FyEndDate.ToString("dd-MMM-yyyy") & "]"
                     frmAccDisplay.LoadAccountsGroup(intVouchID, strReportHead, FyStartDate, FyEndDate, False, "1")
                 Else
-                    Dim SQLBal As String = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate]<'" & FyStartDate & "'"
-                    Dim SQLStr As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate] BETWEEN '" & FyStartDate & "' AND '" & FyEndDate & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
+                    Dim SQLBal As String = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate]<'" & FyStartDate.ToString("dd-MMM-yyyy") & "'"
+                    Dim SQLStr As String = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & intVouchID & " AND [TrDate] BETWEEN '" & FyStartDate.ToString("dd-MMM-yyyy") & "' AND '" & FyEndDate.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
                     Dim strReportHead As String = "Accounts Reports - Ledger [" & strAcpageName & "] From [" & FyStartDate.ToString("dd-MMM-yyyy") & "] To [" & FyEndDate.ToString("dd-MMM-yyyy") & "]"
                     frmAccDisplay.LoadAccounts(SQLStr, SQLBal, strReportHead, "Ledger", FyStartDate, FyEndDate, "2", True, "1")
                 End If

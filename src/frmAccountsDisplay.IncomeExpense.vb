@@ -27,7 +27,7 @@ Partial Public Class frmAccountsDisplay
                             & "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] " _
                             & "AND [tblLedger].[AccountGroupID]=[tblAccountGroup].[AccountGroupID]  " _
                             & " AND ([tblAccountGroup].[BaseGroup]='Direct Expense' OR [tblAccountGroup].[BaseGroup]='Indirect Expense') " & Cost & "" _
-                            & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "'" _
+                            & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'" _
                             & " GROUP BY [tblLedger].[LedgerName]"
         Dim dt As DataTable = obj.GetDataTable(strS, False)
         Dim Expense As Double
@@ -45,7 +45,7 @@ Partial Public Class frmAccountsDisplay
                & "WHERE [tblAccounts].[CrLID] = [tblLedger].[LedgerID] " _
                & "AND [tblLedger].[AccountGroupID]=[tblAccountGroup].[AccountGroupID] " _
                & "AND ([tblAccountGroup].[BaseGroup]='Direct Income' OR [tblAccountGroup].[BaseGroup]='Indirect Income') " & Cost & "" _
-               & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "'" _
+               & " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'" _
                & " GROUP BY [tblLedger].[LedgerName]"
         dt = obj.GetDataTable(strS, False)
         ' Income fills the same rows as expenditure, from row 1. It only adds a row on reaching

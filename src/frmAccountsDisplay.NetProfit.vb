@@ -16,16 +16,16 @@ Partial Public Class frmAccountsDisplay
             Dim dt As New DataTable
             'particulars calculation
             '******************************OPENING STOCK CALULATION******************************
-            SQL = "SELECT DISTINCT [ItemID],SUM(PValue) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [ItemID]"
+            SQL = "SELECT DISTINCT [ItemID],SUM(PValue) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [ItemID]"
             ' Each item is valued at its average purchase rate times its net quantity in minus
             ' out. For example, rates 10 and 12 with 50 in and 20 out give 11 * 30 = 330. Rows
             ' dated before DFrom count, and opening entries count whatever their date.
-            SQL = "SELECT DISTINCT [ItemID],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [ItemID]"
+            SQL = "SELECT DISTINCT [ItemID],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [ItemID]"
             If BarCode = True Then
                 ' In barcode mode stock is grouped by batch and MRP, so one batch held at two MRPs
                 ' is valued as two rows.
-                SQL = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [BatchCode],[MRP]"
-                SQL = "SELECT DISTINCT [BatchCode],[MRP],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [BatchCode],[MRP]"
+                SQL = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [BatchCode],[MRP]"
+                SQL = "SELECT DISTINCT [BatchCode],[MRP],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock') GROUP BY [BatchCode],[MRP]"
             End If
             dt = obj.GetDataTable(SQL, False)
             For Each row As DataRow In dt.Rows
@@ -36,13 +36,13 @@ Partial Public Class frmAccountsDisplay
             Next
             '******************************CLOSING STOCK CALULATION******************************
             DClosing = 0
-            SQL = "SELECT DISTINCT [ItemID],SUM(PValue) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' GROUP BY [ItemID]"
+            SQL = "SELECT DISTINCT [ItemID],SUM(PValue) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [ItemID]"
             ' Closing stock takes every row up to and including DTo, and opening entries count
             ' here only by their date.
-            SQL = "SELECT DISTINCT [ItemID],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' GROUP BY [ItemID]"
+            SQL = "SELECT DISTINCT [ItemID],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [ItemID]"
             If BarCode = True Then
-                SQL = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' GROUP BY [BatchCode],[MRP]"
-                SQL = "SELECT DISTINCT [BatchCode],[MRP],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' GROUP BY [BatchCode],[MRP]"
+                SQL = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [BatchCode],[MRP]"
+                SQL = "SELECT DISTINCT [BatchCode],[MRP],(AVG([PRate])*SUM([QtyIn]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [BatchCode],[MRP]"
             End If
             dt = obj.GetDataTable(SQL, False)
             For Each row As DataRow In dt.Rows
@@ -53,7 +53,7 @@ Partial Public Class frmAccountsDisplay
             '******************************ACCOUNTS CALULATION******************************
             SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup] " & _
             " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] " & _
-            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Direct Expense' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "'" & _
+            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Direct Expense' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'" & _
             " GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
             ' Expense groups use debit minus credit and income groups use credit minus debit, so a
             ' normal balance adds a positive amount. All four queries match entries through their
@@ -68,7 +68,7 @@ Partial Public Class frmAccountsDisplay
             Next
             SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup] " & _
             " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] " & _
-            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Indirect Expense' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " & _
+            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Indirect Expense' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & _
             " GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
             dt = obj.GetDataTable(SQL, False)
             For Each row As Object In dt.Rows
@@ -78,7 +78,7 @@ Partial Public Class frmAccountsDisplay
             Next
             SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup] " & _
             " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]" & _
-            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Direct Income' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "'" & _
+            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Direct Income' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'" & _
             " GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
             dt = obj.GetDataTable(SQL, False)
             For Each row As Object In dt.Rows
@@ -88,7 +88,7 @@ Partial Public Class frmAccountsDisplay
             Next
             SQL = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup] " & _
             " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]" & _
-            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Indirect Income' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "'" & _
+            " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Indirect Income' AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'" & _
             " GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
             dt = obj.GetDataTable(SQL, False)
             For Each row As Object In dt.Rows

@@ -270,7 +270,7 @@ Partial Public Class frmAccountsDisplay
                     "SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance," &
                     "[VchID] FROM [tblAccounts] WHERE [DrLID]=" &
                     Val(dtrLedger("LedgerID")) & strCostCenter &
-                    " AND [TrDate] BETWEEN '" & dtFrom & "' AND '" & dtTo &
+                    " AND [TrDate] BETWEEN '" & dtFrom.ToString("dd-MMM-yyyy") & "' AND '" & dtTo.ToString("dd-MMM-yyyy HH:mm:ss") &
                     "' GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID]"
 
                 'If Summary then data grouped by date&type
@@ -283,7 +283,7 @@ Partial Public Class frmAccountsDisplay
                     "SUM([AmountD]) AS [Debit],SUM([AmountC]) AS [Credit],SUM([AmountD])- SUM([AmountC]) AS [Balance] " &
                     "FROM [tblAccounts] WHERE [DrLID]=" &
                     Val(dtrLedger("LedgerID")) & strCostCenter &
-                    " AND [TrDate] BETWEEN '" & dtFrom & "' AND '" & dtTo &
+                    " AND [TrDate] BETWEEN '" & dtFrom.ToString("dd-MMM-yyyy") & "' AND '" & dtTo.ToString("dd-MMM-yyyy HH:mm:ss") &
                     "' GROUP BY CONVERT(DATETIME, CONVERT(VARCHAR(10),[TrDate],101),101),[TrType] " &
                     "ORDER BY CONVERT(DATETIME, CONVERT(VARCHAR(10),[TrDate],101),101)"
                 End If

@@ -68,13 +68,13 @@ Partial Public Class frmAccountsDisplay
         S = " AND [CostCenterId] IN (" + CostCenterIds + ") "
 
         Dim Dt As New DataTable, OpeningStock As Double = 0
-        Str = "SELECT DISTINCT [ItemID],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock')  " & S & "  GROUP BY [ItemID]"
+        Str = "SELECT DISTINCT [ItemID],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock')  " & S & "  GROUP BY [ItemID]"
         ' Each item is valued as its average purchase rate times its net quantity. The opening
         ' figure takes every movement before DFrom plus any opening voucher, whatever its date.
-        Str = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock')  " & S & "  GROUP BY [ItemID]"
+        Str = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE ([VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' OR [ParentVoucher]='Opening' OR [ParentVoucher]='OpeningStock')  " & S & "  GROUP BY [ItemID]"
         If BarCode = True Then
-            Str = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<'" & DFrom & "' " & S & " GROUP BY [BatchCode],[MRP]"
-            Str = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<'" & DFrom & "' " & S & " GROUP BY [BatchCode],[MRP]"
+            Str = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' " & S & " GROUP BY [BatchCode],[MRP]"
+            Str = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<'" & DFrom.ToString("dd-MMM-yyyy") & "' " & S & " GROUP BY [BatchCode],[MRP]"
         End If
         Dt = obj.GetDataTable(Str, False)
         For Each Dr As DataRow In Dt.Rows
@@ -82,12 +82,12 @@ Partial Public Class frmAccountsDisplay
         Next
 
         Dim ClosingStock As Double = 0
-        Str = "SELECT DISTINCT [ItemID],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & S & " GROUP BY [ItemID]"
+        Str = "SELECT DISTINCT [ItemID],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & S & " GROUP BY [ItemID]"
         ' The closing figure takes every movement up to and including DTo.
-        Str = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & S & " GROUP BY [ItemID]"
+        Str = "SELECT DISTINCT [ItemID],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & S & " GROUP BY [ItemID]"
         If BarCode = True Then
-            Str = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & S & " GROUP BY [BatchCode],[MRP]"
-            Str = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo & "' " & S & " GROUP BY [BatchCode],[MRP]"
+            Str = "SELECT DISTINCT [BatchCode],[MRP],SUM([PValue]) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & S & " GROUP BY [BatchCode],[MRP]"
+            Str = "SELECT DISTINCT [BatchCode],[MRP],(AVG(PRate)*SUM([QtyIN]-[QtyOut])) AS Value FROM [tblStockHistory] WHERE [VchDate]<='" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " & S & " GROUP BY [BatchCode],[MRP]"
         End If
         Dt = obj.GetDataTable(Str, False)
         For Each Dr As DataRow In Dt.Rows
@@ -111,7 +111,7 @@ Partial Public Class frmAccountsDisplay
         ' normal balances show as positive on both sides.
         Str = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup]  " & _
                 "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Direct Expense' " & S & _
-                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
+                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
         Dt = obj.GetDataTable(Str, False)
         If Dt.Rows.Count > 0 Then PGT = True
         For Each Dr As Object In Dt.Rows
@@ -129,7 +129,7 @@ Partial Public Class frmAccountsDisplay
                 ' "GROUP" marker, so they stay out of the totals.
                 Str = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                       "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]=" & Dr("AccountGroupID").ToString & S & _
-                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
                 Dim Dt1 As DataTable = obj.GetDataTable(Str, False)
                 For Each Dr1 As Object In Dt1.Rows
                     If GRw > grd.Rows - 1 Then grd.Rows = grd.Rows + 1
@@ -146,7 +146,7 @@ Partial Public Class frmAccountsDisplay
 
         Str = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup]  " & _
                 "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Direct Income' " & S & _
-                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
+                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
         Dt = obj.GetDataTable(Str, False)
         If Dt.Rows.Count > 0 Then SGT = True
         For Each Dr As Object In Dt.Rows
@@ -159,7 +159,7 @@ Partial Public Class frmAccountsDisplay
             If IsDetail = True Then
                 Str = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                       "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]=" & Dr("AccountGroupID").ToString & S & _
-                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
                 Dim Dt1 As DataTable = obj.GetDataTable(Str, False)
                 For Each Dr1 As Object In Dt1.Rows
                     If GRw > grd.Rows - 1 Then grd.Rows = grd.Rows + 1
@@ -239,7 +239,7 @@ Partial Public Class frmAccountsDisplay
 
         Str = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup]  " & _
                 "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Indirect Expense' " & S & _
-                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "'  GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
+                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "'  GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
         Dt = obj.GetDataTable(Str, False)
         If Dt.Rows.Count > 0 Then Ind1 = True
         For Each Dr As Object In Dt.Rows
@@ -252,7 +252,7 @@ Partial Public Class frmAccountsDisplay
             If IsDetail = True Then
                 Str = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountD])-SUM([AmountC]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                       "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID]  AND [tblLedger].[AccountGroupID]=" & Dr("AccountGroupID").ToString & S & _
-                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
                 Dim Dt1 As DataTable = obj.GetDataTable(Str, False)
                 For Each Dr1 As Object In Dt1.Rows
                     If GRw > grd.Rows - 1 Then grd.Rows = grd.Rows + 1
@@ -268,7 +268,7 @@ Partial Public Class frmAccountsDisplay
 
         Str = "SELECT [tblAccountGroup].[AccountGroupID],[tblAccountGroup].[AccountGroup],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger],[tblAccountGroup]  " & _
                 "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] AND [tblAccountGroup].[BaseGroup]='Indirect Income' " & S & _
-                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
+                " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
         Dt = obj.GetDataTable(Str, False)
         If Dt.Rows.Count > 0 Then Ind2 = True
         For Each Dr As Object In Dt.Rows
@@ -281,7 +281,7 @@ Partial Public Class frmAccountsDisplay
             If IsDetail = True Then
                 Str = "SELECT [tblLedger].[LedgerID],[tblLedger].[LedgerName],SUM([AmountC])-SUM([AmountD]) AS Balance FROM [tblAccounts],[tblLedger] " & _
                       "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]=" & Dr("AccountGroupID").ToString & S & _
-                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
+                      " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
                 Dim Dt1 As DataTable = obj.GetDataTable(Str, False)
                 For Each Dr1 As Object In Dt1.Rows
                     If GRw > grd.Rows - 1 Then grd.Rows = grd.Rows + 1

@@ -81,7 +81,7 @@ Partial Public Class frmAccountsDisplay
                        "FROM [tblAccounts],[tblLedger],[tblAccountGroup] " &
                        " WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] " &
                        " AND [tblLedger].[AccountGroupID]= [tblAccountGroup].[AccountGroupID] " & xCostCenterFilter & " " &
-                       " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " &
+                       " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " &
                        "GROUP BY [tblAccountGroup].[AccountGroup],[tblAccountGroup].[AccountGroupID]"
                 ' Ledger rows are added only when Tpe is exactly "Detail"; any other value gives
                 ' groups only.
@@ -108,7 +108,7 @@ Partial Public Class frmAccountsDisplay
                                  "FROM [tblAccounts],[tblLedger] " &
                                  "WHERE [tblAccounts].[DrLID] = [tblLedger].[LedgerID] " &
                                  "AND [tblLedger].[AccountGroupID]=" & Row("AccountGroupID").ToString & xCostCenterFilter &
-                                 " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " &
+                                 " AND [tblAccounts].[TrDate] BETWEEN '" & DFrom.ToString("dd-MMM-yyyy") & "' AND '" & DTo.ToString("dd-MMM-yyyy HH:mm:ss") & "' " &
                                  "GROUP BY [tblLedger].[LedgerID],[tblLedger].[LedgerName]"
                         Rs1 = obj.GetDataTable(xSql, False)
                         For Each Rows In Rs1.Rows
