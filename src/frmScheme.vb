@@ -77,8 +77,8 @@ Public Class frmScheme
                 ID = RefId
                 SQL = "UPDATE [tblScheme]SET " & _
                         "[Scheme]='" & Replace(Me.txtScheme.Text, "'", "''") & "'," & _
-                        "[FromDate]= '" & Me.dtpStartDate.Value.Date & "'," & _
-                        "[ToDate]= '" & Me.dtpEndDate.Value.Date & "'," & _
+                        "[FromDate]= '" & Me.dtpStartDate.Value.Date.ToString("dd-MMM-yyyy") & "'," & _
+                        "[ToDate]= '" & Me.dtpEndDate.Value.Date.ToString("dd-MMM-yyyy") & "'," & _
                         "[BillAmt]=" & Val(txtBillAmt.Text) & "," & _
                         "[DiscountPer]=" & Val(Me.txtDiscountPer.Text) & "," & _
                     "[Active]='" & Me.chkActive.Checked & "' WHERE " & _
@@ -89,12 +89,12 @@ Public Class frmScheme
                 SQL = "INSERT INTO [tblScheme] ([VchId],[VchNo],[AN]," & _
                     "[Scheme],[FromDate],[ToDate],[BillAmt],[DiscountPer],[Active],[UserId],[Date]) VALUES " & _
                         " (" & ID & ",'" & txtVchNo.Text & "'," & VchId & ",'" & Replace(Me.txtScheme.Text, "'", "''") & "'" & _
-                        ",'" & dtpStartDate.Value & "'" & _
-                        ",'" & dtpEndDate.Value & "'" & _
+                        ",'" & dtpStartDate.Value.ToString("dd-MMM-yyyy") & "'" & _
+                        ",'" & dtpEndDate.Value.ToString("dd-MMM-yyyy") & "'" & _
                         "," & Val(Me.txtBillAmt.Text) & "" & _
                         "," & Val(Me.txtDiscountPer.Text) & "" & _
                         ",'" & chkActive.Checked & "'" & _
-                        "," & UserID & ",'" & Date.Now & "')"
+                        "," & UserID & ",'" & Date.Now.ToString("dd-MMM-yyyy HH:mm:ss") & "')"
             End If
             ' Retval becomes True only when ExecuteQuery returns 0, and that case is rolled back.
             If obj.ExecuteQuery(SQL) = 0 Then Retval = True
