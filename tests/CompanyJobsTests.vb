@@ -354,6 +354,31 @@ Public Class CompanyJobsTests
         End Try
     End Sub
 
+    ' A scheme saved on a machine whose dates read day first (en-GB) keeps the day it starts on,
+    ' a day above 12.
+    <Fact>
+    Public Sub SchemeKeepsItsStartDayUnderADayFirstCulture()
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim f As frmScheme = Open(Of frmScheme)()
+        Dim Day As Date = FyStartDate.Date
+        While Day.Day <= 12
+            Day = Day.AddDays(1)
+        End While
+        f.txtScheme.Text = Token
+        f.txtBillAmt.Text = "100"
+        f.txtDiscountPer.Text = "5"
+        f.dtpStartDate.Value = Day
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Assert.Equal(0, Answered(Sub() f.btnSave.PerformClick()))
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            Assert.Equal(Day, CDate(Value("SELECT [FromDate] FROM [tblScheme] WHERE [Scheme]=@p0", Token)))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            Exec("DELETE FROM [tblScheme] WHERE [Scheme]=@p0", Token)
+        End Try
+    End Sub
+
     ' Accounts > End of Year: the next year's company is made, its stock and ledger balances are
     ' carried as openings, and admin logs in to it.
     <Fact>

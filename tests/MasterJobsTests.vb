@@ -453,6 +453,34 @@ Public Class MasterJobsTests
         End Try
     End Sub
 
+    ' On a machine whose dates read day first (en-GB), the Analysis window's sales list for a day
+    ' above 12 shows the invoice of 10 o'clock that day.
+    <Fact>
+    Public Sub SalesListTakesItsDayUnderADayFirstCulture()
+        Dim Inv As Integer = obj.GetMaxID("[InvId]", "[tblSales]")
+        Dim Day As Date = FyStartDate.Date
+        While Day.Day <= 12
+            Day = Day.AddDays(1)
+        End While
+        Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[InvDate],[VchType],[ParentVoucher],[Party],[Narration],[BillAmt],[Cancelled]) VALUES (@p0,@p1,@p2,'Sales','Sales','CASH','',22,'False')", Inv, Token, Day.AddHours(10))
+        Exec("INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemID],[ItemCode],[ItemName],[SerialNo],[Qty],[Rate]) VALUES (@p0,1,2,'1002','RICE 5KG','',1,22)", Inv)
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Dim w As frmEditWindow = Analysis("Sales", "Transactions")
+            w.txtItem.Text = Token
+            w.dtpFrom.Value = Day
+            w.dtpTo.Value = Day
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Quiet(AddressOf w.btnShow.PerformClick)
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            Assert.Equal(Token, Pick(w, Inv)(1))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            Exec("DELETE FROM [tblSales] WHERE [InvId]=@p0", Inv)
+            Exec("DELETE FROM [tblSalesDetails] WHERE [InvId]=@p0", Inv)
+        End Try
+    End Sub
+
     ' New on each list of the Analysis window opens a blank window of its kind: a purchase opens the
     ' purchase window.
     <Fact>

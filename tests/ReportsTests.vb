@@ -105,6 +105,24 @@ Public Class ReportsTests
         Assert.Equal(90.0, Amount(g, RowOf(g, 2, "SALES ACCOUNT"), 4))
     End Sub
 
+    ' On a machine whose dates read day first (en-GB), the trial balance and the daybook of June
+    ' 2029 to the 15th still take that period, the vouchers of 10 o'clock on the 15th included.
+    <Fact>
+    Public Sub TrialBalanceAndDaybookTakeTheirPeriodUnderADayFirstCulture()
+        PostJune()
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Dim g As FlexCell.Grid = Finance(Main.TrialBalanceToolStripMenuItem)
+            Assert.Equal(125.0, Amount(g, g.Rows - 2, 3))
+            Assert.Equal(125.0, Amount(g, g.Rows - 2, 4))
+            g = Finance(Main.DaybookToolStripMenuItem)
+            Assert.Equal(5, Enumerable.Range(1, g.Rows - 1).Count(Function(r) g.Cell(r, 4).Text = Token))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
+
     ' Accounts > Daybook: one line per voucher, each debit and credit in full.
     <Fact>
     Public Sub DaybookListsEachVoucherBalanced()
