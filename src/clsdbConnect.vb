@@ -169,8 +169,8 @@ Public Class clsdbConnect
     End Function
 
     ''' <summary>The scalar, with NULL as Nothing so that Val takes it as 0.</summary>
-    Public Shared Function GetValue(Sql As String) As Object
-        Dim v As Object = Scalar(Sql)
+    Public Shared Function GetValue(Sql As String, ParamArray Values() As Object) As Object
+        Dim v As Object = Scalar(Sql, Values)
         If IsDBNull(v) Then Return Nothing
         Return v
     End Function

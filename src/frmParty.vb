@@ -531,7 +531,8 @@ Public Class frmParty
 
     Private Sub AccessControl()
         ' DoWork runs on a worker thread, so the fill is sent back with Invoke and runs on the UI
-        ' thread; the worker only waits for it.
+        ' thread; the worker only waits for it. Where Mono's window has no handle yet, it runs on the
+        ' worker beside Load, so its queries go through the accessor's lock.
         If Me.InvokeRequired Then
             Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf AccessControl))
         Else
@@ -546,7 +547,7 @@ Public Class frmParty
             If EditMode Then
                 ' In edit mode the stored price list is selected again once the list is filled,
                 ' where the list holds it.
-                Dim PriceList As String = clsdbConnect.Command(cn, "SELECT [PriceList] FROM [tblLedger] WHERE [LedgerID]=@p0", RefId).ExecuteScalar().ToString
+                Dim PriceList As String = Convert.ToString(obj.GetValue("SELECT [PriceList] FROM [tblLedger] WHERE [LedgerID]=@p0", RefId))
                 If cboPriceList.FindStringExact(PriceList) >= 0 Then cboPriceList.SelectedIndex = cboPriceList.FindStringExact(PriceList)
             End If
             cboPriceList.Enabled = GPriceList
