@@ -260,7 +260,7 @@ Public Class frmEOY
                                 Dim FldSerialNo As String = ""
                                 If GSerialNo = True Then FldSerialNo = " ,'" & row("SerialNo").ToString() & "' "
                                 If StockBalance + FreeBalance <> 0 Then
-                                    SqlStr = "INSERT INTO [" & DestDB & "].[dbo].[tblStockHistory]([StockHisId],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID]" & FldSerial & "," & StockFld & "," & FreeFld & ",[PRate],[SRate],[CRate],[MRP],[ExpDate],[Size],[CostCenterId],[VchTypeID],[PValue]) VALUES(" & CStr(MaxID) & ",'Opening','Opening','" & SDate & "'," & row("ItemID") & "," & row("ItemID") & FldSerialNo & "," & StockBalance & "," & FreeBalance & "," & Val(row("PRate")) & "," & Val(row("SRate")) & "," & Val(row("CRate")) & "," & Val(row("MRP")) & ",'','<NA>'," & Val(row("CostCenterId")) & ",0," & Val(row("Value")) & ")"
+                                    SqlStr = "INSERT INTO [" & DestDB & "].[dbo].[tblStockHistory]([StockHisId],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID]" & FldSerial & "," & StockFld & "," & FreeFld & ",[PRate],[SRate],[CRate],[MRP],[ExpDate],[Size],[CostCenterId],[VchTypeID],[PValue]) VALUES(" & CStr(MaxID) & ",'Opening','Opening','" & SDate & "'," & row("ItemID") & "," & row("ItemID") & FldSerialNo & "," & Math.Abs(StockBalance) & "," & Math.Abs(FreeBalance) & "," & Val(row("PRate")) & "," & Val(row("SRate")) & "," & Val(row("CRate")) & "," & Val(row("MRP")) & ",'','<NA>'," & Val(row("CostCenterId")) & ",0," & Val(row("Value")) & ")"
                                     clsdb.ExecuteQuery(SqlStr)
                                     MaxID = MaxID + 1
                                     Application.DoEvents()

@@ -427,4 +427,19 @@ Public Class CompanyJobsTests
         Assert.Equal(0, CInt(Value("SELECT COUNT(*) FROM [tblAccounts] WHERE [DrLID]=5 OR [DrLID]=@p0", Expense)))
         Assert.Equal((Opening - Sold) * Rate, CDbl(Value("SELECT [PValue] FROM [tblStockHistory] WHERE [ItemID]=1 AND [VchType]='Opening'")))
     End Sub
+
+    ' Accounts > End of Year after a cash sale of 60 SUGAR 1KG with only 50 in stock: the new
+    ' year opens with the 10 short, not with 10 more.
+    <Fact>
+    Public Sub EndOfYearCarriesNegativeStockAsNegative()
+        LoggedIn(Company())
+        ServerModel = "SERVER" : BarCode = False
+        FyStartDate = #1/1/2020# : FyEndDate = #12/31/2030 11:59:59 PM#
+        Exec("INSERT INTO [tblStockHistory] ([StockHisId],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[QtyIN],[QtyOut],[PRate],[SRate],[CRate],[MRP],[CostCenterId],[VchTypeID],[PValue]) VALUES (4,'Sales','Sales',@p0,1,1,0,60,3.75,4.5,3.75,0,1,3,225)", #3/1/2025#)
+        Dim f As frmEOY = Open(Of frmEOY)()
+        Codes.Add(f.txtNewCompanyCode.Text)
+        Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
+        Assert.True(LogsIn(Codes.Last))
+        Assert.Equal(-10.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=1")))
+    End Sub
 End Class
