@@ -188,7 +188,7 @@ Public Class frmEOY
                         pb2.Visible = True
                         pb2.Value = 0
                         pb2.Maximum = ds.Tables(0).Rows.Count
-                        Dim MaxID As Integer = dbConnect.GetMaxID("[StockHisId]", "[" & DestDB & "].[dbo].[tblStockHistory]")
+                        Dim MaxID As Integer = dbConnect.GetMaxID("[StockHisId]", "[" & SourceDB & "].[dbo].[tblStockHistory]")
                         For Each row As DataRow In ds.Tables(0).Rows
                             If IsDBNull(row("Balance")) = False Or IsDBNull(row("FreeBalance")) = False Then
                                 Dim StockBalance As Double = 0
@@ -237,7 +237,7 @@ Public Class frmEOY
                     SqlStr = "UPDATE [" & SourceDB & "].[dbo].[tblStockHistory] SET [PValue]=([QtyIN]-[QtyOut])*([PRate]) WHERE [PValue] IS NULL"
                     clsdb.ExecuteQuery(SqlStr)
                     Application.DoEvents()
-                    Dim MaxID As Integer = dbConnect.GetMaxID("[StockHisId]", "[" & DestDB & "].[dbo].[tblStockHistory]")
+                    Dim MaxID As Integer = dbConnect.GetMaxID("[StockHisId]", "[" & SourceDB & "].[dbo].[tblStockHistory]")
                     Try
                         Dim FldSerial As String = ""
                         If GSerialNo = True Then FldSerial = ",[SerialNo]"

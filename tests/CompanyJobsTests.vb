@@ -442,4 +442,26 @@ Public Class CompanyJobsTests
         Assert.True(LogsIn(Codes.Last))
         Assert.Equal(-10.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=1")))
     End Sub
+
+    ' Accounts > End of Year split on 1-Jan-2025, after a cash sale of 10 SUGAR 1KG in 2025 and a
+    ' purchase of 20 MILK 1LTR for a second cost center entered after it but dated 2024: the
+    ' openings and the copied 2025 rows each keep an id of their own.
+    <Fact>
+    Public Sub EndOfYearSplitKeepsStockIdsApart()
+        LoggedIn(Company())
+        ServerModel = "SERVER" : BarCode = False
+        FyStartDate = #1/1/2020# : FyEndDate = #12/31/2030 11:59:59 PM#
+        Exec("INSERT INTO [tblCostCenter] ([CostCenterId],[CostCenter],[Description],[Active]) VALUES (2,'BRANCH','','True')")
+        Dim Sql As String = "INSERT INTO [tblStockHistory] ([StockHisId],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[QtyIN],[QtyOut],[PRate],[SRate],[CRate],[MRP],[CostCenterId],[VchTypeID],[PValue]) VALUES (@p0,@p1,@p1,@p2,1,@p3,@p4,@p5,3.75,4.5,3.75,0,@p6,3,0)"
+        Exec(Sql, 4, "Sales", #3/1/2025#, 1, 0, 10, 1)
+        Exec(Sql, 5, "Purchase", #6/1/2024#, 3, 20, 0, 2)
+        Dim f As frmEOY = Open(Of frmEOY)()
+        Codes.Add(f.txtNewCompanyCode.Text)
+        f.chkSplitData.Checked = True
+        f.dtpSplitDate.Value = #1/1/2025#
+        Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
+        Assert.True(LogsIn(Codes.Last))
+        Assert.Equal(40.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=1")))
+        Assert.Equal(CInt(Value("SELECT COUNT(*) FROM [tblStockHistory]")), CInt(Value("SELECT COUNT(DISTINCT [StockHisId]) FROM [tblStockHistory]")))
+    End Sub
 End Class
