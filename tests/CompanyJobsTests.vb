@@ -439,8 +439,8 @@ Public Class CompanyJobsTests
         Dim f As frmEOY = Open(Of frmEOY)()
         Codes.Add(f.txtNewCompanyCode.Text)
         Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
-        Assert.True(LogsIn(Codes.Last))
-        Assert.Equal(-10.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=1")))
+        LoggedIn(GCompanyCode) : Forms.frmMain.LoadLedger() ' the main window's list of ledgers, read while the year end had the connection on TPVSETUP
+        Assert.Equal(-10.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM [TPV" & Codes.Last & "].[dbo].[tblStockHistory] WHERE [ItemID]=1")))
     End Sub
 
     ' Accounts > End of Year split on 1-Jan-2025, after a cash sale of 10 SUGAR 1KG in 2025 and a
@@ -460,8 +460,9 @@ Public Class CompanyJobsTests
         f.chkSplitData.Checked = True
         f.dtpSplitDate.Value = #1/1/2025#
         Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
-        Assert.True(LogsIn(Codes.Last))
-        Assert.Equal(40.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=1")))
-        Assert.Equal(CInt(Value("SELECT COUNT(*) FROM [tblStockHistory]")), CInt(Value("SELECT COUNT(DISTINCT [StockHisId]) FROM [tblStockHistory]")))
+        LoggedIn(GCompanyCode) : Forms.frmMain.LoadLedger() ' the main window's list of ledgers, read while the year end had the connection on TPVSETUP
+        Dim Stock As String = "[TPV" & Codes.Last & "].[dbo].[tblStockHistory]"
+        Assert.Equal(40.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM " & Stock & " WHERE [ItemID]=1")))
+        Assert.Equal(CInt(Value("SELECT COUNT(*) FROM " & Stock)), CInt(Value("SELECT COUNT(DISTINCT [StockHisId]) FROM " & Stock)))
     End Sub
 End Class
