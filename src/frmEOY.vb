@@ -397,7 +397,9 @@ Public Class frmEOY
         Catch ex As Exception
             pbar.Visible = False
             pb2.Visible = False
-            Return True
+            btnApply.Enabled = True
+            btnClose.Enabled = True
+            Throw
         End Try
         btnApply.Enabled = True
         btnClose.Enabled = True
@@ -463,7 +465,9 @@ Public Class frmEOY
             SqlStr = "INSERT INTO [" & DestDB & "].[dbo].[tblAccounts]" & " SELECT *  FROM [tblAccounts] " & "WHERE [TrDate]>='" & SDate & "' ORDER BY [AccountID]"
             clsdbConnect.ExecuteQuery(SqlStr)
         Catch ex As Exception
-            Return True
+            btnApply.Enabled = True
+            btnClose.Enabled = True
+            Throw
         End Try
         btnApply.Enabled = True
         btnClose.Enabled = True
