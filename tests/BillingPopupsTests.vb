@@ -254,26 +254,24 @@ Public Class BillingPopupsTests
     <Fact>
     Public Sub POSBillDatedAfterThe12thOnADayFirstMachineKeepsItsDate()
         Dim Day As Date = New Date(Date.Today.Year, Date.Today.Month, 25).AddMonths(-1)
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Dim p As frmPOS = Nothing
         Try
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            p = New frmPOS With {.MdiParent = Global.Trader.My.MyProject.Forms.frmMain}
-            p.LoadWindow("POS", "POS", False, 0)
-            Opened(p, p.cboSalesMan, p.cboCostCenter, p.cboCounter)
-            p.dtpDate.Value = Day
-            p.ItemLoad(3)
-            p.cboMOP.Text = "Cash"
-            p.txtNarration.Text = Token
-            Assert.Equal(0, FirstRun.Answered(Sub() p.btnSave.PerformClick()))
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            InCulture("en-GB", Sub()
+                                   p = New frmPOS With {.MdiParent = Global.Trader.My.MyProject.Forms.frmMain}
+                                   p.LoadWindow("POS", "POS", False, 0)
+                                   Opened(p, p.cboSalesMan, p.cboCostCenter, p.cboCounter)
+                                   p.dtpDate.Value = Day
+                                   p.ItemLoad(3)
+                                   p.cboMOP.Text = "Cash"
+                                   p.txtNarration.Text = Token
+                                   Assert.Equal(0, FirstRun.Answered(Sub() p.btnSave.PerformClick()))
+                               End Sub)
             Dim Bill As DataRow = obj.GetDataTable("SELECT [InvDate],[Date] FROM [tblSales] WHERE [InvId]=" & Bills.Single, False).Rows(0)
             Assert.Equal({Day, Date.Today}, {CDate(Bill("InvDate")).Date, CDate(Bill("Date")).Date})
             For Each Query As String In {"SELECT [VchDate] FROM [tblStockHistory] WHERE [ParentVoucher]='POS' AND [RefId]=", "SELECT [TrDate] FROM [tblAccounts] WHERE [ParentVoucher]='POS' AND [VchId]="}
                 Assert.Equal({Day}, obj.GetDataTable(Query & Bills.Single, False).Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).Date).Distinct)
             Next
         Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
             CleanUp(0, p)
         End Try
     End Sub

@@ -358,7 +358,6 @@ Public Class CompanyJobsTests
     ' a day above 12.
     <Fact>
     Public Sub SchemeKeepsItsStartDayUnderADayFirstCulture()
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Dim f As frmScheme = Open(Of frmScheme)()
         Dim Day As Date = FyStartDate.Date
         While Day.Day <= 12
@@ -369,12 +368,9 @@ Public Class CompanyJobsTests
         f.txtDiscountPer.Text = "5"
         f.dtpStartDate.Value = Day
         Try
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            Assert.Equal(0, Answered(Sub() f.btnSave.PerformClick()))
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            InCulture("en-GB", Sub() Assert.Equal(0, Answered(Sub() f.btnSave.PerformClick())))
             Assert.Equal(Day, CDate(Value("SELECT [FromDate] FROM [tblScheme] WHERE [Scheme]=@p0", Token)))
         Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
             Exec("DELETE FROM [tblScheme] WHERE [Scheme]=@p0", Token)
         End Try
     End Sub

@@ -258,21 +258,17 @@ Public Class CounterJobsTests
         SugarBatch()
         BarCode = True
         Dim Day As Date = New Date(Date.Today.Year, Date.Today.Month, 25).AddMonths(-1)
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Try
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            Dim f As New frmBatchPOS
-            f.LoadWindow("POS", "POS", False, 0)
-            Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
-            f.dtpDate.Value = Day
-            f.txtBatchCode.Text = Code
-            Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-            f.cboMOP.Text = "Cash"
-            f.txtNarration.Text = Token
-            Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
-        End Try
+        InCulture("en-GB", Sub()
+                               Dim f As New frmBatchPOS
+                               f.LoadWindow("POS", "POS", False, 0)
+                               Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+                               f.dtpDate.Value = Day
+                               f.txtBatchCode.Text = Code
+                               Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                               f.cboMOP.Text = "Cash"
+                               f.txtNarration.Text = Token
+                               Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
+                           End Sub)
         Dim Bill As DataRow = Sales("[Narration]='" & Token & "'")
         Assert.Equal({Day, Date.Today}, {CDate(Bill("InvDate")).Date, CDate(Bill("Date")).Date})
         For Each Query As String In {"SELECT [VchDate] FROM [tblStockHistory] WHERE [ParentVoucher]='POS' AND [RefId]=", "SELECT [TrDate] FROM [tblAccounts] WHERE [ParentVoucher]='POS' AND [VchId]="}

@@ -228,7 +228,6 @@ Public Class MasterJobsTests
     <Fact>
     Public Sub RefusedItemEditKeepsItsOpeningStock()
         Dim Before As Boolean = BarCode
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         BarCode = False
         Dim Item As Integer = 0
         Try
@@ -249,13 +248,10 @@ Public Class MasterJobsTests
             f.LoadWindow(True, Item)
             f.Show()
             Await(Function() f.cboUnit.Items.Count > 1)
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
             f.txtPRate.Text = "8.5"
-            Quiet(Sub() f.btnSave.PerformClick())
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            InCulture("de-DE", Sub() Quiet(Sub() f.btnSave.PerformClick()))
             Assert.Equal(12.0, obj.QOH(Opening))
         Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
             BarCode = Before
             obj.ExecuteQuery("DELETE FROM [tblStockHistory] WHERE [VchType]='Opening' AND [RefId]=" & Item)
         End Try
@@ -464,18 +460,14 @@ Public Class MasterJobsTests
         End While
         Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[InvDate],[VchType],[ParentVoucher],[Party],[Narration],[BillAmt],[Cancelled]) VALUES (@p0,@p1,@p2,'Sales','Sales','CASH','',22,'False')", Inv, Token, Day.AddHours(10))
         Exec("INSERT INTO [tblSalesDetails] ([InvId],[SlNo],[ItemID],[ItemCode],[ItemName],[SerialNo],[Qty],[Rate]) VALUES (@p0,1,2,'1002','RICE 5KG','',1,22)", Inv)
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
             Dim w As frmEditWindow = Analysis("Sales", "Transactions")
             w.txtItem.Text = Token
             w.dtpFrom.Value = Day
             w.dtpTo.Value = Day
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            Quiet(AddressOf w.btnShow.PerformClick)
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            InCulture("en-GB", Sub() Quiet(AddressOf w.btnShow.PerformClick))
             Assert.Equal(Token, Pick(w, Inv)(1))
         Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
             Exec("DELETE FROM [tblSales] WHERE [InvId]=@p0", Inv)
             Exec("DELETE FROM [tblSalesDetails] WHERE [InvId]=@p0", Inv)
         End Try

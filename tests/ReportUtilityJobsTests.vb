@@ -198,17 +198,12 @@ Public Class ReportUtilityJobsTests
         Dim f As New frmStockReports
         Open(f, f.bw)
         f.dtpFrom.Value = Day
-        Dim Was As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-        Try
-            For Each Node In {"StockItem", "StockMnf"}
-                f.trvMain.SelectedNode = f.trvMain.Nodes.Find(Node, True)(0)
-                Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
-                Assert.Equal(6.0, Val(g.Cell(RowsOf(g, If(Node = "StockItem", 1, ColOf(g, "Manufacturer")), Token).Single, ColOf(g, "Balance")).Text))
-            Next
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Was
-        End Try
+        For Each Node In {"StockItem", "StockMnf"}
+            f.trvMain.SelectedNode = f.trvMain.Nodes.Find(Node, True)(0)
+            Dim g As FlexCell.Grid = Nothing
+            InCulture("en-GB", Sub() g = Report(Sub() f.btnShow.PerformClick()).grd)
+            Assert.Equal(6.0, Val(g.Cell(RowsOf(g, If(Node = "StockItem", 1, ColOf(g, "Manufacturer")), Token).Single, ColOf(g, "Balance")).Text))
+        Next
     End Sub
 
     ' Reports > Stock Reports, manufacturer wise: a purchase of 10 with 2 free, a sale of 4, leave

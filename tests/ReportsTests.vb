@@ -110,17 +110,12 @@ Public Class ReportsTests
     <Fact>
     Public Sub TrialBalanceAndDaybookTakeTheirPeriodUnderADayFirstCulture()
         PostJune()
-        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Try
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-            Dim g As FlexCell.Grid = Finance(Main.TrialBalanceToolStripMenuItem)
-            Assert.Equal(125.0, Amount(g, g.Rows - 2, 3))
-            Assert.Equal(125.0, Amount(g, g.Rows - 2, 4))
-            g = Finance(Main.DaybookToolStripMenuItem)
-            Assert.Equal(5, Enumerable.Range(1, g.Rows - 1).Count(Function(r) g.Cell(r, 4).Text = Token))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
-        End Try
+        Dim g As FlexCell.Grid = Nothing
+        InCulture("en-GB", Sub() g = Finance(Main.TrialBalanceToolStripMenuItem))
+        Assert.Equal(125.0, Amount(g, g.Rows - 2, 3))
+        Assert.Equal(125.0, Amount(g, g.Rows - 2, 4))
+        InCulture("en-GB", Sub() g = Finance(Main.DaybookToolStripMenuItem))
+        Assert.Equal(5, Enumerable.Range(1, g.Rows - 1).Count(Function(r) g.Cell(r, 4).Text = Token))
     End Sub
 
     ' Accounts > Daybook: one line per voucher, each debit and credit in full.
@@ -267,14 +262,9 @@ Public Class ReportsTests
     <Fact>
     Public Sub VATReportTakesItsPeriodUnderADayFirstCulture()
         Sale(105, 5)
-        Dim Was As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
-        Try
-            Dim g As FlexCell.Grid = Report(Of frmVATReport)()
-            Assert.Equal(5.0, Amount(g, RowOf(g, 4, "Net VAT"), 7))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Was
-        End Try
+        Dim g As FlexCell.Grid = Nothing
+        InCulture("en-GB", Sub() g = Report(Of frmVATReport)())
+        Assert.Equal(5.0, Amount(g, RowOf(g, 4, "Net VAT"), 7))
     End Sub
 
     ''' <summary>A movement of ItemID in cost centre Centre on Day at rate 8, its PValue quantity x rate (out too) as the vouchers store it.</summary>

@@ -67,6 +67,18 @@ Public Module UserActs
     ''' <summary>Where the printer stand-in (stubs/printer.sh) appends each job it receives.</summary>
     Public Const PrinterFile As String = "/tmp/printer/POS.out"
 
+    ''' <summary>Runs Work on a machine of culture Name (en-GB writes the day first, de-DE a decimal
+    ''' comma), then puts the culture back.</summary>
+    Public Sub InCulture(Name As String, Work As System.Action)
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(Name)
+        Try
+            Work()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
+
     ''' <summary>Lets the windows' background work run until Done holds (30 s at most).</summary>
     Public Sub Await(Done As Func(Of Boolean))
         Dim Until As Date = Now.AddSeconds(30)
