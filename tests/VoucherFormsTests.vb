@@ -48,6 +48,17 @@ Public Class VoucherFormsTests
                              obj.GetMaxID("BatchId", "tblBatch"), Token).ExecuteNonQuery()
     End Sub
 
+    ''' <summary>A stock journal voucher numbered Token, its first line on the RiceBatch batch.</summary>
+    Private Function RiceJournal(VchType As String, ParentVoucher As String) As frmStockJournal
+        Dim f As New frmStockJournal
+        f.LoadWindow(VchType, ParentVoucher)
+        Open(f, f.cboSalesMan, f.cboCostCenter)
+        f.txtInvNo.Text = Token
+        f.grd.Cell(1, 2).SetFocus()
+        f.grd.Cell(1, 2).Text = Token
+        Return f
+    End Function
+
     Private Function Stock(Where As String) As Double
         Return obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE " & Where)
     End Function
@@ -167,12 +178,7 @@ Public Class VoucherFormsTests
     Public Sub SalesReturnAndPhysicalStockMoveStock()
         RiceBatch()
         For Each v As String() In {New String() {"SalesReturn", "3", "0"}, New String() {"PhysicalStock", "0", "1"}}
-            Dim f As New frmStockJournal
-            f.LoadWindow(v(0), v(0))
-            Open(f, f.cboSalesMan, f.cboCostCenter)
-            f.txtInvNo.Text = Token
-            f.grd.Cell(1, 2).SetFocus()
-            f.grd.Cell(1, 2).Text = Token
+            Dim f As frmStockJournal = RiceJournal(v(0), v(0))
             Typed(f.grd, 1, 7, v(1))
             Typed(f.grd, 1, 8, v(2))
             Assert.Equal(0, FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick()))
@@ -187,12 +193,7 @@ Public Class VoucherFormsTests
     <Fact>
     Public Sub NamedPurchaseReturnPostsItsAccounts()
         RiceBatch()
-        Dim f As New frmStockJournal
-        f.LoadWindow("Debit Note", "PurchaseReturn")
-        Open(f, f.cboSalesMan, f.cboCostCenter)
-        f.txtInvNo.Text = Token
-        f.grd.Cell(1, 2).SetFocus()
-        f.grd.Cell(1, 2).Text = Token
+        Dim f As frmStockJournal = RiceJournal("Debit Note", "PurchaseReturn")
         Typed(f.grd, 1, 8, "1")
         Assert.Equal(0, FirstRun.Messages(Sub() f.SaveToolStripButton.PerformClick()))
         Assert.Equal(-1.0, Stock("[BatchCode]='" & Token & "'"))
