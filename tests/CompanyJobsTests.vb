@@ -432,11 +432,7 @@ Public Class CompanyJobsTests
         ServerModel = "SERVER" : BarCode = False
         FyStartDate = #1/1/2020# : FyEndDate = #12/31/2030 11:59:59 PM#
         Exec("INSERT INTO [tblStockHistory] ([StockHisId],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[QtyIN],[QtyOut],[PRate],[SRate],[CRate],[MRP],[CostCenterId],[VchTypeID],[PValue]) VALUES (4,'Sales','Sales',@p0,1,1,0,60,3.75,4.5,3.75,0,1,3,225)", #3/1/2025#)
-        Dim f As frmEOY = Open(Of frmEOY)()
-        Codes.Add(f.txtNewCompanyCode.Text)
-        Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
-        LoggedIn(GCompanyCode) : Forms.frmMain.LoadLedger() ' the main window's list of ledgers, read while the year end had the connection on TPVSETUP
-        Assert.Equal(-10.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM [TPV" & Codes.Last & "].[dbo].[tblStockHistory] WHERE [ItemID]=1")))
+        Assert.Equal(-10.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM " & YearEndStock() & " WHERE [ItemID]=1")))
     End Sub
 
     ' Accounts > End of Year split on 1-Jan-2025, after a cash sale of 10 SUGAR 1KG in 2025 and a
@@ -451,14 +447,22 @@ Public Class CompanyJobsTests
         Dim Sql As String = "INSERT INTO [tblStockHistory] ([StockHisId],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[QtyIN],[QtyOut],[PRate],[SRate],[CRate],[MRP],[CostCenterId],[VchTypeID],[PValue]) VALUES (@p0,@p1,@p1,@p2,1,@p3,@p4,@p5,3.75,4.5,3.75,0,@p6,3,0)"
         Exec(Sql, 4, "Sales", #3/1/2025#, 1, 0, 10, 1)
         Exec(Sql, 5, "Purchase", #6/1/2024#, 3, 20, 0, 2)
-        Dim f As frmEOY = Open(Of frmEOY)()
-        Codes.Add(f.txtNewCompanyCode.Text)
-        f.chkSplitData.Checked = True
-        f.dtpSplitDate.Value = #1/1/2025#
-        Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
-        LoggedIn(GCompanyCode) : Forms.frmMain.LoadLedger() ' the main window's list of ledgers, read while the year end had the connection on TPVSETUP
-        Dim Stock As String = "[TPV" & Codes.Last & "].[dbo].[tblStockHistory]"
+        Dim Stock As String = YearEndStock(Sub(f)
+                                               f.chkSplitData.Checked = True
+                                               f.dtpSplitDate.Value = #1/1/2025#
+                                           End Sub)
         Assert.Equal(40.0, CDbl(Value("SELECT SUM([QtyIN]-[QtyOut]) FROM " & Stock & " WHERE [ItemID]=1")))
         Assert.Equal(CInt(Value("SELECT COUNT(*) FROM " & Stock)), CInt(Value("SELECT COUNT(DISTINCT [StockHisId]) FROM " & Stock)))
     End Sub
+
+    ''' <summary>Applies Accounts > End of Year, its options set by Choose, and returns the new
+    ''' company's stock table by its three-part name.</summary>
+    Private Function YearEndStock(Optional Choose As Action(Of frmEOY) = Nothing) As String
+        Dim f As frmEOY = Open(Of frmEOY)()
+        Codes.Add(f.txtNewCompanyCode.Text)
+        If Choose IsNot Nothing Then Choose(f)
+        Assert.Equal(1, Answered(Sub() f.btnApply.PerformClick()))
+        LoggedIn(GCompanyCode) : Forms.frmMain.LoadLedger() ' the main window's list of ledgers, read while the year end had the connection on TPVSETUP
+        Return "[TPV" & Codes.Last & "].[dbo].[tblStockHistory]"
+    End Function
 End Class
