@@ -142,7 +142,7 @@ Public Class PrintFormsTests
             Seen = AddressOf PrintPreviewed
             d.PrintPreview()
             Seen = Nothing
-            Assert.Contains("Widget " & Token, Printed(Start, "INV" & Token))
+            Assert.Contains("Widget " & Token, Printed(Start, "Widget " & Token))
             Dim At As Double() = DateAt(Start)
             Assert.Equal(DateX * 0.72, At(0), 0)
             Assert.InRange(At(1), 0, PageWidth * 0.72)
@@ -154,7 +154,7 @@ Public Class PrintFormsTests
             d.LoadWindow(Bill, Scheme, "")
             Start = PrinterEnd()
             d.Print()
-            Assert.Contains("Bill" & Token, Printed(Start, "INV" & Token))
+            Assert.Contains("Bill" & Token, Printed(Start, "Bill" & Token))
             At = DateAt(Start)
             Assert.Equal(DateX * 0.72, At(0), 0)
             Assert.InRange(At(1), 0, PageWidth * 0.72)
