@@ -554,7 +554,7 @@ Public Class frmReports
                 End If
             Next
         Catch ex As Exception
-            pb.Visible = False : lblStatus.Visible = False
+            pb.Visible = False : lblStatus.Visible = False : MsgBox(ex.Message)
         End Try
         For c = 1 To grd.Cols - 1
             grd.Column(c).Locked = True

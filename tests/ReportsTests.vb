@@ -229,6 +229,20 @@ Public Class ReportsTests
         ListsBoth(g, "Amount", 55)
     End Sub
 
+    ' A report's lines stop at one with no date, and the report says why (it stopped silently).
+    <Fact>
+    Public Sub ReportSaysWhyItsLinesStopped()
+        Dim ds As New DataSet
+        ds.Tables.Add().Columns.Add("Date", GetType(Date))
+        ds.Tables(0).Rows.Add(Day)
+        ds.Tables(0).Rows.Add(DBNull.Value)
+        Dim Rpt As New frmReports
+        Opened.Add(Rpt)
+        Rpt.MdiParent = Main
+        Rpt.Show()
+        Assert.Equal(1, FirstRun.Answered(Sub() Rpt.FillData(ds, Token)))
+    End Sub
+
     ''' <summary>A bill of the day from the general customer to party Token.</summary>
     Private Sub Sale(Bill As Double, Tax As Double, Optional Cancelled As Boolean = False, Optional VchType As String = "Sales")
         Exec("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchTypeID],[VchType],[ParentVoucher],[MOP],[TaxType],[LedgerID],[Party],[Qty],[TaxableAmt],[TaxAmt],[BillAmt],[Cancelled],[CostCenterId]) VALUES (@p0,@p1,1,@p2,3,@p7,@p7,'Credit','VAT',100,@p1,1,@p3,@p4,@p5,@p6,1)",
