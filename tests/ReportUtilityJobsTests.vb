@@ -150,20 +150,21 @@ Public Class ReportUtilityJobsTests
     End Sub
 
     ' Reports > Stock Reports, item wise (the CROSS APPLY query): opening 5 before the period, a
-    ' purchase of 10 and a sale of 4 in it.
+    ' purchase of 10, a sale of 4 and a delivery note of 1 (Other Out) in it.
     <Fact>
     Public Sub StockReportItemWiseSumsTheMovements()
         Dim Item As Integer = NewItem()
         Stock(Item, "Opening", 5, 0, #1/1/2020#)
         Stock(Item, "Purchase", 10, 0, Day)
         Stock(Item, "Sales", 0, 4, Day)
+        Stock(Item, "DeliveryNote", 0, 1, Day)
         Dim f As New frmStockReports
         Open(f, f.bw)
         f.trvMain.SelectedNode = f.trvMain.Nodes.Find("StockItem", True)(0)
         f.dtpFrom.Value = Day
         Dim g As FlexCell.Grid = Report(Sub() f.btnShow.PerformClick()).grd
         Dim Line As Integer = RowsOf(g, 1, Token).Single
-        Assert.Equal({6.0, 5, 4, 10}, {"Balance", "Opening", "Sales", "Purchase"}.Select(Function(c) Val(g.Cell(Line, ColOf(g, c)).Text)))
+        Assert.Equal({5.0, 5, 4, 10, 1}, {"Balance", "Opening", "Sales", "Purchase", "Other Out"}.Select(Function(c) Val(g.Cell(Line, ColOf(g, c)).Text)))
     End Sub
 
     ' Reports > Stock Reports, item wise and category wise: opening 5 and a sale of 2 before the
