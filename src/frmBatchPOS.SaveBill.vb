@@ -343,7 +343,8 @@ Partial Public Class frmBatchPOS
                 'Stock Outward
 
                 If grd.Cell(p2, bLI).Text = "True" Then
-                    Dim dtbBatch As DataTable = obj.GetDataTable("SELECT [BatchId],[BatchType],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size] FROM [tblBatch] WHERE [ItemID]=" & Val(grd.Cell(p2, PId).Text), False)
+                    ' A loose item's pieces come out of one batch of its parent, the first.
+                    Dim dtbBatch As DataTable = obj.GetDataTable("SELECT TOP 1 [BatchId],[BatchType],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size] FROM [tblBatch] WHERE [ItemID]=" & Val(grd.Cell(p2, PId).Text) & " ORDER BY [BatchId]", False)
 
                     For Each drw As DataRow In dtbBatch.Rows
                         strQuery = "INSERT INTO [tblStockHistory] ([StockHisId],[VchTypeID],[VchType],[ParentVoucher],[VchDate],[RefId],[ItemID],[BatchId],[BatchType],[BatchCode],[ExpDate],[Size],[QtyOut],[FreeQtyOut],[PRate],[SRate],[CRate],[MRP],[CostCenterId],[SerialNo],[Sync],[PValue])VALUES " _

@@ -504,7 +504,8 @@ Partial Public Class frmSales
                             End If
 
                             If grd.Cell(i, bLI).Text = "True" And GLooseItem Then
-                                dtLoose = obj.GetDataTable("SELECT [BatchId],[BatchType],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size] FROM [tblBatch] WHERE [ItemID]=" & Val(grd.Cell(i, PId).Text), False)
+                                ' A loose item's pieces come out of one batch of its parent, the first.
+                                dtLoose = obj.GetDataTable("SELECT TOP 1 [BatchId],[BatchType],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size] FROM [tblBatch] WHERE [ItemID]=" & Val(grd.Cell(i, PId).Text) & " ORDER BY [BatchId]", False)
                                 For Each drLoose In dtLoose.Rows
                                     ''outwards
                                     strTmp = "INSERT INTO [tblStockHistory] ([StockHisId],[VchTypeID],[VchType],[ParentVoucher]" & _

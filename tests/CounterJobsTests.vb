@@ -250,6 +250,48 @@ Public Class CounterJobsTests
         End Try
     End Sub
 
+    ' Barcode POS and a barcode sales bill (loose items on): a loose piece of an item sold 10
+    ' pieces to its parent SUGAR 1KG, which has two batches; each bill takes the parent out by a
+    ' tenth once, and the piece in and out once (both were written for every batch of the parent).
+    <Fact>
+    Public Sub LoosePieceTakesItsParentOutOnce()
+        SugarBatch()
+        BarCode = True
+        Dim WasLoose As Boolean = GLooseItem
+        GLooseItem = True
+        Dim Loose As Integer = obj.GetMaxID("[ItemID]", "[tblItemMaster]")
+        clsdbConnect.Command(cn, "INSERT INTO [tblItemMaster] ([ItemID],[ItemCode],[ItemName],[CategoryID],[Unit],[SaleUnit],[CRatio],[blnSU],[SIncl],[Expiry],[ItemType],[Description],[DiscountPer],[LooseItem],[ParentID],[PCS],[Active]) VALUES (@p0,@p1,@p1,1,'PCS','PCS',1,'False','False','False','STOCK ITEM','',0,'True',1,10,'True')", Loose, Token).ExecuteNonQuery()
+        For Each Batch In {(Code & "P", 1), (Code & "L", Loose)}
+            clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,@p2,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Batch.Item1, Batch.Item2).ExecuteNonQuery()
+        Next
+        Try
+            Dim f As New frmBatchPOS
+            f.LoadWindow("POS", "POS", False, 0)
+            Open(f, f.cboSalesMan, f.cboCostCenter, f.cboCounter)
+            f.txtBatchCode.Text = Code & "L"
+            Raise(f.txtBatchCode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            f.cboMOP.Text = "Cash"
+            f.txtNarration.Text = Token
+            Assert.Equal(0, FirstRun.Answered(Sub() f.btnSave.PerformClick()))
+            Dim s As New frmSales
+            s.LoadWindow("Sales", "Sales", False, 0)
+            Open(s, s.cboSalesMan, s.cboCostCenter, s.cboCounter)
+            s.grd.Cell(1, frmSales.BCo).SetFocus()
+            s.grd.Cell(1, frmSales.BCo).Text = Code & "L"
+            s.txtNarration.Text = Token & "S"
+            Assert.Equal(0, FirstRun.Answered(Sub() s.SaveToolStripButton.PerformClick()))
+            For Each Bill In {(Token, "POS"), (Token & "S", "Sales")}
+                Dim Stock As String = "FROM [tblStockHistory] WHERE [ParentVoucher]='" & Bill.Item2 & "' AND [RefId]=" & Sales("[Narration]='" & Bill.Item1 & "'")("InvId").ToString & " AND [ItemID]="
+                Assert.Equal(-0.1, obj.QOH("SELECT SUM([QtyIN]-[QtyOut]) " & Stock & "1"), 6)
+                Assert.Equal(2, obj.GetCount("SELECT COUNT(*) " & Stock & Loose))
+            Next
+        Finally
+            GLooseItem = WasLoose
+            clsdbConnect.Command(cn, "DELETE FROM [tblBatch] WHERE [BatchCode] IN (@p0,@p1)", Code & "P", Code & "L").ExecuteNonQuery()
+            clsdbConnect.Command(cn, "DELETE FROM [tblItemMaster] WHERE [ItemID]=@p0", Loose).ExecuteNonQuery()
+        End Try
+    End Sub
+
     ' Barcode POS on a machine whose dates are written day first (en-GB): a bill dated the 25th
     ' keeps that date in the bill, its stock and its accounts, and the entry time is today (the
     ' dates went into the SQL in the machine's own format, which the server read month first).
