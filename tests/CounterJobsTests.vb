@@ -42,9 +42,9 @@ Public Class CounterJobsTests
         Return f
     End Function
 
-    ''' <summary>A batch Code of SUGAR 1KG (item 1) selling at 10.</summary>
-    Private Sub SugarBatch()
-        clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,1,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Code).ExecuteNonQuery()
+    ''' <summary>A batch Code (or BatchCode) of SUGAR 1KG (item 1, or ItemID) selling at 10.</summary>
+    Private Sub SugarBatch(Optional BatchCode As String = Nothing, Optional ItemID As Integer = 1)
+        clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,@p2,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), If(BatchCode, Code), ItemID).ExecuteNonQuery()
     End Sub
 
     Private Function Sales(Where As String) As DataRow
@@ -198,7 +198,7 @@ Public Class CounterJobsTests
     <Fact>
     Public Sub BarcodePOSBillWithQuotesInBatchCodeAndCardSchemeIsSaved()
         Dim Quoted As String = Code & "'Q"
-        clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,1,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Quoted).ExecuteNonQuery()
+        SugarBatch(Quoted)
         BarCode = True
         Try
             Dim f As New frmBatchPOS
@@ -261,9 +261,8 @@ Public Class CounterJobsTests
         GLooseItem = True
         Dim Loose As Integer = obj.GetMaxID("[ItemID]", "[tblItemMaster]")
         clsdbConnect.Command(cn, "INSERT INTO [tblItemMaster] ([ItemID],[ItemCode],[ItemName],[CategoryID],[Unit],[SaleUnit],[CRatio],[blnSU],[SIncl],[Expiry],[ItemType],[Description],[DiscountPer],[LooseItem],[ParentID],[PCS],[Active]) VALUES (@p0,@p1,@p1,1,'PCS','PCS',1,'False','False','False','STOCK ITEM','',0,'True',1,10,'True')", Loose, Token).ExecuteNonQuery()
-        For Each Batch In {(Code & "P", 1), (Code & "L", Loose)}
-            clsdbConnect.Command(cn, "INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[ExpDate],[Size],[Active],[ItemCode],[ItemName]) VALUES (@p0,'MNF',0,@p1,@p2,8,8,10,12,'','','True','1001','SUGAR 1KG')", obj.GetMaxID("[BatchId]", "[tblBatch]"), Batch.Item1, Batch.Item2).ExecuteNonQuery()
-        Next
+        SugarBatch(Code & "P")
+        SugarBatch(Code & "L", Loose)
         Try
             Dim f As New frmBatchPOS
             f.LoadWindow("POS", "POS", False, 0)
